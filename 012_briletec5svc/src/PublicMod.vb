@@ -1,0 +1,4 @@
+Module PublicMod
+    Public gCon As String = ""
+    Public gConfigFile As String = ""
+End Module

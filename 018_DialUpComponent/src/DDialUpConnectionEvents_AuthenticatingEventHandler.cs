@@ -1,0 +1,10 @@
+/*
+ * Managed handler for Authenticating, hidden from COM by ComVisible(false).
+ */
+using System.Runtime.InteropServices;
+
+namespace DialUpComponent
+{
+    [ComVisible(false)]
+    public delegate void DDialUpConnectionEvents_AuthenticatingEventHandler();
+}
