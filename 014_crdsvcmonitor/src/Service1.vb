@@ -40,7 +40,7 @@ Public Class Service1
         '
         'Service1
         '
-        Me.ServiceName = "GALSAZO Monitor"
+        Me.ServiceName = "BRILETEC Monitor"
         CType(Me.Timer1, System.ComponentModel.ISupportInitialize).EndInit()
 
     End Sub
@@ -70,7 +70,7 @@ Public Class Service1
         On Error Resume Next
         Dim processname As New Process
         Dim strTimerLocation As String = System.Reflection.Assembly.GetExecutingAssembly.Location
-        strTimerLocation = strTimerLocation.Replace("briletec5svcmonitor.exe", "crdlive.config")
+        strTimerLocation = strTimerLocation.Replace("crdsvcmonitor.exe", "crdlive.config")
 
         Dim BRILETECServicetype As String = clsSettingsManager.Appconfig.GetSettingValue("BRILETECService", "NONE", strTimerLocation)
         If BRILETECServicetype.ToLower = "windowsnt" Then

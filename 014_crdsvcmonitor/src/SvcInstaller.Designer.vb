@@ -43,7 +43,7 @@ Imports System.Configuration.Install
 
         With mServiceInstaller
             .StartType = ServiceStartMode.Automatic
-            .ServiceName = "GALSAZO Monitor"
+            .ServiceName = "BRILETEC Monitor"
         End With
 
         Installers.Add(mServiceInstaller)
