@@ -1,7 +1,7 @@
 /*
  * Hosts an ActiveX report viewer inside a Windows Forms control and exposes the viewer's settings,
- * page navigation, search, zoom, printing and view handling as ordinary .NET members. AxHost
- * creates the component from the class id. AttachInterfaces then stores the component's interface
+ * page navigation, search, zoom, printing and view handling as ordinary .NET members. The
+ * constructor creates the component (GetOcx). AttachInterfaces then stores the component's interface
  * in ocx, and every property and method forwards through that field. If ocx is still null, each
  * member throws InvalidActiveXStateException instead of calling into the component. Events go the
  * other way: CreateSink connects an event multicaster to the component's event interface, the
@@ -14,7 +14,7 @@ using System.Security.Permissions;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
 
-namespace AxCrystalActiveXReportViewerLib10
+namespace AxCrystalActiveXReportViewerLib11
 {
 	#pragma warning disable 1591
 
@@ -25,7 +25,7 @@ namespace AxCrystalActiveXReportViewerLib10
 	/// </summary>
 	[DesignTimeVisible(true)]
 	[AxHost.Clsid("{a1b8a30b-8aaa-4a3e-8869-1da509e8a011}")]
-	public class AxCrystalActiveXReportViewer : AxHost
+	public partial class AxCrystalActiveXReportViewer : Control, ISupportInitialize
 	{
 		/// <summary>
 		/// The component's interface, set only by AttachInterfaces. It stays null until the ActiveX
@@ -46,12 +46,10 @@ namespace AxCrystalActiveXReportViewerLib10
 		private AxHost.ConnectionPointCookie cookie;
 
 		/// <summary>
-		/// AxHost uses this class id to create the ActiveX instance. The interface is not available
-		/// until AxHost later calls AttachInterfaces.
+		/// Creates the component through AttachInterfaces, then connects its events.
 		/// </summary>
-		public AxCrystalActiveXReportViewer() :
-			base("a1b8a30b-8aaa-4a3e-8869-1da509e8a011")
-		{}
+		public AxCrystalActiveXReportViewer()
+		{ AttachInterfaces(); CreateSink(); }
 
 		/// <summary>
 		/// Typed as object, so any value is marshalled to the component unchanged and nothing is
@@ -924,10 +922,10 @@ namespace AxCrystalActiveXReportViewerLib10
 		}
 
 		/// <summary>
-		/// AxHost calls this to connect events. It relies on ocx already being set by
+		/// The constructor calls this to connect events. It relies on ocx already being set by
 		/// AttachInterfaces, because the connection is made on that object.
 		/// </summary>
-		protected override void CreateSink()
+		protected virtual void CreateSink()
 		{
 			try
 			{
@@ -936,8 +934,10 @@ namespace AxCrystalActiveXReportViewerLib10
 				eventMulticaster = new AxCrystalActiveXReportViewerEventMulticaster(this);
 				// Connects the multicaster to the component's event interface. Any exception here
 				// is caught and discarded, which leaves the control working but raising no events,
-				// with cookie null.
-				cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(CrystalActiveXReportViewerLib10._ICRViewerEvents));
+				// with cookie null. Only a COM component has connection points; a cookie begun on
+				// any other object throws again when it is finalized.
+				if (Marshal.IsComObject(ocx))
+					cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(CrystalActiveXReportViewerLib10._ICRViewerEvents));
 			}
 			catch (Exception) {}
 		}
@@ -946,7 +946,7 @@ namespace AxCrystalActiveXReportViewerLib10
 		/// Cuts the event connection made in CreateSink. If cookie is null because CreateSink
 		/// failed, the resulting exception is caught and discarded, so detaching never throws.
 		/// </summary>
-		protected override void DetachSink()
+		protected virtual void DetachSink()
 		{
 			try
 			{
@@ -956,10 +956,10 @@ namespace AxCrystalActiveXReportViewerLib10
 		}
 
 		/// <summary>
-		/// AxHost calls this once the ActiveX instance exists. It is the only place ocx is
+		/// The constructor calls this to create the component. It is the only place ocx is
 		/// assigned.
 		/// </summary>
-		protected override void AttachInterfaces()
+		protected virtual void AttachInterfaces()
 		{
 			try
 			{

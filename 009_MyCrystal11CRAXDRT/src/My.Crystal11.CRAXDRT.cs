@@ -11,7 +11,7 @@ using System.Collections;
 using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
    /// <summary>
    /// The Guid is the COM class identifier the runtime binds this proxy to. ClassInterfaceType.None
@@ -21,6 +21,7 @@ namespace My.Crystal11.CRAXDRT
    [Guid("5B869D00-1C1E-490E-9299-4A636FDE2465"), ComImport, ClassInterface(ClassInterfaceType.None)]
    public class DatabaseClass : IDatabase, Database
    {
+       public virtual extern DatabaseTables Tables { [MethodImpl(MethodImplOptions.InternalCall)] get; }
        /// <summary>
        /// Only the DLL name and server name are required. Database name, user ID and password are
        /// optional VARIANTs, and a caller can pass Type.Missing to leave them unspecified. A
@@ -86,6 +87,7 @@ namespace My.Crystal11.CRAXDRT
    [ComImport, Guid("1B3AB16F-780E-44C9-AA01-FEF75EB76C5F"), ClassInterface(ClassInterfaceType.None)]
    public class DatabaseFieldDefinitionClass : IDatabaseFieldDefinition, DatabaseFieldDefinition, IFieldDefinition
    {
+       public virtual extern string DatabaseFieldName { [MethodImpl(MethodImplOptions.InternalCall)] get; }
        extern CRFieldKind IFieldDefinition.Kind { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
        extern string IFieldDefinition.Name { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.BStr)] get; }
        extern Report IFieldDefinition.Parent { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Interface)] get; }
@@ -99,8 +101,8 @@ namespace My.Crystal11.CRAXDRT
        /// ComAliasName only records the type library's alias name; it does not change how the value
        /// is marshaled.
        /// </summary>
-       [ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")]
-       extern CRFieldValueType IFieldDefinition.ValueType { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")] get; }
+       [ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")]
+       extern CRFieldValueType IFieldDefinition.ValueType { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")] get; }
        extern object IFieldDefinition.Value { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Struct)] get; }
        extern object IFieldDefinition.NextValue { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] [return: MarshalAs(UnmanagedType.Struct)] get; }
        /// <summary>
@@ -116,6 +118,8 @@ namespace My.Crystal11.CRAXDRT
    [ComImport, Guid("380986F9-52A2-4AB0-A9CB-EEB3C65C1DC2"), ClassInterface(ClassInterfaceType.None)]
    public class DatabaseFieldDefinitionsClass : IDatabaseFieldDefinitions, DatabaseFieldDefinitions, IEnumerable
    {
+       public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+       public virtual extern DatabaseFieldDefinition this[int index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
        /// <summary>
        /// DispId -4 is the standard COM new-enumerator identifier. The custom marshaler wraps the
        /// returned IEnumVARIANT in an IEnumerator, and each item arrives as object and must be
@@ -140,6 +144,10 @@ namespace My.Crystal11.CRAXDRT
    [Guid("93984E31-2F5F-4BD0-B2E8-37A32B6BC0C2"), ClassInterface(ClassInterfaceType.None), ComImport]
    public class DatabaseTableClass : IDatabaseTable, DatabaseTable
    {
+       public virtual extern string Name { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+       public virtual extern string Location { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+       public virtual extern ConnectionProperties ConnectionProperties { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+       public virtual extern DatabaseFieldDefinitions Fields { [MethodImpl(MethodImplOptions.InternalCall)] get; }
        /// <summary>
        /// A hidden member that takes an integer tag and a VARIANT payload.
        /// </summary>
@@ -182,6 +190,8 @@ namespace My.Crystal11.CRAXDRT
    [ComImport, Guid("A3EA6D03-646F-42B8-8266-F6665A12B3B6"), ClassInterface(ClassInterfaceType.None)]
    public class DatabaseTablesClass : IDatabaseTables, DatabaseTables, IEnumerable
    {
+       public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+       public virtual extern DatabaseTable this[int index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
        [DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
        [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
        public virtual extern IEnumerator GetEnumerator();
@@ -212,6 +222,9 @@ namespace My.Crystal11.CRAXDRT
    [Guid("CA5E1C27-100B-432E-B99C-8850B4F98284"), ClassInterface(ClassInterfaceType.None), ComImport]
    public class ExportOptionsClass : IExportOptions, ExportOptions
    {
+       public virtual extern CRExportFormatType FormatType { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+       public virtual extern CRExportDestinationType DestinationType { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+       public virtual extern string DiskFileName { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x11e)]
        public virtual extern void Reset();
        [DispId(0x11f), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

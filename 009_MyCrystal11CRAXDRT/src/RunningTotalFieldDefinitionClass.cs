@@ -5,7 +5,7 @@
  * evaluation and reset. The IFieldDefinition getters are implemented explicitly, so they can only
  * be reached through a cast to that interface.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Runtime.CompilerServices;
@@ -47,8 +47,8 @@ namespace My.Crystal11.CRAXDRT
         /// </summary>
         extern CRFieldKind IFieldDefinition.Kind { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 
-        [ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")]
-        extern CRFieldValueType IFieldDefinition.ValueType { [MethodImpl(MethodImplOptions.InternalCall)] [return: ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")] get; }
+        [ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")]
+        extern CRFieldValueType IFieldDefinition.ValueType { [MethodImpl(MethodImplOptions.InternalCall)] [return: ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")] get; }
 
         extern short IFieldDefinition.NumberOfBytes { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 

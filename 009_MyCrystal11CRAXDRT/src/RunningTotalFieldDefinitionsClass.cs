@@ -4,7 +4,7 @@
  * set. Each member calls the COM object directly, so a foreach sees whatever the engine holds when
  * it runs.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Collections;

@@ -4,7 +4,7 @@
  * field's kind, type, name and values through a cast to that interface. Nothing is kept in managed
  * code, and every call goes to the COM object.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Runtime.CompilerServices;
@@ -27,8 +27,8 @@ namespace My.Crystal11.CRAXDRT
         /// </summary>
         extern CRFieldKind IFieldDefinition.Kind { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 
-        [ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")]
-        extern CRFieldValueType IFieldDefinition.ValueType { [return: ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")]
+        extern CRFieldValueType IFieldDefinition.ValueType { [return: ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")] [MethodImpl(MethodImplOptions.InternalCall)] get; }
 
         extern short IFieldDefinition.NumberOfBytes { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 

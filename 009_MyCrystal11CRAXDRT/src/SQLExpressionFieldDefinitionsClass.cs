@@ -4,7 +4,7 @@
  * GetEnumerator lets foreach walk them. It uses the same dispatch IDs (230, 0x179 and 750) as the
  * running-total collection, and every call goes to the COM object.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Collections;

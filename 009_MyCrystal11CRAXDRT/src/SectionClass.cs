@@ -6,7 +6,7 @@
  * ISectionEvent, so handlers attached through ISectionEvent_Event are connected to the COM
  * object's connection point.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Runtime.CompilerServices;
@@ -16,9 +16,12 @@ namespace My.Crystal11.CRAXDRT
     /// ComSourceInterfaces takes a list of names separated by null characters and ended by a double
     /// null. Here it names the single event interface that the coclass raises.
     /// </summary>
-    [ComImport, ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("My.Crystal11.CRAXDRT.ISectionEvent\0\0"), Guid("89B48BC9-B291-43BB-B3C1-4034D9EEC792")]
+    [ComImport, ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("galsazo.My.Crystal11.CRAXDRT.ISectionEvent\0\0"), Guid("89B48BC9-B291-43BB-B3C1-4034D9EEC792")]
     public class SectionClass : ISection, Section, ISectionEvent_Event
     {
+        public virtual extern event ISectionEvent_FormatEventHandler Format;
+        public virtual extern bool Suppress { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        public virtual extern ReportObjects ReportObjects { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x1ce)]
         public virtual extern FieldObject AddFieldObject([In, MarshalAs(UnmanagedType.Struct)] object Field, [In] int Left, [In] int Top);
@@ -92,6 +95,6 @@ namespace My.Crystal11.CRAXDRT
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x214)]
         [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern FieldObject AddUnboundFieldObject([In, ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")] CRFieldValueType ValueType, [In] int Left, [In] int Top);
+        public virtual extern FieldObject AddUnboundFieldObject([In, ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")] CRFieldValueType ValueType, [In] int Left, [In] int Top);
     }
 }

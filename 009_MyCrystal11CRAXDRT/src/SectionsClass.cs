@@ -3,7 +3,7 @@
  * Delete removes one, and GetEnumerator walks the sections in the order the engine reports them.
  * Every call is forwarded to the COM object.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Collections;
@@ -13,6 +13,8 @@ namespace My.Crystal11.CRAXDRT
     [Guid("1BEE8D05-97EE-441E-980B-E924F76CFE21"), ClassInterface(ClassInterfaceType.None), ComImport]
     public class SectionsClass : ISections, Sections, IEnumerable
     {
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern Section this[object index] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         [MethodImpl(MethodImplOptions.InternalCall), DispId(-4)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         public virtual extern IEnumerator GetEnumerator();

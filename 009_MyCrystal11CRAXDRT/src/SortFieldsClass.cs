@@ -3,7 +3,7 @@
  * Delete removes one by position, and GetEnumerator walks the current list. All calls are
  * forwarded to the COM object.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Collections;

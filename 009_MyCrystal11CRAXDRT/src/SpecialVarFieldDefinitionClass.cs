@@ -4,7 +4,7 @@
  * extern call forwarded to the COM object. Because the getters are explicit, the caller must cast
  * first, as in ((IFieldDefinition)field).ValueType.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Runtime.CompilerServices;
@@ -15,8 +15,8 @@ namespace My.Crystal11.CRAXDRT
     {
         extern CRFieldKind IFieldDefinition.Kind { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 
-        [ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")]
-        extern CRFieldValueType IFieldDefinition.ValueType { [return: ComAliasName("My.Crystal11.CRAXDRT.CRFieldValueType")] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")]
+        extern CRFieldValueType IFieldDefinition.ValueType { [return: ComAliasName("galsazo.My.Crystal11.CRAXDRT.CRFieldValueType")] [MethodImpl(MethodImplOptions.InternalCall)] get; }
 
         extern short IFieldDefinition.NumberOfBytes { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 

@@ -3,7 +3,7 @@
  * field from each and returns the new SubreportLink, Delete removes a link by its int position,
  * and GetEnumerator walks the links. Every call is forwarded to the COM object.
  */
-namespace My.Crystal11.CRAXDRT
+namespace galsazo.My.Crystal11.CRAXDRT
 {
     using System;
     using System.Collections;

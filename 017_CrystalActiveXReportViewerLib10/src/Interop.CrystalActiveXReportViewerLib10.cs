@@ -72,7 +72,7 @@ namespace CrystalActiveXReportViewerLib10
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
-		public void add_SelectionStatusUpdate(_ICRViewerSelectionEvents_SelectionStatusUpdateEventHandler value)
+		public event _ICRViewerSelectionEvents_SelectionStatusUpdateEventHandler SelectionStatusUpdate { add
 		{
 			// Locking on the provider itself serializes add and remove, so both see the same
 			// connection point and sink list.
@@ -98,7 +98,7 @@ namespace CrystalActiveXReportViewerLib10
 			}
 		}
 
-		public void remove_SelectionStatusUpdate(_ICRViewerSelectionEvents_SelectionStatusUpdateEventHandler value)
+		remove
 		{
 			Monitor.Enter(this);
 			try
@@ -137,7 +137,7 @@ namespace CrystalActiveXReportViewerLib10
 			{
 				Monitor.Exit(this);
 			}
-		}
+		} }
 
 		public _ICRViewerSelectionEvents_EventProvider(object connectionPointContainer)
 		{
@@ -148,7 +148,6 @@ namespace CrystalActiveXReportViewerLib10
 
 		public void Dispose()
 		{
-			this.Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}
