@@ -123,12 +123,12 @@ Public Class briletec5svc
             End Try
 
 
-            ' The install folder is the executable path minus "\crdsvc.exe", e.g.
+            ' The install folder is the executable path minus the separator and "crdsvc.exe", e.g.
             ' C:\App\crdsvc.exe becomes C:\App. Replace is case-sensitive, so a differently cased
             ' file name leaves the full path in place.
             unc = System.Reflection.Assembly.GetExecutingAssembly.Location
 
-            unc = unc.Replace("\crdsvc.exe", vbNullString)
+            unc = unc.Replace(IO.Path.DirectorySeparatorChar & "crdsvc.exe", vbNullString)
 
             gConfigFile = unc & "\crdlive.config"
 
