@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Security
 Imports System.Security.Cryptography
 
-
+Namespace Global.SelreTor.Settings
 Public Class clsSettingsManager
     ' declaration of a variable for use through the class to hold the provider class
     Dim mProvider As New TripleDESCryptoServiceProvider
@@ -17,8 +17,8 @@ Public Class clsSettingsManager
             .Key = New Byte() {&H1, &H2, &H3, &H4, &H5, &H6, _
             &H7, &H8, &H9, &HA, &HB, &HC, &HD, &HE, &HF, &H10}
             ' The triple des encryption and decryption initialization vector 
-            .IV = New Byte() {&HAD, &HE0, &HE, &H2B, &HFD, &H67, _
-            &H52, &HD4}
+            .IV = New Byte() {&H1, &H2, &H3, &H4, &H5, &H6, _
+            &H7, &H8}
         End With
     End Sub
 
@@ -234,7 +234,7 @@ Public Class clsSettingsManager
 
     ' region Decrypt
     ' Decrypt function
-    Private Function DecryptString(ByVal AString As String) As String
+    Public Function DecryptString(ByVal AString As String) As String
         ' declaration of a stream to hold the encrypted data
         Dim encryptedStream As MemoryStream
         ' declaration of a cryptostream for the encrypted stream and the decrypter
@@ -297,3 +297,4 @@ Public Class clsSettingsManager
     End Function
 
 End Class
+End Namespace

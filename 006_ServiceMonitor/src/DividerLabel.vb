@@ -1,3 +1,4 @@
+Namespace Global.SelreTor.Settings
 ''' <summary>
 ''' A Label that draws its text at the top left and then draws a single 3D line across the rest of
 ''' the control's width.
@@ -67,3 +68,4 @@ Public Class DividerLabel
     End Sub
 
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace Global.WizardFooter
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Footer
     Inherits System.Windows.Forms.UserControl
@@ -60,3 +61,4 @@ Partial Class Footer
     End Sub
 
 End Class
+End Namespace

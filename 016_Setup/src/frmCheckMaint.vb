@@ -7,6 +7,8 @@ Imports Microsoft.Win32
 Public Class frmCheckMaint
     Inherits System.Windows.Forms.Form
 
+    Private Const CS_DROPSHADOW As Integer = &H20000
+
     ''' <summary>
     ''' Set by ValidateInstall from the uninstall entry, and configFile is built from it, so Check
     ''' only reads or writes the config file after ValidateInstall has run.

@@ -30,7 +30,7 @@ Partial Class frmMain
     Friend WithEvents txtMsg As System.Windows.Forms.Label
     Friend WithEvents lnkMDAC As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkCrystal As System.Windows.Forms.LinkLabel
-    Friend WithEvents Footer1 As Setup.Footer
+    Friend WithEvents Footer1 As WizardFooter.Footer
     Friend WithEvents lnkAcrobat As System.Windows.Forms.LinkLabel
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
@@ -48,7 +48,7 @@ Partial Class frmMain
         Me.lnkMDAC = New System.Windows.Forms.LinkLabel()
         Me.lnkCrystal = New System.Windows.Forms.LinkLabel()
         Me.lnkAcrobat = New System.Windows.Forms.LinkLabel()
-        Me.Footer1 = New Setup.Footer()
+        Me.Footer1 = New WizardFooter.Footer()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel2.SuspendLayout()
         Me.SuspendLayout()

@@ -1,0 +1,38 @@
+Imports System.ServiceProcess
+Imports System.Reflection
+Imports Xunit
+
+Public Class ServiceMonitorTests
+
+    ' The tray form as clsMain.Main builds it for the AppName the project ships: the BRILETEC pair,
+    ' and each service state shown with its icon, caption and the commands it allows.
+    <Fact>
+    Public Sub ShowsEachServiceStateWithTheCommandsItAllows()
+        Assert.Equal("briletec", ServiceMonitor.My.MySettings.Default.AppName.ToLower)
+        Dim frm As New ServiceMonitor.frmMain
+        Dim setStatus As MethodInfo = GetType(ServiceMonitor.frmMain).GetMethod("setStatus", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+        setStatus.Invoke(frm, New Object() {ServiceControllerStatus.Running})
+        Assert.Equal("The service is running.", frm.txtStatus.Text)
+        Assert.NotNull(frm.picBox.Image)
+        Assert.False(frm.picStart.Enabled)
+        Assert.True(frm.picStop.Enabled And frm.picRestart.Enabled)
+
+        setStatus.Invoke(frm, New Object() {ServiceControllerStatus.Stopped})
+        Assert.Equal("The service is not running.", frm.txtStatus.Text)
+        Assert.True(frm.picStart.Enabled)
+        Assert.False(frm.picStop.Enabled Or frm.picRestart.Enabled)
+        frm.Dispose()
+    End Sub
+
+    ' The balloon's ntservice.info: its text as written, and Nothing rather than an error when the
+    ' scheduler has not written one yet.
+    <Fact>
+    Public Sub ReadsTheServiceInfoFileOrNothing()
+        Dim f As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(f, "Last poll: 10:00")
+        Assert.Equal("Last poll: 10:00", ServiceMonitor.clsMain.ReadTextFromFile(f))
+        IO.File.Delete(f)
+        Assert.Null(ServiceMonitor.clsMain.ReadTextFromFile(f))
+    End Sub
+End Class
