@@ -48,14 +48,6 @@ namespace PGPNET
 		kPGPAnalyze_SMIMEBody = 6
 	}
 
-	public enum PGPAttributeType
-	{
-		kPGPAttribute_Image = 1,
-		kPGPAttribute_IPAddress = 10,
-		kPGPAttribute_DNSName = 11,
-		kPGPAttribute_Notation = 20
-	};
-
 	public enum PGPAVAttribute
 	{
 		// This is a pointer-type attribute 

@@ -406,21 +406,5 @@ namespace PGPNET
 		kPGPAttribute_LastAttribute = 0x8006
 	}
 
-	/// <summary>
-	/// Sequential layout keeps the fields in declared order for the native side: 12 bytes on a
-	/// 32-bit process, and 24 on 64-bit, where padding after the 4-byte type aligns the pointer to
-	/// 8 and pads the end.
-	/// </summary>
-	[StructLayout(LayoutKind.Sequential)]
-	public struct PGPAttributeValue
-	{
-		PGPAttributeType attributeType;
-		IntPtr attributeValue;
-		/// <summary>
-		/// Byte length of the data that attributeValue points to.
-		/// </summary>
-		UInt32 attributeValueLength;
-	}
-
 	#endregion
 }

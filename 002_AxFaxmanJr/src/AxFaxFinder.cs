@@ -13,7 +13,7 @@ namespace AxFaxmanJr
 	[DefaultProperty("Item")]
 	[DesignTimeVisible(true)]
 	[AxHost.ClsidAttribute("{a5929ec5-74cf-11d2-ba5e-00002149093d}")]
-	public class AxFaxFinder : AxHost
+	public partial class AxFaxFinder : AxHost
 	{
 		#region Variables
 		private FaxmanJr.IFaxFinder ocx;

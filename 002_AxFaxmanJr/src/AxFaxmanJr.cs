@@ -25,7 +25,7 @@ namespace AxFaxmanJr
     /// DesignTimeVisible keeps the control visible on the design surface and toolbox.
     /// </summary>
     [AxHost.ClsidAttribute("{07728b50-6223-11d2-ba57-00002149093d}"), DefaultEvent("StatusEvent"), DesignTimeVisible(true)]
-    public class AxFaxmanJr : AxHost
+    public partial class AxFaxmanJr : AxHost
     {
         /// <summary>
         /// Interface to the running control, set only in AttachInterfaces. It is null before the

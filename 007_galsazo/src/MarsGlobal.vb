@@ -112,6 +112,7 @@ Module MarsGlobal
         ENTERPRISEPRO = 6
         ENTERPRISEPROPLUS = 7
         CORPORATE = 8
+        CLIENT_SERVER = 9
     End Enum
 
     Public gsEdition As String

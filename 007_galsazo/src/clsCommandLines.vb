@@ -580,6 +580,7 @@ Public Class clsCommandLines
 
                         'add teh destination
                         nDestinationID = clsMarsData.CreateDataID("", "")
+                        sField = "DestinationID,DestinationType,DestinationName,"
 
                         'insert teh delivery options and destination attr values
                         Select Case sDestination.ToLower

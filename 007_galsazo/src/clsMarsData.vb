@@ -943,7 +943,7 @@ ErrorHandler:
     Public Shared Function IsDuplicate(ByVal sTable As String, _
     ByVal sColumn As String, _
     ByVal sValue As String, _
-    ByVal CheckOwner As Boolean) As Boolean
+    Optional ByVal CheckOwner As Boolean = False) As Boolean
         Dim sSQL As String
         Dim sCrit As String
 

@@ -1468,7 +1468,7 @@ jumpCheck:
             While oRs.EOF = False
                 Dim nNew As Integer = oRs("reportid").Value
 
-                nNew = clsMarsReport.oReport.CopyReport(nNew)
+                nNew = clsMarsReport.oReport.CopyReport(nNew, 0, True)
 
                 clsMarsData.WriteData("UPDATE ReportAttr SET PackID =" & nNewID & " WHERE ReportID =" & nNew)
 

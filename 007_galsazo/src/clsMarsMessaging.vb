@@ -760,7 +760,7 @@ L0:
 280:
                         sAccount = oRs("smtpuser").Value
 290:
-                        sPassword = MarsCommon.Decrypt(oRs("smtppassword").Value, "<DECRYPTION-KEY>")
+                        sPassword = MarsCommon.Decrypt(oRs("smtppassword").Value, "ENCRYPTION_KEY")
 300:
                         sAddress = oRs("smtpsenderaddress").Value
 310:
@@ -2201,7 +2201,7 @@ defaultSMTP:
 
     End Function
 
-    Private Shared Sub oFax_Status(ByVal pStatObj As FaxmanJr.FaxStatusObj)
+    Private Shared Sub oFax_Status(ByVal pStatObj As FaxmanJr.FaxStatusObj) Handles oFax.Status
 12:
         clsMarsUI.MainUI.BusyProgress(50, pStatObj.CurrentStatusDesc)
     End Sub
@@ -2209,7 +2209,7 @@ defaultSMTP:
     Shared FaxComplete As Boolean = False
     Shared sFaxError As String = ""
 
-    Private Shared Sub oFax_CompletionStatus(ByVal pStatObj As FaxmanJr.FaxStatusObj)
+    Private Shared Sub oFax_CompletionStatus(ByVal pStatObj As FaxmanJr.FaxStatusObj) Handles oFax.CompletionStatus
         FaxComplete = True
 30:
         If pStatObj.ErrorCode > 0 Then

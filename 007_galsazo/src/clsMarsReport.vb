@@ -108,7 +108,7 @@ Partial Public Class clsMarsReport
             Catch ex As Exception
                 ' After the error is handled, the getter ends without a Return, so the property
                 ' yields Nothing.
-                _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name)
+                _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             End Try
         End Get
     End Property
@@ -181,7 +181,7 @@ Partial Public Class clsMarsReport
             ' The stored ZipCode goes through Decrypt before it becomes the archive password.
             If Encrypt = True Then
                 .EncryptFlag = True
-                .EncryptCode = Decrypt(ZipCode)
+                .EncryptCode = Decrypt(ZipCode, "<encryption-key>")
             End If
 
             .CompressionFactor = 9

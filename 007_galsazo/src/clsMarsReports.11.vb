@@ -58,7 +58,7 @@ Optional ByVal nPackID As Integer = 0) As Boolean
                     ClearPar(oCrystal)
 
                     'set sql parameters
-                    If clsMarsReport.SetReportParameters(oCrystal, nReportID) = False Then
+                    If SetReportParameters(oCrystal, nReportID) = False Then
                         Return False
                     End If
 

@@ -211,7 +211,7 @@ Public Class clsMarsThreading
 
         If ScheduleStatus = True Then
 
-            nID = clsMarsScheduler.GetScheduleID(sPackID:=xPackID)
+            nID = clsMarsScheduler.GetScheduleID(nPackID:=xPackID)
 
             ' History for packages is keyed by xPackID in the fourth argument, with the report ID
             ' argument left empty.

@@ -78,7 +78,7 @@ Public Class clsMarsUsers
 
 
                 Value = "'" & SQLPrepare(sUserID) & "','" & _
-                SQLPrepare(Encrypt(sPassword)) & "','" & _
+                SQLPrepare(Encrypt(sPassword, "qwer][po")) & "','" & _
                 SQLPrepare(sFirstName) & "','" & _
                 SQLPrepare(sLastName) & "','" & _
                 SQLPrepare(sRole) & "','" & _
@@ -89,7 +89,7 @@ Public Class clsMarsUsers
                 SQL = "INSERT INTO BRILETECUsers (" & Field & ") VALUES (" & Value & ")"
 
             Else
-                SQL = "[Password] = '" & SQLPrepare(Encrypt(sPassword)) & "'," & _
+                SQL = "[Password] = '" & SQLPrepare(Encrypt(sPassword, "qwer][po")) & "'," & _
                 "[FirstName] = '" & SQLPrepare(sFirstName) & "'," & _
                 "[LastName] = '" & SQLPrepare(sLastName) & "'," & _
                 "[UserRole] ='" & SQLPrepare(sRole) & "'," & _

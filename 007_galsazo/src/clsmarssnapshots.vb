@@ -43,7 +43,7 @@ Public Class clsMarsSnapshots
                 If Directory.Exists(sPath) = False Then _
                 Directory.CreateDirectory(sPath)
 
-                sTagID = "{" + clsMarsData.CreateDataID + "}"
+                sTagID = "{" & clsMarsData.CreateDataID & "}"
 
                 sNewName = ExtractFileName(s)
 
@@ -80,7 +80,7 @@ Public Class clsMarsSnapshots
         Dim SQL As String
         Dim dumbID As Integer
         Dim sFile As String
-        Dim sTagID As String = "{" + clsMarsData.CreateDataID + "}"
+        Dim sTagID As String = "{" & clsMarsData.CreateDataID & "}"
         Dim sNewName As String
 
         'tell me if the package exists in the libray

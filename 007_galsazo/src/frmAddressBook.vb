@@ -318,12 +318,12 @@ Public Class frmAddressBook
 
                         If rdelete = Windows.Forms.DialogResult.Yes Then
                             Dim ui As New clsMarsUI
-                            Dim oItem As ListViewItem
+                            Dim lsvItem As ListViewItem
 
                             ui.BusyProgress(50, "Deleting...", False)
 
-                            For Each oItem In oList.SelectedItems
-                                nId = CInt(oItem.Tag.split(":")(1))
+                            For Each lsvItem In oList.SelectedItems
+                                nId = CInt(lsvItem.Tag.split(":")(1))
                                 DeleteContact(nId, sType)
                             Next
 

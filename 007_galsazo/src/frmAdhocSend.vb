@@ -108,12 +108,12 @@ Public Class frmAdhocSend
                 Extras = parser.ParseString(dr("extras").Value)
 
                 If MailType = gMailType.MAPI Then
-                    oResult = Messaging.SendMAPI(sendTo, Me.txtSubject.Text, Me.txtBody.Text, , , , Extras, CC, BCC, False)
+                    oResult = Messaging.SendMAPI(sendTo, Me.txtSubject.Text, Me.txtBody.Text, "Single", , , Extras, CC, BCC, False)
                 ElseIf MailType = gMailType.SMTP Then
                     oResult = Messaging.SendSMTP(sendTo, Me.txtSubject.Text, Me.txtBody.Text, "Single", , , Extras, _
                     CC, BCC, , False, , True, , Me.cmbMailFormat.Text)
                 ElseIf MailType = gMailType.GROUPWISE Then
-                    oResult = Messaging.SendGROUPWISE(sendTo, CC, BCC, Me.txtSubject.Text, Me.txtBody.Text, , "Single", Extras, , , , , , , Me.cmbMailFormat.Text)
+                    oResult = Messaging.SendGROUPWISE(sendTo, CC, BCC, Me.txtSubject.Text, Me.txtBody.Text, "", "Single", Extras, , , , , , , Me.cmbMailFormat.Text)
                 End If
 
                 dr.MoveNext()

@@ -802,7 +802,7 @@ Public Class frmBurstSchedule
         ' root node.
         oErr.FindNode("Folder:" & Me.txtFolder.Tag, oTree, oTree.Nodes(0))
 
-        _LogAudit(Me.txtName.Text, clsMarsAudit.ScheduleType.BURST, clsMarsAudit.AuditAction.CREATE)
+        clsMarsAudit._LogAudit(Me.txtName.Text, clsMarsAudit.ScheduleType.BURST, clsMarsAudit.AuditAction.CREATE)
 
         Exit Sub
 Ex:

@@ -43,7 +43,7 @@ Partial Public Class frmDestinationSelect
     Dim ep As New ErrorProvider
     Dim oNet As New clsNetworking
     Dim eventBased As Boolean = False
-    Dim eventID As Integer = 99999
+    Friend eventID As Integer = 99999
     ''' <summary>
     ''' Reads and writes eventBased directly, with no checks or side effects, so callers can set it
     ''' before or after the form loads.

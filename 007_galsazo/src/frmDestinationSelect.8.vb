@@ -449,6 +449,7 @@ Partial Public Class frmDestinationSelect
         Try
             Dim thisItem As FaxmanJr.DeviceDesc
             Dim sType As String
+            Dim pos As Integer
 
             If AxFaxFinder1.DeviceCount = 0 Then
                 ep.SetError(cmbFaxDevice, "No Fax Devices Detected.")

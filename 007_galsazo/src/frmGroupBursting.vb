@@ -171,7 +171,7 @@ Public Class frmGroupBursting
         totPages = oRpt.PrintingStatus.NumberOfPages
 
         For LoopCount = 1 To totPages
-            If crp.IsBusy = True Then Application.DoEvents()
+            If crp.IsBusy = True Then Windows.Forms.Application.DoEvents()
             crp.ShowNextPage()
         Next
 

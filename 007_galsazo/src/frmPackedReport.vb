@@ -704,7 +704,7 @@ Public Class frmPackedReport
                 If oItem.SubItems(1).Text.Length = 0 Then
                     Dim res As DialogResult
 
-                    res = MessageBox.Show("One or more parameters has been left blank. Edit the parameters?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    res = MessageBox.Show("One or more parameters has been left blank. Edit the parameters?", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
                     If res = Windows.Forms.DialogResult.Yes Then
                         Me.cmdParameters_Click(sender, e)
@@ -714,7 +714,7 @@ Public Class frmPackedReport
             Catch
                 Dim res As DialogResult
 
-                res = MessageBox.Show("One or more parameters has been left blank. Edit the parameters?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                res = MessageBox.Show("One or more parameters has been left blank. Edit the parameters?", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
                 If res = Windows.Forms.DialogResult.Yes Then
                     Me.cmdParameters_Click(sender, e)
@@ -935,7 +935,7 @@ Public Class frmPackedReport
 
         ' A report with no listed parameters only gets a message.
         If Me.lsvParameters.Items.Count = 0 Then
-            MessageBox.Show("This report does not have any parameters", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("This report does not have any parameters", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             Return
         End If
@@ -1136,7 +1136,7 @@ Public Class frmPackedReport
         Dim oSub As New clsSubReports
 
         If oSub.HasSubReports(Me.oRpt) = False Then
-            MessageBox.Show("This report does not contain any subreports", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("This report does not contain any subreports", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
 
@@ -1323,7 +1323,7 @@ Public Class frmPackedReport
 
             ' A report with no tables has nothing to log in to.
             If Me.oRpt.Database.Tables.Count = 0 Then
-                MessageBox.Show("The selected report does not have any visible tables", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("The selected report does not have any visible tables", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
             End If
 
@@ -1344,7 +1344,7 @@ Public Class frmPackedReport
     ''' selection formula to the report's.
     ''' </summary>
     Private Sub cmdRequery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRequery.Click
-        Dim oResponse As DialogResult = MessageBox.Show("Requery the report for parameters? This is will delete your stored parameter values and custom record selection formula", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        Dim oResponse As DialogResult = MessageBox.Show("Requery the report for parameters? This is will delete your stored parameter values and custom record selection formula", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
         If oResponse = Windows.Forms.DialogResult.No Then Return
 

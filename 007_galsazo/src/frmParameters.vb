@@ -740,12 +740,12 @@ skip:
         If chkLBound.Visible = True Then
             If txtValue2.Text.Length = 0 Then
                 MessageBox.Show("Please provide the upper bound value", _
-                    Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtValue2.Focus()
                 Return
             ElseIf txtValue.Text.Length = 0 Then
                 MessageBox.Show("Please provide the lower bound value", _
-                    Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtValue.Focus()
                 Return
             End If

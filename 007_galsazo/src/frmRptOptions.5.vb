@@ -4,11 +4,6 @@ Partial Public Class frmRptOptions
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Copied to frmInserter; frmPDFStamp gets the separate eventBased field instead.
-    ''' </summary>
-    Public Property m_eventBased As Boolean
-
-    ''' <summary>
     ''' Checks run in a fixed order, and the first failure returns without closing. The page-range
     ''' check runs after the format checks, whatever the format.
     ''' </summary>

@@ -122,7 +122,7 @@ Public Class frmSMTPServers
 
             ' The password is stored encrypted and is decrypted just before the test is sent.
             oMsg.TestSMTP(oRs("smtpserver").Value, oRs("smtpuser").Value, _
-            Decrypt(oRs("smtppassword").Value, "ENCRYPTION_KEY_PLACEHOLDER"), oRs("smtptimeout").Value, _
+            Decrypt(oRs("smtppassword").Value, "ENCRYPTION_KEY"), oRs("smtptimeout").Value, _
             oRs("smtpsendername").Value, oRs("smtpsenderaddress").Value)
         End If
 
@@ -150,7 +150,7 @@ Public Class frmSMTPServers
             Dim nTimeout As Integer
 
             sUser = oRs("smtpuser").Value
-            sPassword = Decrypt(oRs("smtppassword").Value, "ENCRYPTION_KEY_PLACEHOLDER")
+            sPassword = Decrypt(oRs("smtppassword").Value, "ENCRYPTION_KEY")
             sServer = oRs("smtpserver").Value
             sAddress = oRs("smtpsenderaddress").Value
             sName = oRs("smtpsendername").Value

@@ -160,7 +160,7 @@ ByVal password As String) As Boolean
 
             sConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sLivePath & ";Persist Security Info=False"
 
-            oData.GetTables(oCmb, sCon:=sConn, bLocal:=True)
+            oData.GetTables(oCmb, sCon:=sConn)
 
             With oCmb.Items
 

@@ -21,7 +21,7 @@ Partial Public Class frmSingleProp
         ' on such a row throws, and the Catch below handles it, leaving the value empty.
         If lsvParameters.Items.Count = 0 Then
             If oRpt.ParameterFields.Count = 0 Then
-                MessageBox.Show("This report does not contain any parameters", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("This report does not contain any parameters", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
 
@@ -465,7 +465,7 @@ Partial Public Class frmSingleProp
             oUI.oRpt = oRpt
             oUI._SetUpSubReports(Me.txtDBLoc.Text, CInt(Me.txtID.Text))
         Else
-            MessageBox.Show("This report does not have any subreports", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("This report does not have any subreports", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 
@@ -478,7 +478,7 @@ Partial Public Class frmSingleProp
         Dim oItem As ListViewItem
         Dim I As Integer
 
-        If MessageBox.Show("Requery the report for parameters? This is will delete your stored parameter values and custom record selection formula", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+        If MessageBox.Show("Requery the report for parameters? This is will delete your stored parameter values and custom record selection formula", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
             Me.lsvParameters.Items.Clear()
             clsMarsData.WriteData("DELETE FROM ReportParameter WHERE ReportID =" & CInt(Me.txtID.Text))
@@ -511,7 +511,7 @@ Partial Public Class frmSingleProp
     End Sub
 
     Private Sub cmdClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClear.Click
-        If MessageBox.Show("Delete all history for this schedule?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+        If MessageBox.Show("Delete all history for this schedule?", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Dim oData As New clsMarsData
 
             ' Deletes every ScheduleHistory row for this report, waits one unit through _Delay,
@@ -603,7 +603,7 @@ Partial Public Class frmSingleProp
             ' Table logins are opened only when the report has tables. Errors, including a failure
             ' to read the tables, are reported through _ErrorHandle.
             If oRpt.Database.Tables.Count = 0 Then
-                MessageBox.Show("The selected report does not have any visible tables", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("The selected report does not have any visible tables", Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
 

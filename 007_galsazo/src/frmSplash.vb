@@ -56,7 +56,7 @@ Public Class frmSplash
             If oRs Is Nothing = False Then
                 If oRs.EOF = False Then
                     Me.txtUserID.Text = oRs("userid").Value
-                    Me.txtPassword.Text = Decrypt(CStr(oRs("password").Value), "ENCRYPTION_KEY_PLACEHOLDER")
+                    Me.txtPassword.Text = Decrypt(CStr(oRs("password").Value), "qwer][po")
                     Me.chkRem.Checked = True
                     Me.tmAutoClose.Enabled = True
                 Else

@@ -100,7 +100,7 @@ Public Class frmSupportFiles
             If gConType <> "DAT" Then
                 UI.BusyProgress(20, "Exporting data to file...")
 
-                b = clsMigration.MigrateSystem(clsMigration.m_datConString, , "")
+                b = clsMigration.MigrateSystem(clsMigration.m_datConString, "", "")
 
                 If b = False Then Throw New Exception("Could not create dat file")
             Else

@@ -646,7 +646,7 @@ Partial Public Class frmSystemMonitor
 
                 ' Runs for every selected item, including a report whose attribute row was not
                 ' found.
-                _RemoveFromQueue(nSchedule, sType)
+                _RemoveFromQueue(nSchedule, sType, False)
             Next
         Catch ex As Exception
             ' An exception ends the loop, so later selected items are not run. The error goes to

@@ -115,7 +115,7 @@ Partial Public Class frmUserManager
                         Me.txtLastName.Text = oRs("lastname").Value
                         Me.txtUserID.Text = oRs("userid").Value
                         ' A null password column becomes an empty string before decryption.
-                        Me.txtPassword.Text = Decrypt(IsNull(oRs("password").Value, ""), "YOUR_ENCRYPTION_KEY")
+                        Me.txtPassword.Text = Decrypt(IsNull(oRs("password").Value, ""), "qwer][po")
                         ' IndexOf gives -1 when the stored role is not yet in cmbRole's items,
                         ' which leaves no role selected; the items are the designer's
                         ' Administrator and User until cmbRole_DropDown adds the GroupAttr names.

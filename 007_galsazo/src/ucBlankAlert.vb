@@ -144,7 +144,7 @@ Public Class ucBlankAlert
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         '//show the constants inserter
         On Error Resume Next
-        Dim oInsert As frmInserter = New frmInserter()
+        Dim oInsert As frmInserter = New frmInserter(0)
 
         Dim oParent As Form
 
@@ -159,7 +159,7 @@ Public Class ucBlankAlert
         Dim oData As New frmDataItems
 
         ' Replaces the current selection in whichever box last had focus; errors are ignored.
-        Me.oField.SelectedText = oData._GetDataItem
+        Me.oField.SelectedText = oData._GetDataItem(0)
     End Sub
 
     Private Sub mnuDefMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDefMsg.Click

@@ -83,7 +83,7 @@ Public Class ucBursting
 
             ' Steps once per page, yielding to the message loop while the viewer is busy.
             For I = 1 To Pages
-                If crp.IsBusy Then Application.DoEvents()
+                If crp.IsBusy Then Windows.Forms.Application.DoEvents()
                 crp.ShowNextPage()
             Next
 

@@ -174,7 +174,7 @@ namespace CalmeZa {
       return;
         }
         public void Dispose() {
-          Finalize();
+          typeof(CalmeZa._ITunerEvents_EventProvider).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
           System.GC.SuppressFinalize(this);
           return;
         }
@@ -208,7 +208,7 @@ namespace CalmeZa {
         void PrintFile3([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] System.String FileName, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] System.String prnname, int initialTimeOut, uint flags);
     }
     [System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.Guid("EEBC6859-7D54-469F-82F9-563F7CC318F9"), System.Runtime.InteropServices.TypeLibType((short)2), System.Runtime.InteropServices.ClassInterface((short)0), System.Runtime.InteropServices.ComSourceInterfaces("CalmeZa._ITunerEvents\0\0")]
-    public class TunerClass : CalmeZa.ITuner, CalmeZa.Tuner, CalmeZa._ITunerEvents_Event, CalmeZa.IProxy_ITunerEvents {
+    public partial class TunerClass : CalmeZa.ITuner, CalmeZa.Tuner, CalmeZa._ITunerEvents_Event, CalmeZa.IProxy_ITunerEvents {
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime), System.Runtime.InteropServices.DispId(2)]
         public extern virtual void Apply();
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime), System.Runtime.InteropServices.DispId(3)]

@@ -9,11 +9,12 @@ namespace DialUpComponent
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// Instantiating this class creates the COM object registered under this Guid;
-    /// ClassInterfaceType.None exposes only its declared interfaces.
+    /// There is no COM here, so instantiating this class makes the session itself rather than the
+    /// COM object registered under this Guid; ClassInterfaceType.None exposes only its declared
+    /// interfaces.
     /// </summary>
-    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("16CDC804-7A6D-46BB-ACB3-5656294F7116"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
-    public class DialUpSessionClass : IDialUpSession, DialUpSession
+    [ClassInterface(ClassInterfaceType.None), Guid("16CDC804-7A6D-46BB-ACB3-5656294F7116"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
+    public partial class DialUpSessionClass : IDialUpSession, DialUpSession
     {
         /// <summary>
         /// The returned connection is marshalled as a COM interface pointer and wrapped as a
@@ -27,7 +28,7 @@ namespace DialUpComponent
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60020006)]
         public virtual extern void RemoveConnection([MarshalAs(UnmanagedType.BStr), In] string Name);
         [return: MarshalAs(UnmanagedType.Interface)]
-        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60020005)]
-        public virtual extern DialUpConnection OpenConnection([MarshalAs(UnmanagedType.BStr), In] string Name);
+        [DispId(0x60020005)]
+        public virtual DialUpConnection OpenConnection([MarshalAs(UnmanagedType.BStr), In] string Name) => new DialUpConnectionClass { Name = Name };
     }
 }

@@ -1,0 +1,65 @@
+''' <summary>
+''' Prints the rows of a grid's table page by page: DrawDataGrid draws the header and as many rows
+''' as fit from RowCount on, advances RowCount and returns True while rows remain. The caller
+''' resets PageNumber and RowCount before each preview or print.
+''' </summary>
+Public Class DataGridPrinter
+
+    Public PageNumber As Integer = 1
+    Public RowCount As Integer = 0
+
+    Private oGrid As DataGrid
+    Private oDocument As Printing.PrintDocument
+    Private oTable As DataTable
+
+    Public Sub New(ByVal aGrid As DataGrid, ByVal aDocument As Printing.PrintDocument, ByVal aTable As DataTable)
+        oGrid = aGrid
+        oDocument = aDocument
+        oTable = aTable
+    End Sub
+
+    Public Function DrawDataGrid(ByVal g As Graphics) As Boolean
+        Dim oBounds As Rectangle = oDocument.DefaultPageSettings.Bounds
+        Dim oMargins As Printing.Margins = oDocument.DefaultPageSettings.Margins
+        Dim nLeft As Integer = oMargins.Left
+        Dim nWidth As Integer = oBounds.Width - oMargins.Left - oMargins.Right
+        Dim nBottom As Integer = oBounds.Height - oMargins.Bottom
+        Dim oFont As Font = oGrid.Font
+        Dim nRowHeight As Integer = CInt(oFont.GetHeight(g)) + 6
+        Dim nCols As Integer = Math.Max(1, oTable.Columns.Count)
+        Dim nColWidth As Integer = nWidth \ nCols
+        Dim y As Integer = oMargins.Top
+        Dim i As Integer
+
+        Using oBold As New Font(oFont, FontStyle.Bold)
+            For i = 0 To oTable.Columns.Count - 1
+                DrawCell(g, oTable.Columns(i).ColumnName, oBold, nLeft + i * nColWidth, y, nColWidth, nRowHeight, True)
+            Next
+        End Using
+
+        y += nRowHeight
+
+        Do While RowCount < oTable.Rows.Count And y + nRowHeight <= nBottom
+            For i = 0 To oTable.Columns.Count - 1
+                DrawCell(g, Convert.ToString(oTable.Rows(RowCount)(i)), oFont, nLeft + i * nColWidth, y, nColWidth, nRowHeight, False)
+            Next
+
+            y += nRowHeight
+            RowCount += 1
+        Loop
+
+        g.DrawString("Page " & PageNumber, oFont, Brushes.Black, nLeft, nBottom + 4)
+
+        Return RowCount < oTable.Rows.Count
+    End Function
+
+    Private Sub DrawCell(ByVal g As Graphics, ByVal sText As String, ByVal oFont As Font, ByVal x As Integer, ByVal y As Integer, _
+    ByVal w As Integer, ByVal h As Integer, ByVal bHeader As Boolean)
+        Dim oCell As New Rectangle(x, y, w, h)
+
+        If bHeader Then g.FillRectangle(Brushes.LightGray, oCell)
+
+        g.DrawRectangle(Pens.Gray, oCell)
+        g.DrawString(sText, oFont, Brushes.Black, New RectangleF(x + 2, y + 3, w - 4, h - 3))
+    End Sub
+End Class
