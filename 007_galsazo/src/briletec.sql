@@ -117,7 +117,7 @@ CREATE TABLE DestinationAttr (
   DestOrderID INT,
   dunname VARCHAR(255),
   Embed INT,
-  EnabledStatus INT,
+  EnabledStatus INT DEFAULT 1,
   encryptzip INT,
   encryptzipcode VARCHAR(255),
   EncryptZipLevel INT,

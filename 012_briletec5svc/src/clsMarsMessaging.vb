@@ -291,7 +291,7 @@ L1:
     ''' <summary>
     ''' Records one "Pending" row per address for a receipt request. The wait period comes from
     ''' ReadReceiptsAttr for the destination; if no row exists, nothing is logged. NextCheck is the
-    ''' entry time plus that many minutes, so an entry at 10:00 with waitfor 30 gives 10:30.
+    ''' entry time plus that many minutes, so an entry at 10:00 with waitlength 30 gives 10:30.
     ''' </summary>
     Private Shared Sub LogReceiptRqst(ByVal destinationID As Integer, ByVal entryDate As Date, ByVal emailSubject As String, ByVal sentTo As String, _
     Optional ByVal sendCC As String = "", Optional ByVal sendBCC As String = "")
@@ -308,7 +308,7 @@ L1:
 
         If rs.EOF = True Then Exit Sub
 
-        Dim waitFor As Integer = rs("waitfor").Value
+        Dim waitFor As Integer = rs("waitlength").Value
         Dim checkDate As Date
 
         checkDate = entryDate.AddMinutes(waitFor)

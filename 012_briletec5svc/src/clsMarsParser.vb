@@ -44,7 +44,7 @@ Public Class clsMarsParser
 
             Try
                 If Not oRs.EOF Then
-                    sFormula = oRs.Fields("formuladefinition").Value
+                    sFormula = oRs.Fields("formuladef").Value
                 End If
             Catch ex As Exception
 
