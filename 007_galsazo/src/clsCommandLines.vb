@@ -613,7 +613,7 @@ Public Class clsCommandLines
                                 SQLPrepare(sDestinationName) & "','" & _
                                 SQLPrepare(sFTPServer) & "','" & _
                                 SQLPrepare(sFTPUser) & "','" & _
-                                SQLPrepare(sFTPPassword) & "','" & _
+                                SQLPrepare(_EncryptDBValue(sFTPPassword)) & "','" & _
                                 SQLPrepare(sFTPPath) & "'"
                             ' Fax reuses the SendTo, Subject, Cc, Bcc and Message values parsed
                             ' for email, in the order listed in its field text.
@@ -632,8 +632,8 @@ Public Class clsCommandLines
                         "DateTimeFormat,CustomName,IncludeAttach,Compress,Embed,HTMLSplit,DeferDelivery,DeferBy"
 
                         ' Only format, zip and embed come from the arguments. PackID,
-                        ' AppendDateTime, IncludeAttach, HTMLSplit and DeferDelivery are written
-                        ' as 0, and the text columns as empty strings.
+                        ' AppendDateTime, HTMLSplit and DeferDelivery are written as 0, IncludeAttach
+                        ' as 1, and the text columns as empty strings.
                         sVals = sVals & "," & _
                         nReportID & "," & _
                         0 & ",'" & _
@@ -642,7 +642,7 @@ Public Class clsCommandLines
                         0 & ",'" & _
                         "" & "','" & _
                         "" & "'," & _
-                        0 & "," & _
+                        1 & "," & _
                         nZip & "," & _
                         nEmbed & "," & _
                         0 & "," & _

@@ -105,6 +105,7 @@ Partial Public Class clsMarsReport
             End If
 
             sFile = sOutput & sDateStamp & sExt
+            If sFormat.EndsWith("(*.htm)") Then sFile = AddFolderToOutput(sFile) : HTMLPath = sFile
 
             Do
                 Try

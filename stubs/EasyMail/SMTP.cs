@@ -116,6 +116,9 @@ namespace Quiksoft.EasyMail.SMTP
             ImportBody(uri, BodyPartFormat.HTML, ImportBodyFlags.None);
         }
 
+        /// <summary>The file's own name; the callers' paths may use "\\" as the separator.</summary>
+        private static string Leaf(string path) { return path.Substring(path.LastIndexOfAny(new[] { '/', '\\' }) + 1); }
+
         internal MimeMessage ToMime()
         {
             var msg = new MimeMessage();
@@ -139,13 +142,13 @@ namespace Quiksoft.EasyMail.SMTP
             }
             foreach (var img in Embedded)
             {
-                var res = builder.LinkedResources.Add(img);
+                var res = builder.LinkedResources.Add(Leaf(img), File.ReadAllBytes(img));
                 res.ContentId = MimeKit.Utils.MimeUtils.GenerateMessageId();
                 builder.HtmlBody = Regex.Replace(builder.HtmlBody,
-                    "(src\\s*=\\s*[\"'])" + Regex.Escape(Path.GetFileName(img)) + "([\"'])",
+                    "(src\\s*=\\s*[\"'])" + Regex.Escape(Leaf(img)) + "([\"'])",
                     "$1cid:" + res.ContentId + "$2", RegexOptions.IgnoreCase);
             }
-            foreach (var file in Attachments) builder.Attachments.Add(file);
+            foreach (var file in Attachments) builder.Attachments.Add(Leaf(file), File.ReadAllBytes(file));
             msg.Body = builder.ToMessageBody();
 
             if (CharsetEncoding != null)

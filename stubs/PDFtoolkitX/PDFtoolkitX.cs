@@ -125,9 +125,10 @@ namespace PDFtoolkitX
         private readonly PdfDocument doc;
         internal gtPDFOutlineX(PdfDocument doc, PdfOutline outline) { this.doc = doc; this.outline = outline; }
 
+        /// <summary>Puts the new child first, so callers that walk their groups from the last one down get them in page order.</summary>
         public gtPDFOutlineX AddChild(string title, gtPDFDestinationX dest)
         {
-            return new gtPDFOutlineX(doc, gtPDFDocumentXClass.AddOutline(doc, outline.Outlines, title, dest));
+            return new gtPDFOutlineX(doc, gtPDFDocumentXClass.AddOutline(doc, outline.Outlines, title, dest, true));
         }
     }
 
@@ -210,11 +211,11 @@ namespace PDFtoolkitX
             return new gtPDFOutlineX(Doc, AddOutline(Doc, Doc.Outlines, title, dest));
         }
 
-        internal static PdfOutline AddOutline(PdfDocument doc, PdfOutlineCollection list, string title, gtPDFDestinationX dest)
+        internal static PdfOutline AddOutline(PdfDocument doc, PdfOutlineCollection list, string title, gtPDFDestinationX dest, bool first = false)
         {
             var page = doc.Pages[Math.Max(0, Math.Min(doc.PageCount - 1, dest.Page - 1))];
-            var outline = list.Add(title, page, true);
-            outline.PageDestinationType = PdfPageDestinationType.Fit;
+            var outline = new PdfOutline(title, page, true) { PageDestinationType = PdfPageDestinationType.Fit };
+            if (first && list.Count > 0) list.Insert(0, outline); else list.Add(outline);
             return outline;
         }
 

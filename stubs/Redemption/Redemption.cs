@@ -14,6 +14,12 @@ namespace Redemption
         }
     }
 
+    /// <summary>The default folders GetDefaultFolder takes; the code names the inbox.</summary>
+    public enum rdoDefaultFolders
+    {
+        olFolderInbox = 6
+    }
+
     /// <summary>Created late-bound through CreateObject("Redemption.RDOSession").</summary>
     [ProgId("Redemption.RDOSession")]
     public class RDOSession

@@ -1,6 +1,7 @@
 // Stand-in for Xceed FTP for .NET (Xceed.Ftp), handing on to FluentFTP. Connect takes the server,
 // Login reaches it and signs in, and the folder and file calls act on the server's current folder.
 // Ssl means implicit FTPS, Tls explicit FTPS; VerificationFlags.None accepts any server certificate.
+// A host given as "host:port" (as the settings may hold it) is reached on that port.
 using System;
 using System.IO;
 using System.Net;
@@ -74,6 +75,8 @@ namespace Xceed.Ftp
         private void Open(string host, int port, AuthenticationMethod method)
         {
             Disconnect();
+            int colon = host.LastIndexOf(':');
+            if (colon > 0 && int.TryParse(host.Substring(colon + 1), out int given)) { port = given; host = host.Substring(0, colon); }
             this.host = host;
             this.port = port;
             this.method = method;
