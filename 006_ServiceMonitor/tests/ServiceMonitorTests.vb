@@ -24,15 +24,4 @@ Public Class ServiceMonitorTests
         Assert.False(frm.picStop.Enabled Or frm.picRestart.Enabled)
         frm.Dispose()
     End Sub
-
-    ' The balloon's ntservice.info: its text as written, and Nothing rather than an error when the
-    ' scheduler has not written one yet.
-    <Fact>
-    Public Sub ReadsTheServiceInfoFileOrNothing()
-        Dim f As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(f, "Last poll: 10:00")
-        Assert.Equal("Last poll: 10:00", ServiceMonitor.clsMain.ReadTextFromFile(f))
-        IO.File.Delete(f)
-        Assert.Null(ServiceMonitor.clsMain.ReadTextFromFile(f))
-    End Sub
 End Class

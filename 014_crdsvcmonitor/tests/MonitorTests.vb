@@ -1,20 +1,23 @@
-Imports System.Configuration.Install
-Imports System.ServiceProcess
+Imports System.IO
+Imports System.Reflection
 Imports Xunit
 
 Public Class MonitorTests
-    ' Every other part installs, starts and stops the watchdog as "BRILETEC Monitor".
+    ' On each tick the watchdog reads BRILETECService from the crdlive.config beside its own exe
+    ' (creating an empty one when it is missing); it runs as "BRILETEC Monitor", the name every
+    ' other part installs, starts and stops.
     <Fact>
-    Public Sub ServiceAndInstallerUseTheNameTheOtherPartsUse()
+    Public Sub TickReadsTheConfigBesideCrdsvcmonitorExe()
         Dim svc As New crdsvcmonitor.Service1
         Assert.Equal("BRILETEC Monitor", svc.ServiceName)
 
-        Dim inst As New crdsvcmonitor.SvcInstaller
-        Dim ctx As New InstallContext()
-        inst.Context = ctx
-        Dim m = GetType(crdsvcmonitor.SvcInstaller).GetMethod("initInstaller", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        m.Invoke(inst, Nothing)
-        Dim si = inst.Installers.OfType(Of ServiceInstaller)().Single()
-        Assert.Equal("BRILETEC Monitor", si.ServiceName)
+        Dim exe = GetType(crdsvcmonitor.Service1).Assembly.Location
+        Dim config = Path.Combine(Path.GetDirectoryName(exe), "crdlive.config")
+        File.Delete(config)
+
+        Dim tick = GetType(crdsvcmonitor.Service1).GetMethod("Timer1_Elapsed", BindingFlags.NonPublic Or BindingFlags.Instance)
+        tick.Invoke(svc, New Object() {Nothing, Nothing})
+
+        Assert.True(File.Exists(config))
     End Sub
 End Class
