@@ -20,6 +20,7 @@ namespace DevComponents.DotNetBar
 
         public BubbleBar()
         {
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             _tabs = new ItemCollection<BubbleBarTab>(t => t.Name, t => { t.Owner = this; Rebuild(); });
             Controls.Add(_panel);
         }
