@@ -3,7 +3,7 @@
 // maker's binary format and is not read: OpenReport takes the report's name from its path and, when the
 // file is plain text, its definition from "Key=Value" lines (see ReportDefinition.cs). The report keeps
 // the parameters, formulas, selection formulas, logons and sections set on it; Export and PrintOut write
-// a document of those inputs in the asked format (PDF through PDFsharp, see Output.cs).
+// a document of those inputs in the asked format (PDF through PDFsharp, Excel through NPOI, see Output.cs).
 using System;
 using System.Collections;
 using System.Collections.Generic;

@@ -1,6 +1,7 @@
 // Part of the report engine stand-in: writes a report's inputs (title, path, selection formulas,
 // parameter values, formulas, tables with their logons, suppressed sections, group values, subreports)
-// in the export format asked for: PDF through PDFsharp, the other formats as plain forms of the same lines.
+// in the export format asked for: PDF through PDFsharp, Excel as a workbook of one sheet through NPOI
+// (.xls, or .xlsx when the file is named so), the other formats as plain forms of the same lines.
 // PrintOut hands the PDF to the CUPS client (lp) for the printer chosen with SelectPrinter.
 using System;
 using System.Collections.Generic;
@@ -13,6 +14,9 @@ using System.Xml;
 using PdfSharp.Drawing;
 using PdfSharp.Fonts;
 using PdfSharp.Pdf;
+using NPOI.HSSF.UserModel;
+using NPOI.SS.UserModel;
+using NPOI.XSSF.UserModel;
 using CR = galsazo.My.Crystal11.CRAXDRT;
 
 namespace CrystalRuntime
@@ -54,9 +58,9 @@ namespace CrystalRuntime
                 case CR.CRExportFormatType.crEFTPortableDocFormat: WritePdf(r, lines, path); break;
                 case CR.CRExportFormatType.crEFTCrystalReport: File.Copy(r.FilePath, path, true); break;
                 case CR.CRExportFormatType.crEFTText: File.WriteAllLines(path, lines.Select(x => x.Key + ": " + x.Value)); break;
-                case CR.CRExportFormatType.crEFTTabSeparatedText:
+                case CR.CRExportFormatType.crEFTTabSeparatedText: File.WriteAllLines(path, lines.Select(x => x.Key + "\t" + x.Value)); break;
                 case CR.CRExportFormatType.crEFTExcel70:
-                case CR.CRExportFormatType.crEFTExcel80: File.WriteAllLines(path, lines.Select(x => x.Key + "\t" + x.Value)); break;
+                case CR.CRExportFormatType.crEFTExcel80: WriteWorkbook(lines, path); break;
                 case CR.CRExportFormatType.crEFTCommaSeparatedValues: File.WriteAllLines(path, lines.Select(x => Csv(x.Key) + "," + Csv(x.Value))); break;
                 case CR.CRExportFormatType.crEFTHTML40:
                 case CR.CRExportFormatType.crEFTHTML32Standard:
@@ -122,6 +126,22 @@ namespace CrystalRuntime
                 }
                 g?.Dispose();
                 doc.Save(path);
+            }
+        }
+
+        /// <summary>One sheet, "Sheet1", with a row of two cells for each line, as the tab-separated text has them.</summary>
+        private static void WriteWorkbook(List<KeyValuePair<string, string>> lines, string path)
+        {
+            using (IWorkbook wb = path.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) ? (IWorkbook)new XSSFWorkbook() : new HSSFWorkbook())
+            {
+                ISheet sheet = wb.CreateSheet("Sheet1");
+                for (int i = 0; i < lines.Count; i++)
+                {
+                    IRow row = sheet.CreateRow(i);
+                    row.CreateCell(0).SetCellValue(lines[i].Key);
+                    row.CreateCell(1).SetCellValue(lines[i].Value);
+                }
+                using (FileStream f = new FileStream(path, FileMode.Create, FileAccess.Write)) wb.Write(f);
             }
         }
 
