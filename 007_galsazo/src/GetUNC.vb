@@ -10,10 +10,11 @@ Namespace Global.GetUNC
         Public Function GetUncFullPathFromMappedDrive(ByVal sPath As String) As String
             If sPath.Length < 2 OrElse sPath.Chars(1) <> ":"c Then Return sPath
 
+            ' WQL takes no parameters: the drive goes in as a quoted literal, \ and ' escaped.
             Dim sDrive As String = sPath.Substring(0, 2).ToUpper
 
             Try
-                Using oSearch As New System.Management.ManagementObjectSearcher("SELECT ProviderName FROM Win32_LogicalDisk WHERE DeviceID = '" & sDrive & "'")
+                Using oSearch As New System.Management.ManagementObjectSearcher("SELECT ProviderName FROM Win32_LogicalDisk WHERE DeviceID = '" & sDrive.Replace("\", "\\").Replace("'", "\'") & "'")
                     For Each oDisk As System.Management.ManagementObject In oSearch.Get()
                         Dim sShare As String = Convert.ToString(oDisk("ProviderName"))
 

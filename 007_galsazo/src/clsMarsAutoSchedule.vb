@@ -9,7 +9,7 @@ Public Class clsMarsAutoSchedule
         Dim nScheduleID As Integer = 0
         Dim bResult As Boolean = False
 
-        oRs = clsMarsData.GetData("SELECT ScheduleID FROM ScheduleAttr WHERE AutoID =" & nAutoID)
+        oRs = clsMarsData.GetDataWith("SELECT ScheduleID FROM ScheduleAttr WHERE AutoID = ?", nAutoID)
 
         If oRs Is Nothing Then Return False
 

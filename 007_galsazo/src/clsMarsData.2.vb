@@ -24,4 +24,47 @@ Partial Public Class clsMarsData
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' An ADODB.Command on the system connection for SQL whose values stand as ? placeholders:
+    ''' oValues are its parameters, in order. Recordset.Open takes it as its source.
+    ''' </summary>
+    Public Shared Function MakeCommand(ByVal sQuery As String, ByVal ParamArray oValues() As Object) As ADODB.Command
+        Dim oCmd As New ADODB.Command
+
+        oCmd.ActiveConnection = gCon
+        oCmd.CommandText = sQuery
+
+        For Each oValue As Object In oValues
+            If TypeOf oValue Is String Then
+                oCmd.Parameters.Append(oCmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Len(oValue) + 1, oValue))
+            Else
+                oCmd.Parameters.Append(oCmd.CreateParameter("", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, oValue))
+            End If
+        Next
+
+        Return oCmd
+    End Function
+
+    ''' <summary>
+    ''' GetData for SQL with ? placeholders (see MakeCommand): a read-only recordset, or Nothing
+    ''' when the query fails.
+    ''' </summary>
+    Public Shared Function GetDataWith(ByVal sQuery As String, ByVal ParamArray oValues() As Object) As ADODB.Recordset
+        Dim oRs As New ADODB.Recordset
+        Dim oLock As ADODB.CursorTypeEnum = ADODB.CursorTypeEnum.adOpenForwardOnly
+
+        Try
+            If gConType <> "DAT" Then
+                If RunEditor = True Then TestConnection()
+                oLock = ADODB.CursorTypeEnum.adOpenKeyset
+            End If
+
+            oRs.Open(MakeCommand(sQuery, oValues), , oLock, ADODB.LockTypeEnum.adLockReadOnly)
+
+            Return oRs
+        Catch
+            Return Nothing
+        End Try
+    End Function
 End Class

@@ -45,9 +45,9 @@ Partial Public Class clsMarsReport
             Dim oBlank As ADODB.Recordset
 
             If nPackID > 0 Then
-                oBlank = clsMarsData.GetData("SELECT * FROM BlankReportAlert WHERE PackID =" & nPackID, ADODB.CursorTypeEnum.adOpenForwardOnly)
+                oBlank = clsMarsData.GetDataWith("SELECT * FROM BlankReportAlert WHERE PackID = ?", nPackID)
             Else
-                oBlank = clsMarsData.GetData("SELECT * FROM BlankReportAlert WHERE ReportID =" & nReportID, ADODB.CursorTypeEnum.adOpenForwardOnly)
+                oBlank = clsMarsData.GetDataWith("SELECT * FROM BlankReportAlert WHERE ReportID = ?", nReportID)
             End If
 
             If oBlank IsNot Nothing Then

@@ -7,7 +7,7 @@ Partial Public Class clsPrinters
     ''' </summary>
     Public Function _CrystalPrinter(ByVal nPrinterID As Integer, ByVal oCrystal As My.Crystal11.CRAXDRT.Report) As Boolean
         Try
-            Dim oRs As ADODB.Recordset = clsMarsData.GetData("SELECT * FROM PrinterAttr WHERE PrinterID = " & nPrinterID)
+            Dim oRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT * FROM PrinterAttr WHERE PrinterID = ?", nPrinterID)
 
             If oRs.EOF = True Then
                 oRs.Close()

@@ -185,7 +185,7 @@ Public Class frmEventEmailExists
     Private Function OpenCondition(ByVal nConditionID As Integer) As ADODB.Recordset
         Dim oRs As New ADODB.Recordset
 
-        oRs.Open("SELECT * FROM EventConditions WHERE ConditionID =" & nConditionID, gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+        oRs.Open(clsMarsData.MakeCommand("SELECT * FROM EventConditions WHERE ConditionID = ?", nConditionID), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
         Return oRs
     End Function

@@ -77,7 +77,7 @@ Public Class frmRemoteLogin
 
         If bValid = True Then
             oRs = New ADODB.Recordset
-            oRs.Open("SELECT * FROM RemoteSysAttr WHERE RemoteID =" & nID, gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+            oRs.Open(clsMarsData.MakeCommand("SELECT * FROM RemoteSysAttr WHERE RemoteID = ?", nID), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
             If oRs.EOF = False Then
                 oRs("UserName").Value = txtUserID.Text

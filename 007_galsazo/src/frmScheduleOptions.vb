@@ -5,20 +5,15 @@
 ''' months in monthsin. Each call returns the next run the options give.
 ''' </summary>
 Public Class frmScheduleOptions
-    Inherits System.Windows.Forms.Form
+    Inherits frmTaskMaster
 
     Dim txtCount As New NumericUpDown
     Dim lstDays As New CheckedListBox
     Dim cmbWeek As New ComboBox
     Dim cmbDay As New ComboBox
-    Dim UserCancel As Boolean = True
-    Dim nTop As Integer = 12
 
     Public Sub New()
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.StartPosition = FormStartPosition.CenterParent
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
+        MyBase.New(320)
         txtCount.Minimum = 1
         txtCount.Maximum = 365
         lstDays.CheckOnClick = True
@@ -46,9 +41,7 @@ Public Class frmScheduleOptions
         Dim sDays As String = ""
 
         lstDays.Items.AddRange(Globalization.DateTimeFormatInfo.InvariantInfo.DayNames)
-        AddField("On these days", lstDays)
-        lstDays.Height = 120
-        nTop += 100
+        AddField("On these days", lstDays, 120)
 
         Dim oRs As ADODB.Recordset = ShowOptions(ScheduleID, "Weekly", "Every (weeks)", txtCount)
 
@@ -75,9 +68,7 @@ Public Class frmScheduleOptions
         lstDays.Items.RemoveAt(12)
         AddField("The", cmbWeek)
         AddField("Day", cmbDay)
-        AddField("Of these months", lstDays)
-        lstDays.Height = 180
-        nTop += 160
+        AddField("Of these months", lstDays, 180)
 
         Dim oRs As ADODB.Recordset = ShowOptions(ScheduleID, "Monthly", "", Nothing)
 
@@ -100,44 +91,19 @@ Public Class frmScheduleOptions
         Return oSchedule.GetNthDayOfMonth(oSchedule.GetNextMonth(sMonths), cmbWeek.SelectedIndex + 1, cmbDay.SelectedIndex)
     End Function
 
-    Private Sub AddField(ByVal sCaption As String, ByVal oControl As Control)
-        Dim lbl As New Label
-
-        lbl.Text = sCaption
-        lbl.SetBounds(12, nTop + 3, 110, 20)
-        oControl.SetBounds(125, nTop, 180, 21)
-        Me.Controls.Add(lbl)
-        Me.Controls.Add(oControl)
-        nTop += 28
-    End Sub
-
     ''' <summary>
     ''' Shows the dialog and returns the schedule's options row of that type (a new one when none
     ''' is stored), or Nothing when the user cancelled.
     ''' </summary>
     Private Function ShowOptions(ByVal ScheduleID As Integer, ByVal sType As String, ByVal sCaption As String, ByVal oCount As Control) As ADODB.Recordset
         Dim oRs As New ADODB.Recordset
-        Dim cmdOK As New Button
-        Dim cmdCancel As New Button
 
         Me.Text = sType & " Options"
 
         If oCount IsNot Nothing Then AddField(sCaption, oCount)
 
-        cmdOK.Text = "&OK"
-        cmdCancel.Text = "&Cancel"
-        cmdOK.SetBounds(150, nTop + 8, 75, 23)
-        cmdCancel.SetBounds(230, nTop + 8, 75, 23)
-        cmdCancel.DialogResult = DialogResult.Cancel
-        AddHandler cmdOK.Click, AddressOf cmdOK_Click
-        Me.Controls.Add(cmdOK)
-        Me.Controls.Add(cmdCancel)
-        Me.AcceptButton = cmdOK
-        Me.CancelButton = cmdCancel
-        Me.ClientSize = New Size(320, nTop + 42)
-
-        oRs.Open("SELECT * FROM ScheduleOptions WHERE ScheduleID = " & ScheduleID & " AND ScheduleType = '" & sType & "'", _
-        gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+        oRs.Open(clsMarsData.MakeCommand("SELECT * FROM ScheduleOptions WHERE ScheduleID = ? AND ScheduleType = ?", ScheduleID, sType), _
+        , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
         If oRs.EOF = False Then
             txtCount.Value = Math.Max(1, CInt(IsNull(oRs("ncount").Value, 1)))
@@ -153,13 +119,7 @@ Public Class frmScheduleOptions
             Next
         End If
 
-        FormatForWinXP(Me)
-        Me.ShowDialog()
-
-        If UserCancel = True Then
-            oRs.Close()
-            Return Nothing
-        End If
+        If ShowFields(oRs) = False Then Return Nothing
 
         If oRs.EOF = True Then
             oRs.AddNew()
@@ -172,9 +132,4 @@ Public Class frmScheduleOptions
 
         Return oRs
     End Function
-
-    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs)
-        UserCancel = False
-        Me.Close()
-    End Sub
 End Class

@@ -1,38 +1,11 @@
 ''' <summary>
-''' Task editor for a task that opens the web address in ProgramPath. AddTask writes a new WebBrowse row to Tasks,
-''' EditTask changes a stored one; both open frmTaskRunWhen afterwards when ShowAfter is True.
+''' Task editor for a task that opens the web address in ProgramPath.
 ''' </summary>
 Public Class frmTaskWebBrowse
-    Inherits frmTaskMaster
-
-    Dim txtName As New TextBox
-    Dim txtURL As New TextBox
+    Inherits frmTaskFields
 
     Public Sub New()
-        Me.Text = "Web Browse"
-        AddField("Task Name", txtName)
-        AddField("Web Address", txtURL)
-    End Sub
-
-    Public Sub AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
-        SaveFields(clsMarsData.CreateDataID("", ""), ScheduleID, ShowAfter)
-    End Sub
-
-    Public Sub EditTask(ByVal nTaskID As Integer, Optional ByVal ShowAfter As Boolean = True)
-        SaveFields(nTaskID, 0, ShowAfter)
-    End Sub
-
-    Protected Overrides Sub FillFields(ByVal oRs As ADODB.Recordset)
-        txtURL.Text = IsNull(oRs("programpath").Value, "")
-    End Sub
-
-    Private Sub SaveFields(ByVal nTaskID As Integer, ByVal ScheduleID As Integer, ByVal ShowAfter As Boolean)
-        Dim oRs As ADODB.Recordset = ShowTask(txtName, nTaskID, ScheduleID, "WebBrowse")
-
-        If oRs Is Nothing Then Return
-
-        oRs("ProgramPath").Value = txtURL.Text
-
-        SaveTask(oRs, ShowAfter)
+        MyBase.New("Web Browse", "WebBrowse")
+        AddColumn("Web Address", New TextBox, "ProgramPath")
     End Sub
 End Class

@@ -37,13 +37,14 @@ Public Class frmTestDestination
 
     Public Sub _SelectDestination(ByVal nReportID As Integer, ByVal nPackID As Integer)
         Dim sWhere As String
+        Dim nID As Integer = IIf(nPackID > 0, nPackID, nReportID)
 
-        If nPackID > 0 Then sWhere = " WHERE PackID =" & nPackID Else sWhere = " WHERE ReportID =" & nReportID
+        If nPackID > 0 Then sWhere = " WHERE PackID = ?" Else sWhere = " WHERE ReportID = ?"
 
         Me.Text = "Test Destination"
         cmdOK.Text = "&Test"
 
-        Dim nDestinationID As Integer = PickDestination(sWhere)
+        Dim nDestinationID As Integer = PickDestination(sWhere, nID)
 
         If nDestinationID = 0 Then Return
 
@@ -52,7 +53,7 @@ Public Class frmTestDestination
         Dim bResult As Boolean
         Dim oReport As New clsMarsReport
 
-        oRs.Open("SELECT DestinationID, EnabledStatus FROM DestinationAttr" & sWhere, gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+        oRs.Open(clsMarsData.MakeCommand("SELECT DestinationID, EnabledStatus FROM DestinationAttr" & sWhere, nID), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While oRs.EOF = False
             oStatus.Add(oRs(0).Value, oRs(1).Value)
@@ -91,8 +92,8 @@ Public Class frmTestDestination
         Return PickDestination("")
     End Function
 
-    Private Function PickDestination(ByVal sWhere As String) As Integer
-        Dim oRs As ADODB.Recordset = clsMarsData.GetData("SELECT DestinationID, DestinationName, DestinationType, OutputFormat FROM DestinationAttr" & sWhere)
+    Private Function PickDestination(ByVal sWhere As String, ByVal ParamArray oValues() As Object) As Integer
+        Dim oRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT DestinationID, DestinationName, DestinationType, OutputFormat FROM DestinationAttr" & sWhere, oValues)
 
         If oRs Is Nothing Then Return 0
 

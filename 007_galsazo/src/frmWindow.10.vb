@@ -12,6 +12,8 @@ Partial Public Class frmWindow
 #Region "Window and tree"
     Private Sub frmWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         FormatForWinXP(Me)
+        ' The search box is the bar definition's "txtSearch" item.
+        oTextBoxItem = DotNetBarManager1.GetItem("txtSearch", True)
 
         oUI.BuildTree(tvFolders, False, False)
         oUI.AddSmartFolders(tvSmartFolders, True)
@@ -101,7 +103,7 @@ Partial Public Class frmWindow
 
         Dim oRs As New ADODB.Recordset
 
-        oRs.Open("SELECT * FROM Folders WHERE FolderID =" & CInt(e.Node.Tag.Split(":")(1)), gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+        oRs.Open(clsMarsData.MakeCommand("SELECT * FROM Folders WHERE FolderID = ?", CInt(e.Node.Tag.Split(":")(1))), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
         If oRs.EOF = False Then
             oRs("FolderName").Value = e.Label
@@ -242,7 +244,7 @@ Partial Public Class frmWindow
         Dim oRs As New ADODB.Recordset
         Dim nStatus As Integer = IIf(bEnabled, 0, 1)
 
-        oRs.Open("SELECT * FROM " & sTable & " WHERE " & sIDColumn & " =" & nID, gCon, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+        oRs.Open(clsMarsData.MakeCommand("SELECT * FROM " & sTable & " WHERE " & sIDColumn & " = ?", nID), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
         If oRs.EOF = False Then
             oRs("Status").Value = nStatus
@@ -257,6 +259,42 @@ Partial Public Class frmWindow
         Next
 
         Return nStatus
+    End Function
+
+    ''' <summary>
+    ''' Flips the Status of the selected schedule (its ScheduleAttr row by sIDColumn), shows the
+    ''' icon of the new state and logs the change.
+    ''' </summary>
+    Private Sub ToggleSelected(ByVal sIDColumn As String, ByVal bEnabled As Boolean, ByVal nOnImage As Integer, ByVal nOffImage As Integer, ByVal nType As clsMarsAudit.ScheduleType)
+        Dim oItem As ListViewItem = lsvWindow.SelectedItems(0)
+
+        If ToggleStatus("ScheduleAttr", sIDColumn, SelectedID(), bEnabled) = 1 Then
+            oItem.ImageIndex = nOnImage
+            clsMarsAudit._LogAudit(oItem.Text, nType, clsMarsAudit.AuditAction.ENABLE)
+        Else
+            oItem.ImageIndex = nOffImage
+            clsMarsAudit._LogAudit(oItem.Text, nType, clsMarsAudit.AuditAction.DISABLE)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs the selected schedule through oRun with the busy status shown, and logs the run.
+    ''' </summary>
+    Private Sub ExecuteSelected(ByVal oRun As MethodInvoker, ByVal nType As clsMarsAudit.ScheduleType)
+        AppStatus(True)
+
+        oRun()
+
+        AppStatus(False)
+
+        clsMarsAudit._LogAudit(lsvWindow.SelectedItems(0).Text, nType, clsMarsAudit.AuditAction.EXECUTE)
+    End Sub
+
+    ''' <summary>
+    ''' Properties open for one selected item, to users who may edit schedules.
+    ''' </summary>
+    Private Function CanEditSelected() As Boolean
+        Return lsvWindow.SelectedItems.Count > 0 AndAlso clsMarsSecurity._HasGroupAccess("Create/Edit Schedules")
     End Function
 
     Private Sub CopyToClipboard(ByVal sType As String, ByVal sPasteItem As String)
@@ -354,13 +392,7 @@ Partial Public Class frmWindow
         Dim nEnabled As Integer = Array.IndexOf(New Integer() {1, 7, 11}, oItem.ImageIndex)
         Dim nDisabled As Integer = Array.IndexOf(New Integer() {3, 8, 12}, oItem.ImageIndex)
 
-        If ToggleStatus("ScheduleAttr", "ReportID", SelectedID(), nEnabled > -1) = 1 Then
-            oItem.ImageIndex = New Integer() {1, 7, 11}(Math.Max(nDisabled, 0))
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.SINGLES, clsMarsAudit.AuditAction.ENABLE)
-        Else
-            oItem.ImageIndex = New Integer() {3, 8, 12}(Math.Max(nEnabled, 0))
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.SINGLES, clsMarsAudit.AuditAction.DISABLE)
-        End If
+        ToggleSelected("ReportID", nEnabled > -1, New Integer() {1, 7, 11}(Math.Max(nDisabled, 0)), New Integer() {3, 8, 12}(Math.Max(nEnabled, 0)), clsMarsAudit.ScheduleType.SINGLES)
     End Sub
 
     Private Sub mnuReportSingle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReportSingle.Click, MenuItem7.Click
@@ -380,19 +412,13 @@ Partial Public Class frmWindow
 
         oThread.xReportID = nID
 
-        AppStatus(True)
-
         If clsMarsData.IsScheduleDynamic(nID, "Report") Then
-            oThread.DynamicScheduleThread()
+            ExecuteSelected(AddressOf oThread.DynamicScheduleThread, clsMarsAudit.ScheduleType.SINGLES)
         ElseIf clsMarsData.IsScheduleBursting(nID) Then
-            oThread.BurstingScheduleThread()
+            ExecuteSelected(AddressOf oThread.BurstingScheduleThread, clsMarsAudit.ScheduleType.SINGLES)
         Else
-            oThread.SingleScheduleThread()
+            ExecuteSelected(AddressOf oThread.SingleScheduleThread, clsMarsAudit.ScheduleType.SINGLES)
         End If
-
-        AppStatus(False)
-
-        clsMarsAudit._LogAudit(lsvWindow.SelectedItems(0).Text, clsMarsAudit.ScheduleType.SINGLES, clsMarsAudit.AuditAction.EXECUTE)
     End Sub
 
     Private Sub mnuReportDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReportDelete.Click
@@ -402,8 +428,7 @@ Partial Public Class frmWindow
     End Sub
 
     Private Sub mnuReportProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReportProperties.Click
-        If lsvWindow.SelectedItems.Count = 0 Then Return
-        If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Return
+        If CanEditSelected() = False Then Return
 
         Dim oRpt As New frmSingleProp
 
@@ -436,7 +461,7 @@ Partial Public Class frmWindow
 
         For Each sFile As String In ofd.FileNames
             Dim nNext As Integer = 1
-            Dim oRs As ADODB.Recordset = clsMarsData.GetData("SELECT MAX(PackOrderID) FROM ReportAttr WHERE PackID =" & nPackID)
+            Dim oRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT MAX(PackOrderID) FROM ReportAttr WHERE PackID = ?", nPackID)
 
             If oRs IsNot Nothing Then
                 If oRs.EOF = False Then nNext = CInt(IsNull(oRs(0).Value, 0)) + 1
@@ -458,13 +483,7 @@ Partial Public Class frmWindow
         Dim oItem As ListViewItem = lsvWindow.SelectedItems(0)
         Dim bDynamic As Boolean = (oItem.ImageIndex = 13 Or oItem.ImageIndex = 14)
 
-        If ToggleStatus("ScheduleAttr", "PackID", SelectedID(), oItem.ImageIndex = 2 Or oItem.ImageIndex = 13) = 1 Then
-            oItem.ImageIndex = IIf(bDynamic, 13, 2)
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.PACKAGE, clsMarsAudit.AuditAction.ENABLE)
-        Else
-            oItem.ImageIndex = IIf(bDynamic, 14, 4)
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.PACKAGE, clsMarsAudit.AuditAction.DISABLE)
-        End If
+        ToggleSelected("PackID", oItem.ImageIndex = 2 Or oItem.ImageIndex = 13, IIf(bDynamic, 13, 2), IIf(bDynamic, 14, 4), clsMarsAudit.ScheduleType.PACKAGE)
     End Sub
 
     Private Sub mnuPackageOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPackageOpen.Click
@@ -479,19 +498,11 @@ Partial Public Class frmWindow
         Dim oThread As New clsMarsThreading
 
         oThread.xPackID = SelectedID()
-
-        AppStatus(True)
-
-        oThread.PackageScheduleThread()
-
-        AppStatus(False)
-
-        clsMarsAudit._LogAudit(lsvWindow.SelectedItems(0).Text, clsMarsAudit.ScheduleType.PACKAGE, clsMarsAudit.AuditAction.EXECUTE)
+        ExecuteSelected(AddressOf oThread.PackageScheduleThread, clsMarsAudit.ScheduleType.PACKAGE)
     End Sub
 
     Private Sub mnuPackageProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPackageProperties.Click
-        If lsvWindow.SelectedItems.Count = 0 Then Return
-        If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Return
+        If CanEditSelected() = False Then Return
 
         Dim oPack As New frmPackageProp
 
@@ -539,7 +550,7 @@ Partial Public Class frmWindow
 
         If nFolder < 0 Then Return
 
-        Dim oRs As ADODB.Recordset = clsMarsData.GetData("SELECT AutoName FROM AutomationAttr WHERE AutoID =" & nAutoID)
+        Dim oRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT AutoName FROM AutomationAttr WHERE AutoID = ?", nAutoID)
 
         If oRs Is Nothing Then Return
 
@@ -551,6 +562,7 @@ Partial Public Class frmWindow
 
         If sName.Length = 0 Then Return
 
+        ' The given CopyRow takes its WHERE clause as SQL text, so the (Integer) IDs stand in it.
         Dim nNewAuto As Integer = clsMarsData.DataItem.CopyRow("AutomationAttr", nAutoID, " WHERE AutoID =" & nAutoID, "AutoID", "AutoName", sName, 0, 0, 0, 0, 0, 0, "", nFolder)
 
         If nNewAuto = 0 Then Return
@@ -558,7 +570,7 @@ Partial Public Class frmWindow
         Dim nOldSchedule As Integer = clsMarsScheduler.GetScheduleID(0, 0, nAutoID)
         Dim nNewSchedule As Integer = clsMarsData.DataItem.CopyRow("ScheduleAttr", 0, " WHERE AutoID =" & nAutoID, "ScheduleID", "", "", 0, 0, nNewAuto)
 
-        oRs = clsMarsData.GetData("SELECT TaskID FROM Tasks WHERE ScheduleID =" & nOldSchedule)
+        oRs = clsMarsData.GetDataWith("SELECT TaskID FROM Tasks WHERE ScheduleID = ?", nOldSchedule)
 
         If oRs IsNot Nothing Then
             Do While oRs.EOF = False
@@ -577,15 +589,7 @@ Partial Public Class frmWindow
     Private Sub mnuAutoStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAutoStatus.Click
         If lsvWindow.SelectedItems.Count = 0 Then Return
 
-        Dim oItem As ListViewItem = lsvWindow.SelectedItems(0)
-
-        If ToggleStatus("ScheduleAttr", "AutoID", SelectedID(), oItem.ImageIndex = 5) = 1 Then
-            oItem.ImageIndex = 5
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.AUTOMATION, clsMarsAudit.AuditAction.ENABLE)
-        Else
-            oItem.ImageIndex = 6
-            clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.AUTOMATION, clsMarsAudit.AuditAction.DISABLE)
-        End If
+        ToggleSelected("AutoID", lsvWindow.SelectedItems(0).ImageIndex = 5, 5, 6, clsMarsAudit.ScheduleType.AUTOMATION)
     End Sub
 
     Private Sub mnuAutoExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAutoExecute.Click
@@ -594,19 +598,11 @@ Partial Public Class frmWindow
         Dim oThread As New clsMarsThreading
 
         oThread.xAutoID = SelectedID()
-
-        AppStatus(True)
-
-        oThread.AutoScheduleThread()
-
-        AppStatus(False)
-
-        clsMarsAudit._LogAudit(lsvWindow.SelectedItems(0).Text, clsMarsAudit.ScheduleType.AUTOMATION, clsMarsAudit.AuditAction.EXECUTE)
+        ExecuteSelected(AddressOf oThread.AutoScheduleThread, clsMarsAudit.ScheduleType.AUTOMATION)
     End Sub
 
     Private Sub mnuAutoProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAutoProperties.Click
-        If lsvWindow.SelectedItems.Count = 0 Then Return
-        If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Return
+        If CanEditSelected() = False Then Return
 
         Dim oAuto As New frmAutoProp
 

@@ -26,9 +26,10 @@ namespace ADODB
     public enum ExecuteOptionEnum { adOptionUnspecified = -1, adAsyncFetchNonBlocking = 64 }
     public enum FieldAttributeEnum { adFldUnspecified = -1 }
     public enum PersistFormatEnum { adPersistADTG = 0, adPersistXML = 1 }
+    public enum ParameterDirectionEnum { adParamInput = 1 }
     public enum DataTypeEnum
     {
-        adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adDate = 7, adBSTR = 8,
+        adEmpty = 0, adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adDate = 7, adBSTR = 8,
         adBoolean = 11, adDecimal = 14, adTinyInt = 16, adUnsignedTinyInt = 17, adBigInt = 20, adGUID = 72, adChar = 129, adWChar = 130, adNumeric = 131, adDBDate = 133, adDBTime = 134, adDBTimeStamp = 135,
         adVarNumeric = 139, adVarChar = 200, adLongVarChar = 201, adVarWChar = 202, adLongVarWChar = 203, adLongVarBinary = 205
     }
@@ -92,11 +93,19 @@ namespace ADODB
             return rs;
         }
 
-        internal DbCommand Command(string sql)
+        // args: the values of the ? placeholders in sql, in order (a Command's Parameters).
+        internal DbCommand Command(string sql, IList<object> args = null)
         {
             if (Db == null) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
             var cmd = Db.CreateCommand();
-            cmd.CommandText = IsJet ? Jet.Translate(sql) : sql;
+            cmd.CommandText = IsJet ? Jet.Translate(sql, args) : sql;
+            foreach (var v in args ?? new object[0])
+            {
+                var p = cmd.CreateParameter();
+                p.ParameterName = "@p" + cmd.Parameters.Count;
+                p.Value = v is DateTime && IsJet ? ((DateTime)v).ToString(Jet.DateFormat, CultureInfo.InvariantCulture) : v ?? DBNull.Value;
+                cmd.Parameters.Add(p);
+            }
             return cmd;
         }
 
@@ -113,6 +122,43 @@ namespace ADODB
             }
             return d;
         }
+    }
+
+    // ADO's Command: CommandText with ? placeholders, filled in order from Parameters;
+    // Recordset.Open takes it as its Source.
+    public class Command
+    {
+        public string CommandText { get; set; } = "";
+        public Connection ActiveConnection { get; set; }
+        public Parameters Parameters { get; } = new Parameters();
+
+        public Parameter CreateParameter(string Name = "", DataTypeEnum Type = DataTypeEnum.adEmpty,
+            ParameterDirectionEnum Direction = ParameterDirectionEnum.adParamInput, int Size = 0, object Value = null)
+        {
+            return new Parameter { Name = Name, Type = Type, Direction = Direction, Size = Size, Value = Value };
+        }
+
+        internal List<object> Values()
+        {
+            return Parameters.List.Select(p => p.Value == null || p.Value is DBNull || p.Type == DataTypeEnum.adEmpty ? p.Value
+                : Convert.ChangeType(p.Value, Recordset.ClrOf(p.Type), CultureInfo.CurrentCulture)).ToList();
+        }
+    }
+
+    public class Parameter
+    {
+        public string Name { get; set; }
+        public DataTypeEnum Type { get; set; }
+        public ParameterDirectionEnum Direction { get; set; }
+        public int Size { get; set; }
+        public object Value { get; set; }
+    }
+
+    public class Parameters
+    {
+        internal readonly List<Parameter> List = new List<Parameter>();
+
+        public void Append(object Object) { List.Add((Parameter)Object); }
     }
 
     public class Field
@@ -170,6 +216,7 @@ namespace ADODB
         object _filter = "";
         Connection _con;
         string _source, _table;
+        IList<object> _args;
         // Rows edited since the last Update, with their values as read; written back on Update.
         readonly Dictionary<object[], object[]> _edited = new Dictionary<object[], object[]>();
 
@@ -194,6 +241,8 @@ namespace ADODB
             if (CursorType != CursorTypeEnum.adOpenUnspecified) this.CursorType = CursorType;
             if (LockType != LockTypeEnum.adLockUnspecified) this.LockType = LockType;
             if (ActiveConnection != null) _con = ActiveConnection as string != null ? OpenConnection((string)ActiveConnection) : (Connection)ActiveConnection;
+            var command = Source as Command;
+            if (command != null) { Load(_con = command.ActiveConnection, command.CommandText, command.Values()); return; }
             string src = Source as string;
             if (src == null) { IsOpen = true; _pos = 0; return; }  // a fabricated recordset: Fields.Append, then Open()
             if (_con == null)
@@ -209,13 +258,13 @@ namespace ADODB
 
         static readonly Regex SingleTable = new Regex(@"^\s*SELECT\s.*?\sFROM\s+(\[[^\]]+\]|[\w.]+)\s*(WHERE\s.*|ORDER\s.*)?$", RegexOptions.IgnoreCase | RegexOptions.Singleline);
 
-        internal void Load(Connection con, string sql)
+        internal void Load(Connection con, string sql, IList<object> args = null)
         {
-            _con = con; _source = sql;
+            _con = con; _source = sql; _args = args;
             var single = SingleTable.Match(sql);
             _table = single.Success ? single.Groups[1].Value.Trim('[', ']') : null;
             Fields.List.Clear(); _rows.Clear(); _edited.Clear();
-            using (var cmd = con.Command(sql))
+            using (var cmd = con.Command(sql, args))
             using (var r = cmd.ExecuteReader())
             {
                 if (r.FieldCount == 0) { IsOpen = false; return; }
@@ -384,7 +433,7 @@ namespace ADODB
         {
             Check();
             if (_con == null || _source == null) { _pos = 0; return; }
-            Load(_con, _source);
+            Load(_con, _source, _args);
         }
 
         public void Close()

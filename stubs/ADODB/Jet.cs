@@ -1,8 +1,9 @@
 // Part of the ADODB stand-in: the Jet SQL the code sends to its system database, made fit for SQLite.
 // SELECT TOP n becomes LIMIT n, #date# literals become 'yyyy-MM-dd HH:mm:ss' text, & joins text as ||,
-// = 'text' and <> 'text' compare without regard to case,
+// ? placeholders become @p0, @p1 ..., = 'text' and <> 'text' (or a text parameter) compare without regard to case,
 // and Jet's Now() and DateDiff('unit', a, b) are registered as SQLite functions.
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Text;
@@ -32,8 +33,9 @@ namespace ADODB
 
         static readonly Regex Top = new Regex(@"\bSELECT(\s+DISTINCT)?\s+TOP\s+(\d+)\s+", RegexOptions.IgnoreCase);
 
-        internal static string Translate(string sql)
+        internal static string Translate(string sql, IList<object> args = null)
         {
+            int n = 0;
             // Outside quoted text and [names]: #date# literals and the & operator.
             var sb = new StringBuilder(sql.Length + 16);
             for (int i = 0; i < sql.Length; i++)
@@ -46,9 +48,14 @@ namespace ADODB
                     string before = sb.ToString().TrimEnd();
                     sb.Append(sql, i, Math.Min(j + 1, sql.Length) - i);
                     // Jet compares text without regard to case.
-                    if (c == '\'' && (before.EndsWith("=") && !before.EndsWith("<=") && !before.EndsWith(">=") || before.EndsWith("<>")))
-                        sb.Append(" COLLATE NOCASE");
+                    if (c == '\'' && Compares(before)) sb.Append(" COLLATE NOCASE");
                     i = j;
+                }
+                else if (c == '?' && args != null && n < args.Count)
+                {
+                    bool text = args[n] is string && Compares(sb.ToString().TrimEnd());
+                    sb.Append("@p").Append(n++);
+                    if (text) sb.Append(" COLLATE NOCASE");
                 }
                 else if (c == '[' && sql.IndexOf(']', i) > i)
                 {
@@ -92,6 +99,11 @@ namespace ADODB
                     + " LIMIT " + m.Groups[2].Value + sql.Substring(end);
             }
             return sql;
+        }
+
+        static bool Compares(string before)
+        {
+            return before.EndsWith("=") && !before.EndsWith("<=") && !before.EndsWith(">=") || before.EndsWith("<>");
         }
 
         internal static DateTime? ToDate(object v)
