@@ -89,10 +89,7 @@ namespace DevComponents.DotNetBar
         public int BorderLeftWidth { get; set; }
         public eStyleBorderType BorderRight { get; set; }
         public int BorderRightWidth { get; set; }
-        public eStyleBorderType BorderTop { get; set; }
         public int BorderTopWidth { get; set; }
-        public eStyleBorderType BorderBottom { get; set; }
-        public int BorderBottomWidth { get; set; }
         public int PaddingBottom { get; set; }
         public int PaddingLeft { get; set; }
         public int PaddingRight { get; set; }

@@ -1,6 +1,6 @@
 // Stand-in for Internet Explorer automation (SHDocVw.InternetExplorer and mshtml.HTMLDocument).
 // The browser is a host program that is not here, so this is a plain stand-in: it makes no network
-// call; Navigate only records the address, the browser is never busy and its page stays empty, so
+// call; Navigate goes nowhere, the browser is never busy and its page stays empty, so
 // the callers' polling loops end and their "no answer" branches run.
 using System.Collections;
 
@@ -10,9 +10,8 @@ namespace SHDocVw
     {
         public bool Visible { get; set; }
         public bool Busy => false;
-        public string LocationURL { get; private set; } = "";
         public object Document { get; } = new mshtml.HTMLDocument();
-        public void Navigate(string url) { LocationURL = url; }
+        public void Navigate(string url) { }
         public void Quit() { }
     }
 }
