@@ -12,7 +12,6 @@ using System.Net;
 using System.Text;
 using System.Xml;
 using PdfSharp.Drawing;
-using PdfSharp.Fonts;
 using PdfSharp.Pdf;
 using NPOI.HSSF.UserModel;
 using NPOI.SS.UserModel;
@@ -105,7 +104,7 @@ namespace CrystalRuntime
 
         private static void WritePdf(Report r, List<KeyValuePair<string, string>> lines, string path)
         {
-            if (GlobalFontSettings.FontResolver == null) GlobalFontSettings.FontResolver = new SystemFontResolver();
+            PDFtoolkitX.SystemFonts.Install();
             using (PdfDocument doc = new PdfDocument())
             {
                 doc.Info.Title = r.ReportTitle;
@@ -155,21 +154,6 @@ namespace CrystalRuntime
                 else if (c > 127) b.Append("\\u").Append((short)c).Append('?');
                 else b.Append(c);
             return b.ToString();
-        }
-
-        /// <summary>Gives PDFsharp one TrueType font from the system's font folder for every face.</summary>
-        private class SystemFontResolver : IFontResolver
-        {
-            private static readonly string File = new[] { "/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf" }.Where(System.IO.File.Exists)
-                .Concat(Directory.Exists("/usr/share/fonts") ? Directory.GetFiles("/usr/share/fonts", "*.ttf", SearchOption.AllDirectories) : new string[0])
-                .Concat(Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.Fonts) is string d && d.Length > 0 && Directory.Exists(d) ? d : ".", "*.ttf"))
-                .FirstOrDefault();
-            public FontResolverInfo ResolveTypeface(string familyName, bool isBold, bool isItalic) { return new FontResolverInfo("Sans"); }
-            public byte[] GetFont(string faceName)
-            {
-                if (File == null) throw new FileNotFoundException("No TrueType font found for PDF export.");
-                return System.IO.File.ReadAllBytes(File);
-            }
         }
     }
 }

@@ -1,4 +1,5 @@
-// Part of the PDFtoolkit X / Quick PDF stand-in: PDFsharp's core build finds no fonts on Linux by
+// Part of the PDFtoolkit X / Quick PDF stand-in, also compiled into the report engine stand-in
+// (stubs/Crystal), as PDFsharp's font resolver is one for the whole process: PDFsharp's core build finds no fonts on Linux by
 // itself, so this resolver serves the TrueType files under /usr/share/fonts (Debian's DejaVu at
 // least). A family is matched by its file name ("DejaVu Sans" -> DejaVuSans-Bold.ttf); an unknown
 // family falls back to DejaVu Sans Mono for Courier-like names, DejaVu Serif for Times-like names
