@@ -32,10 +32,10 @@ CREATE TABLE BRILETECUsers (
 
 CREATE TABLE BurstAttr (
   BurstID INT PRIMARY KEY,
+  ReportID INT,
   DestinationID INT,
-  GroupColumn VARCHAR(255),
   GroupValue VARCHAR(255),
-  ReportID INT
+  GroupColumn VARCHAR(255)
 );
 
 CREATE TABLE BurstingAttr (
@@ -484,7 +484,6 @@ CREATE TABLE ReportAttr (
   RptUserID VARCHAR(255),
   SelectionFormula TEXT,
   StaticDest INT,
-  Status INT,
   UseLogin INT,
   UseSavedData INT
 );
@@ -620,7 +619,7 @@ CREATE TABLE SendWait (
   EmbedFile VARCHAR(255),
   extras TEXT,
   filelist TEXT,
-  inbody INT,
+  inbody VARCHAR(255),
   IncludeAttach INT,
   LastAttempt DATETIME,
   LastResult VARCHAR(255),
@@ -810,6 +809,7 @@ CREATE TABLE UserView (
   ViewID INT PRIMARY KEY,
   AutoID INT,
   EventID INT,
+  FolderID INT,
   PackID INT,
   ReportID INT,
   SmartID INT,

@@ -136,7 +136,7 @@ Partial Public Class clsMarsReport
                                 ' The single-file call passes sPath with a count of 1. The package
                                 ' call passes no path, nCount as the file count, and the record's
                                 ' filename in the position where the single call passes sAttach.
-                                bTemp = clsMarsMessaging.SendMAPI(sSendTo, sSubject, sMsg, sPackage, sPath, 1, sExtras, sCC, sBCC, False, "", sAttach, True, "", False, 0)
+                                bTemp = clsMarsMessaging.SendMAPI(sSendTo, sSubject, sMsg, "Single", sPath, 1, sExtras, sCC, sBCC, False, "", sAttach, True, "", False, 0)
                             Else
                                 bTemp = clsMarsMessaging.SendMAPI(sSendTo, sSubject, sMsg, "Package", "", nCount, sExtras, sCC, sBCC, False, "", sFileName, True, "", False, 0)
                             End If
@@ -145,7 +145,7 @@ Partial Public Class clsMarsReport
                             If sPackage = "single" Then
                                 ' The SMTP package call fixes embedding off, attachments on and
                                 ' TEXT format, ignoring the record's mail format.
-                                bTemp = clsMarsMessaging.SendSMTP(sSendTo, sSubject, sMsg, sPackage, sPath, 1, sExtras, sCC, sBCC, sAttach, bEmbed, "", True, bIncludeAttach, sMailFormat, "Default", "", "", "", Nothing)
+                                bTemp = clsMarsMessaging.SendSMTP(sSendTo, sSubject, sMsg, "Single", sPath, 1, sExtras, sCC, sBCC, sAttach, bEmbed, "", True, bIncludeAttach, sMailFormat, "Default", "", "", "", Nothing)
                             Else
                                 bTemp = clsMarsMessaging.SendSMTP(sSendTo, sSubject, sMsg, "Package", "", nCount, sExtras, sCC, sBCC, sFileName, False, "", True, True, "TEXT", "Default", "", "", "", Nothing)
                             End If
@@ -155,7 +155,7 @@ Partial Public Class clsMarsReport
                                 ' include-attachment and format settings and Me.EmbedPath; package
                                 ' delivery passes none of these.
                                 bTemp = clsMarsMessaging.SendGROUPWISE(sSendTo, sCC, sBCC,
-                                sSubject, sMsg, sPath, sPackage, sExtras,
+                                sSubject, sMsg, sPath, "Single", sExtras,
                                 bIncludeAttach, bEmbed, Me.EmbedPath, True, 1, sAttach, sMailFormat)
                             Else
                                 bTemp = clsMarsMessaging.SendGROUPWISE(sSendTo, sCC, sBCC,

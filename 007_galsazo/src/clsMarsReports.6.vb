@@ -114,8 +114,8 @@ Partial Public Class clsMarsReport
         Dim message As String
         Dim smtpserver As String
         Dim mailFormat As String
-        Dim sCC As String
-        Dim sBCC As String
+        Dim sCC As String = ""
+        Dim sBCC As String = ""
         Dim bEmbed As Boolean
         ' Values returned by the dynamic data lookup. Each value becomes a recipient, a folder, an
         ' FTP server or a phone number, depending on the destination type.

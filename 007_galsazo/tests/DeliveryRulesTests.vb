@@ -1,0 +1,203 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Windows.Forms
+Imports galsazo
+Imports Xunit
+
+''' <summary>
+''' Delivery as the engine and the editor's windows do it: bursting, deferred and queued mail, a
+''' send-to override, and the lists that show each schedule's status.
+''' </summary>
+Partial Public Class GalsazoTests
+    ''' <summary>
+    ''' Mail goes by SMTP to this machine's port 20325, where WithMailServer listens.
+    ''' </summary>
+    Private Sub UseMailServer()
+        File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
+                          "<setting name=""ErrorHandle""><value>log</value></setting><setting name=""MailType""><value>SMTP</value></setting>" &
+                          "<setting name=""SMTPServer""><value>127.0.0.1:20325</value></setting>" &
+                          "<setting name=""SMTPSenderAddress""><value>briletec@localhost</value></setting></settings>")
+        ' Main's _SetGlobalVars reads the mail type from those settings.
+        MailType = gMailType.SMTP
+        ' The files an earlier test's mail left held (queued, deferred) go, as in a fresh install.
+        For Each held As String In {"Output", "Defer"}
+            If Directory.Exists(Path.Combine(dir, held)) Then Directory.Delete(Path.Combine(dir, held), True)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Schedule 500's destination becomes an e-mail to ops@localhost, copied to audit@localhost.
+    ''' </summary>
+    Private Sub MailTheSchedule(ByVal defer As Integer)
+        Sql("UPDATE DestinationAttr SET DestinationType = 'Email', SendTo = 'ops@localhost', CC = 'audit@localhost', BCC = '', Subject = 'Sales', " &
+            "Message = 'Attached.', Extras = '', MailFormat = 'TEXT', SMTPServer = 'Default', DeferDelivery = @p0, DeferBy = '0' WHERE DestinationID = 502", defer)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a mail server listens on 127.0.0.1:20325; returns what the mails
+    ''' carried (envelope and DATA).
+    ''' </summary>
+    Private Function WithMailServer(ByVal run As Action) As String
+        Dim listener As New TcpListener(IPAddress.Loopback, 20325)
+        Dim mail As New Text.StringBuilder
+        listener.Start()
+        Dim server As Threading.Tasks.Task = Threading.Tasks.Task.Run(
+            Sub()
+                Try
+                    Do
+                        Using client As TcpClient = listener.AcceptTcpClient(), reader As New StreamReader(client.GetStream()),
+                              writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                            writer.WriteLine("220 localhost")
+                            Dim line As String = reader.ReadLine()
+                            Do Until line Is Nothing OrElse line.ToUpper = "QUIT"
+                                mail.AppendLine(line)
+                                If line.ToUpper = "DATA" Then
+                                    writer.WriteLine("354 go on")
+                                    Do Until line = "."
+                                        line = reader.ReadLine()
+                                        mail.AppendLine(line)
+                                    Loop
+                                End If
+                                writer.WriteLine("250 ok")
+                                line = reader.ReadLine()
+                            Loop
+                            writer.WriteLine("221 bye")
+                        End Using
+                    Loop
+                Catch ex As SocketException
+                    ' The listener stopped.
+                End Try
+            End Sub)
+        Try
+            run()
+        Finally
+            listener.Stop()
+            server.Wait(5000)
+        End Try
+        Return mail.ToString()
+    End Function
+
+    <Fact>
+    Public Sub BurstingRunDeliversOneOutputPerGroupToItsDestination()
+        AddDiskSchedule(Now.AddMinutes(-5))
+        Directory.CreateDirectory(Path.Combine(outDir, "east"))
+        Directory.CreateDirectory(Path.Combine(outDir, "west"))
+        Sql("UPDATE ReportAttr SET Bursting = 1 WHERE ReportID = 500")
+        Sql("UPDATE DestinationAttr SET OutputFormat = 'Text (*.txt)', OutputPath = @p0 WHERE DestinationID = 502", Path.Combine(outDir, "east") & "/")
+        Sql("CREATE TEMP TABLE d AS SELECT * FROM DestinationAttr WHERE DestinationID = 502; UPDATE d SET DestinationID = 503, OutputPath = @p0; " &
+            "INSERT INTO DestinationAttr SELECT * FROM d", Path.Combine(outDir, "west") & "/")
+        ' As the bursting page writes them.
+        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (504, 500, 502, 'East', 'Orders.Region')")
+        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (505, 500, 503, 'West', 'Orders.Region')")
+
+        RunEngine("-hide")
+
+        Assert.Contains("{Orders.Region} = 'East'", File.ReadAllText(Path.Combine(outDir, "east", "Daily Sales.txt")))
+        Assert.Contains("{Orders.Region} = 'West'", File.ReadAllText(Path.Combine(outDir, "west", "Daily Sales.txt")))
+
+        ' The bursting page's list: each item's tag names its burst row and destination, which
+        ' the edit and remove handlers open.
+        StartAsMainDoes()
+        Dim page As New ucBursting With {.nReportID = 500}
+        page.LoadAll()
+        Assert.Equal({"504:502", "505:503"}, page.lsvBursting.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).OrderBy(Function(t) t))
+    End Sub
+
+    <Fact>
+    Public Sub ExplorerAndSystemMonitorShowEachScheduleWithItsStatus()
+        AddDiskSchedule(Now.AddMinutes(-5))
+        Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, Bursting, Dynamic, Owner) VALUES (510, 'Stock', 1, 0, 0, 0, 'BRILETECAdmin')")
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, ReportID, PackID, AutoID, SmartID, Frequency, NextRun, EndDate, Status) VALUES (511, 510, 0, 0, 0, 'Daily', @p0, @p0, 0)",
+            Now.AddYears(1).ToString("yyyy-MM-dd HH:mm:ss"))
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Owner) VALUES (520, 'Month End', 1, 'BRILETECAdmin')")
+        Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, PackOrderID) VALUES (521, 'Ledger', 0, 520, 1)")
+        Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, Status) VALUES (522, 520, 521, 1)")
+        StartAsMainDoes()
+
+        ' The explorer: a folder's schedules, each with the icon of its state, and a package's reports.
+        Dim win As New frmWindow
+        Call New clsMarsUI().BuildFolderDetails(1, win)
+        Dim shown = win.lsvWindow.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text, Function(i) i.ImageIndex)
+        Assert.Equal(1, shown("Daily Sales"))
+        Assert.Equal(3, shown("Stock"))
+        Call New clsMarsUI().OpenPackage(New TreeNode With {.Tag = "Package:520"}, win.lsvWindow)
+        Assert.Equal("Ledger", win.lsvWindow.Items.Cast(Of ListViewItem).Single().Text)
+
+        ' The System Monitor, here without the main window: the due schedule in the Schedule
+        ' Manager, both in the history.
+        oMain = Nothing
+        Dim monitor As New frmSystemMonitor
+        Try
+            monitor.Show()
+            monitor.ScheduleMonitor()
+            Assert.Contains("Daily Sales", monitor.lsvTaskManager.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            monitor.optSingleDesc.Checked = True
+            Dim history = monitor.tvSingle.Nodes(0).Nodes.Cast(Of TreeNode).ToDictionary(Function(n) n.Text, Function(n) n.Nodes(0).Text)
+            Assert.StartsWith("Recurring", history("Daily Sales"))
+            Assert.Equal("Disabled", history("Stock"))
+        Finally
+            monitor.Close()
+        End Try
+
+        ' A new folder is put in its maker's view.
+        Call New clsMarsUsers().AssignView(530, "admin", clsMarsUsers.enViewType.ViewFolder)
+        Assert.Equal(530L, Sql("SELECT FolderID FROM UserView WHERE UserID = 'admin'"))
+    End Sub
+
+    <Fact>
+    Public Sub DeferredMailCarriesItsReport()
+        UseMailServer()
+        AddDiskSchedule(Now.AddDays(1))
+        MailTheSchedule(1)
+        RunEngine("""-s schedulename=Daily Sales""")
+        Assert.NotNull(Sql("SELECT DeferID FROM DeferDeliveryAttr"))
+
+        ' The next pass delivers what is due.
+        Dim mail As String = WithMailServer(Sub() RunEngine("-hide"))
+
+        Assert.Contains("filename=""Daily Sales.pdf""", mail)
+        Assert.Null(Sql("SELECT DeferID FROM DeferDeliveryAttr"))
+    End Sub
+
+    <Fact>
+    Public Sub SystemMonitorSendsMailTheEngineQueued()
+        UseMailServer()
+        AddDiskSchedule(Now.AddDays(1))
+        MailTheSchedule(0)
+        ' No server listens yet: the engine keeps the mail in its queue.
+        RunEngine("""-s schedulename=Daily Sales""")
+        StartAsMainDoes()
+        oMain = Nothing
+        Dim monitor As New frmSystemMonitor
+
+        Try
+            monitor.Show()
+            monitor.tabBRILETEC.SelectedTab = monitor.tabBRILETEC.Tabs.Cast(Of DevComponents.DotNetBar.TabItem).First(Function(t) t.Text = "Email Queue")
+            monitor.lsvEmailQueue.Items(0).Selected = True
+            Dim mail As String = WithMailServer(Sub() monitor.cmdSendNow.PerformClick())
+
+            Assert.Contains("filename=""Daily Sales.pdf""", mail)
+            Assert.Null(Sql("SELECT QueueNumber FROM SendWait"))
+        Finally
+            monitor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SendToOverrideMailsTheScheduleToTheGivenAddress()
+        UseMailServer()
+        AddDiskSchedule(Now.AddDays(1))
+        MailTheSchedule(0)
+        StartAsMainDoes()
+
+        ' The run that -s schedulename=Daily Sales;sendto=boss@localhost starts behind its edition
+        ' check, which only the licence step can pass.
+        Dim sent As Boolean
+        Dim mail As String = WithMailServer(Sub() sent = New clsMarsReport().RunSingleSchedule(500, False, False, "", "boss@localhost", "", "", True, False, ""))
+
+        Assert.True(sent, ErrorLog())
+        Assert.Contains("RCPT TO:<boss@localhost>", mail)
+        Assert.DoesNotContain("ops@localhost", mail)
+    End Sub
+End Class
