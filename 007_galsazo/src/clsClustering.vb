@@ -153,7 +153,7 @@ Public Class clsClustering
                         ElseIf nReportID > 0 Then
                             vParam = "report;" & nReportID
                         ElseIf nID > 0 Then
-                            vParam = "report;" & nID
+                            vParam = "automation;" & nID
                         End If
 
                         Dim oRunner As New clsListener

@@ -87,6 +87,7 @@ Public Class clsListener
 
         tcpListener.Start()
 
+        Do
         tcpClient = tcpListener.AcceptTcpClient()
 
         Try
@@ -107,42 +108,27 @@ Public Class clsListener
 
             recvdData = returndata
 
-            Dim oThread As Threading.Thread
-
+            'each item is processed by its own listener, so the next one received can't change its data
             If recvdData.IndexOf(";") > -1 Then
-                Dim oProcThread As New Threading.Thread(AddressOf ProcessData)
+                Dim oRunner As New clsListener With {.m_recievedData = returndata}
+                Dim oProcThread As New Threading.Thread(AddressOf oRunner.ProcessData)
                 oProcThread.Start()
             End If
 
             tcpClient.Close()
-
-            tcpListener.Stop()
-
-
-            oThread = New Threading.Thread(AddressOf Listen)
-            oThread.Start()
         Catch ex As Exception
             tcpClient.Close()
-            tcpListener.Stop()
 
             _ErrorHandle(ex.Message, Err.Number, _
             Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
-
-            Dim oThread As Threading.Thread
-
-            oThread = New Threading.Thread(AddressOf Listen)
-            oThread.Start()
         End Try
-
-
+        Loop
     End Sub
 
     Public Sub ProcessData()
         Try
             Dim rdata As String = m_recievedData
-            Dim appPath As String = My.Application.Info.DirectoryPath
-
-            If appPath.EndsWith("\") = False Then appPath &= "\"
+            Dim appPath As String = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
 
             Dim sType As String
             Dim id As Integer

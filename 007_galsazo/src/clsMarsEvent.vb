@@ -877,6 +877,15 @@ nextRecord:
         Return Nothing
     End Function
 
+    'Mono gives no working-set limits of another process: reading one throws, and the value stays empty
+    Private Shared Function WorkingSetLimit(ByVal oProc As Process, ByVal bMax As Boolean) As Object
+        Try
+            Return If(bMax, oProc.MaxWorkingSet, oProc.MinWorkingSet)
+        Catch
+            Return Nothing
+        End Try
+    End Function
+
     Private Shared Function DoesProcessExist(ByVal processName As String) As Process
         Dim oProc As Process
 
@@ -1099,8 +1108,8 @@ nextRecord:
 1230:                               pResults(1) = oProc.MainWindowTitle
 1240:                               pResults(2) = oProc.TotalProcessorTime.TotalMinutes
 1250:                               pResults(3) = oProc.UserProcessorTime.TotalMinutes
-1260:                               pResults(4) = oProc.MaxWorkingSet
-1270:                               pResults(5) = oProc.MinWorkingSet
+1260:                               pResults(4) = WorkingSetLimit(oProc, True)
+1270:                               pResults(5) = WorkingSetLimit(oProc, False)
 1280:                               pResults(6) = oProc.Id
 1290:                           End If
 
@@ -1221,8 +1230,8 @@ nextRecord:
 1990:                               resultData(1) = oProc.MainWindowTitle
 2000:                               resultData(2) = oProc.TotalProcessorTime
 2010:                               resultData(3) = oProc.UserProcessorTime
-2020:                               resultData(4) = oProc.MaxWorkingSet
-2030:                               resultData(5) = oProc.MinWorkingSet
+2020:                               resultData(4) = WorkingSetLimit(oProc, True)
+2030:                               resultData(5) = WorkingSetLimit(oProc, False)
 2040:                               resultData(6) = oProc.Id
 2050:                           End If
                         End Select

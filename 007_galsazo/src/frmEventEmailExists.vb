@@ -178,6 +178,7 @@ Public Class frmEventEmailExists
         oRs("EventID").Value = nEventID
         oRs("ConditionType").Value = "unread email is present"
         oRs("OrderID").Value = nOrderID
+        oRs("LastPolled").Value = Date.Now.AddMinutes(-CInt(txtInterval.Value)) 'due for its first poll
         SaveFields(oRs)
         oRs.Close()
     End Sub

@@ -1,0 +1,137 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports galsazo
+Imports Xunit
+
+''' <summary>
+''' Event conditions that watch a process or a POP3 mailbox, and a cluster of a master and a slave
+''' install on this machine.
+''' </summary>
+Partial Public Class GalsazoTests
+    Private Sub AddEvent(ByVal eventID As Integer, ByVal name As String)
+        Sql("INSERT INTO EventAttr6 (EventID, EventName, Status, AnyAll, ScheduleType, ExecutionFlow, Parent, Owner) VALUES (@p0, @p1, 1, 'ANY', 'none', 'AFTER', 1, 'BRILETECAdmin')", eventID, name)
+    End Sub
+
+    <Fact>
+    Public Sub HiddenPassFiresAProcessEventAndGoesOnToTheNextEvent()
+        Dim trigger As String = Path.Combine(outDir, "trigger.txt")
+        File.WriteAllText(trigger, "go")
+        AddEvent(810, "On process")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, SearchCriteria, OrderID) VALUES (812, 810, 'sleeper', 'process exists', 1, 'sleep', 1)")
+        AddEvent(811, "On file")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, FilePath, OrderID) VALUES (813, 811, 'trigger', 'file exists', 1, @p0, 1)", trigger)
+
+        Using sleeper As Process = Process.Start("sleep", "60")
+            RunEngine("-hide")
+            sleeper.Kill()
+        End Using
+
+        Assert.Equal(2L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID IN (810, 811) AND Status = 1"))
+    End Sub
+
+    ''' <summary>
+    ''' A POP3 server on 127.0.0.1 for one session, whose mailbox holds one message.
+    ''' </summary>
+    Private Sub ServeOneMail(ByVal port As Integer, ByVal message As String)
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
+        server.Start()
+        Dim session As New Threading.Thread(
+            Sub()
+                Using client As Net.Sockets.TcpClient = server.AcceptTcpClient(), s As Net.Sockets.NetworkStream = client.GetStream(),
+                      r As New StreamReader(s), w As New StreamWriter(s) With {.NewLine = vbCrLf, .AutoFlush = True}
+                    w.WriteLine("+OK ready")
+                    Do
+                        Dim cmd As String = r.ReadLine()
+                        Select Case If(cmd, "QUIT").Split(" "c)(0).ToUpper
+                            Case "USER", "NOOP", "DELE", "RSET" : w.WriteLine("+OK")
+                            Case "PASS" : w.WriteLine(If(cmd = "PASS secret", "+OK", "-ERR"))
+                            Case "STAT" : w.WriteLine("+OK 1 " & message.Length)
+                            Case "RETR" : w.WriteLine("+OK") : w.WriteLine(message) : w.WriteLine(".")
+                            Case "QUIT" : w.WriteLine("+OK") : Exit Do
+                            Case Else : w.WriteLine("-ERR")
+                        End Select
+                    Loop
+                End Using
+                server.Stop()
+            End Sub) With {.IsBackground = True}
+        session.Start()
+    End Sub
+
+    <Fact>
+    Public Sub HiddenPassFiresAnEmailEventThatItsFormSaved()
+        StartAsMainDoes()
+        AddEvent(820, "On mail")
+
+        ' The user's part: the mailbox and a rule on the subject, then OK.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.OfType(Of frmEventEmailExists)().FirstOrDefault()
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Dim boxes() As TextBox = f.Controls.OfType(Of TextBox)().ToArray()
+                               boxes(0).Text = "invoices"
+                               boxes(1).Text = "127.0.0.1:20620"
+                               boxes(2).Text = "reports"
+                               boxes(3).Text = "secret"
+                               boxes(4).Text = "invoice"
+                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Add rule").PerformClick()
+                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
+                           End Sub
+        t.Start()
+        Call New frmEventEmailExists().AddCondition(820, 1)
+
+        ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
+        RunEngine("-hide")
+
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID = 820 AND Status = 1"))
+        Assert.True(CDate(Sql("SELECT LastPolled FROM EventConditions WHERE EventID = 820")) > Now.AddMinutes(-1))
+    End Sub
+
+    <Fact>
+    Public Sub ClusterMasterHandsDueItemsToItsSlave()
+        ' The slave is a second install, in dir/slave, pointed at the master's folder, dir.
+        Dim slave As String = Path.Combine(dir, "slave")
+        Directory.CreateDirectory(slave)
+        For Each f As String In Directory.GetFiles(dir)
+            File.Copy(f, Path.Combine(slave, Path.GetFileName(f)), True)
+        Next
+        Dim cluster As String = "<setting name=""XML Trans""><value>1</value></setting><setting name=""ErrorHandle""><value>log</value></setting>" &
+                                "<setting name=""SystemEnvironment""><value>BRILETEC Cluster</value></setting><setting name=""ClusterPort""><value>20621</value></setting>"
+        File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings>" & cluster & "<setting name=""ClusterType""><value>Master</value></setting></settings>")
+        File.WriteAllText(Path.Combine(slave, "crdlive.config"), "<settings>" & cluster & "<setting name=""ClusterType""><value>Slave</value></setting>" &
+                          "<setting name=""ClusterMaster""><value>" & dir & "</value></setting></settings>")
+        ' The slave, listed under two names: the master keeps the first due item and sends the next two at once.
+        Sql("INSERT INTO Slaves (SlaveID, SlaveName, SlavePath, IPAddress) VALUES (901, 'localhost', @p0, '127.0.0.1'), (902, '127.0.0.1', @p0, '127.0.0.1')", slave & "/")
+
+        ' A due report, kept in the master's report cache, and two due automations.
+        AddDiskSchedule(Now.AddMinutes(-5))
+        Directory.CreateDirectory(Path.Combine(dir, "Cache"))
+        File.Copy(report, Path.Combine(dir, "Cache", "Sales.rpt"), True)
+        For Each id As Integer In {700, 710}
+            Sql("INSERT INTO AutomationAttr (AutoID, AutoName, Owner, Parent) VALUES (@p0, 'Write file', 'BRILETECAdmin', 1)", id)
+            Sql("INSERT INTO ScheduleAttr (ScheduleID, AutoID, ReportID, PackID, SmartID, Frequency, StartDate, EndDate, NextRun, StartTime, Status, [Repeat], UseException) " &
+                "SELECT @p0, @p1, 0, 0, 0, Frequency, StartDate, EndDate, NextRun, StartTime, 1, 0, 0 FROM ScheduleAttr WHERE ScheduleID = 501", id + 1, id)
+            Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, OrderID) VALUES (@p0, @p1, 'WriteFile', 'Write', 'done', @p2, 1, 1)",
+                id + 2, id + 1, Path.Combine(outDir, id & ".txt"))
+        Next
+        Sql("UPDATE ScheduleAttr SET RepeatUntil = @p0", Now.Date.AddHours(23).ToString("yyyy-MM-dd HH:mm:ss"))
+
+        Dim p As New ProcessStartInfo("mono", """" & Path.Combine(slave, "briletec.exe") & """ -hide") With {.WorkingDirectory = slave, .UseShellExecute = False}
+        Using listener As Process = Process.Start(p)
+            Try
+                Threading.Thread.Sleep(3000)
+                RunEngine("-hide")
+                For i As Integer = 1 To 60
+                    If CLng(Sql("SELECT COUNT(*) FROM ScheduleHistory WHERE Success = 1")) = 3 Then Exit For
+                    Threading.Thread.Sleep(1000)
+                Next
+            Finally
+                listener.Kill()
+            End Try
+        End Using
+
+        Assert.True(File.Exists(Path.Combine(outDir, "Daily Sales.pdf")), ErrorLog())
+        Assert.Equal(2L, Sql("SELECT COUNT(*) FROM ScheduleHistory WHERE AutoID IN (700, 710) AND Success = 1"))
+        Assert.Equal("done", File.ReadAllText(Path.Combine(outDir, "710.txt")).Trim())
+    End Sub
+End Class
