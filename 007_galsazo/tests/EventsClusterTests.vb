@@ -119,7 +119,10 @@ Partial Public Class GalsazoTests
         Dim p As New ProcessStartInfo("mono", """" & Path.Combine(slave, "briletec.exe") & """ -hide") With {.WorkingDirectory = slave, .UseShellExecute = False}
         Using listener As Process = Process.Start(p)
             Try
-                Threading.Thread.Sleep(3000)
+                For i As Integer = 1 To 60
+                    If Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(l) l.Port = 20621) Then Exit For
+                    Threading.Thread.Sleep(500)
+                Next
                 RunEngine("-hide")
                 For i As Integer = 1 To 60
                     If CLng(Sql("SELECT COUNT(*) FROM ScheduleHistory WHERE Success = 1")) = 3 Then Exit For
