@@ -991,7 +991,7 @@ Module MarsGlobal
 
                         oParam = oParam.Trim
 
-                        oSS._BackupSystem(oParam.Split("/")(1), False)
+                        oSS._BackupSystem(oParam.Substring(3), False)
                     ElseIf oParam.StartsWith("-r") Then
                         Dim oTools As New clsSystemTools
 

@@ -699,8 +699,11 @@ Public Class clsMarsParser
 
         Dim DirString As String
 
+        ' A path of this platform keeps its root.
+        If sPath.StartsWith("/") Then sCumulative = "/"
+
         Try
-            For Each DirString In sPath.Split("\")
+            For Each DirString In sPath.Split("\"c, "/"c)
                 If DirString.Length > 0 Then
                     DirString = DirString.Replace("/", String.Empty).Replace("*", String.Empty). _
                         Replace(Chr(34), String.Empty).Replace("?", String.Empty). _

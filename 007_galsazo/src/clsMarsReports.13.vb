@@ -94,6 +94,8 @@ Partial Public Class clsMarsReport
                     oType = My.Crystal11.CRAXDRT.CRExportFormatType.crEFTWordForWindows
                 Case ".xml"
                     oType = My.Crystal11.CRAXDRT.CRExportFormatType.crEFTXML
+                Case ".tif"
+                    oType = My.Crystal11.CRAXDRT.CRExportFormatType.crEFTTaggedImageFileFormat
                 Case Else
                     Throw New Exception("The export format '" & sFormat & "' is not available")
             End Select
@@ -117,12 +119,29 @@ Partial Public Class clsMarsReport
 
                     oRpt.Export(False)
 
-                    Return sFile
+                    Exit Do
                 Catch When nAttempt < nRetry
                     nAttempt += 1
                     _Delay(1)
                 End Try
             Loop
+
+            ' The destination's PDF options (info, watermark, security); a burst PDF takes them
+            ' once merged, a package's PDFs from the package.
+            If oType = My.Crystal11.CRAXDRT.CRExportFormatType.crEFTPortableDocFormat And MergePDF = False And nDestinationID > 0 Then
+                Dim oPdfRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT * FROM ReportOptions WHERE DestinationID = ?", nDestinationID)
+
+                If oPdfRs IsNot Nothing AndAlso oPdfRs.EOF = False Then
+                    sFile = _PostProcessPDF(sFile, oPdfRs("infotitle").Value, oPdfRs("infoauthor").Value, oPdfRs("infosubject").Value, _
+                        oPdfRs("infokeywords").Value, oPdfRs("infoproducer").Value, CDate(oPdfRs("infocreated").Value), IsDynamic, nReportID, _
+                        oRpt, Val(IsNull(oPdfRs("pdfsecurity").Value, 0)) <> 0, False, CInt(oPdfRs("canprint").Value), _
+                        CInt(oPdfRs("cancopy").Value), CInt(oPdfRs("canedit").Value), CInt(oPdfRs("cannotes").Value), CInt(oPdfRs("canfill").Value), _
+                        CInt(oPdfRs("canaccess").Value), CInt(oPdfRs("canassemble").Value), CInt(oPdfRs("canprintfull").Value), _
+                        oPdfRs("pdfpassword").Value, oPdfRs("userpassword").Value, oPdfRs("pdfwatermark").Value, nDestinationID)
+                End If
+            End If
+
+            Return sFile
         Catch ex As Exception
             gErrorDesc = ex.Message
             gErrorNumber = Err.Number

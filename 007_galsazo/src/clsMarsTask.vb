@@ -798,9 +798,9 @@ Public Class clsMarsTask
     End Sub
 
     Private Sub MoveFolder(ByVal sOriginal As String, ByVal sDestination As String)
-        Dim sFolders() As String = sOriginal.Split("\")
+        Dim sFolders() As String = sOriginal.Split("\"c, "/"c)
         Dim nUpper As Integer = sFolders.GetUpperBound(0)
-        Dim sCurrentDir As String = sOriginal.Split("\")(nUpper - 1)
+        Dim sCurrentDir As String = sFolders(nUpper - 1)
 
         IO.Directory.Move(sOriginal, sDestination & sCurrentDir)
     End Sub

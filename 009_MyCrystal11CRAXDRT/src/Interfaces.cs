@@ -239,7 +239,8 @@ namespace galsazo.My.Crystal11.CRAXDRT
     public enum CRExportFormatType
     {
         crEFTNoFormat = 0, crEFTCrystalReport, crEFTPortableDocFormat, crEFTExcel70, crEFTExcel80, crEFTText, crEFTTabSeparatedText,
-        crEFTCommaSeparatedValues, crEFTHTML40, crEFTHTML32Standard, crEFTRichText, crEFTWordForWindows, crEFTXML
+        crEFTCommaSeparatedValues, crEFTHTML40, crEFTHTML32Standard, crEFTRichText, crEFTWordForWindows, crEFTXML,
+        crEFTTaggedImageFileFormat
     }
 
     public enum CRExportDestinationType { crEDTNoDestination = 0, crEDTDiskFile = 1 }

@@ -1,7 +1,8 @@
 // Part of the report engine stand-in: writes a report's inputs (title, path, selection formulas,
 // parameter values, formulas, tables with their logons, suppressed sections, group values, subreports)
 // in the export format asked for: PDF through PDFsharp, Excel as a workbook of one sheet through NPOI
-// (.xls, or .xlsx when the file is named so), the other formats as plain forms of the same lines.
+// (.xls, or .xlsx when the file is named so), TIFF as a one-bit fax page through ImageSharp, the
+// other formats as plain forms of the same lines.
 // PrintOut hands the PDF to the CUPS client (lp) for the printer chosen with SelectPrinter.
 using System;
 using System.Collections.Generic;
@@ -17,6 +18,11 @@ using NPOI.HSSF.UserModel;
 using NPOI.SS.UserModel;
 using NPOI.XSSF.UserModel;
 using CR = galsazo.My.Crystal11.CRAXDRT;
+using GDI = System.Drawing;
+using SixLabors.ImageSharp;
+using SixLabors.ImageSharp.PixelFormats;
+using SixLabors.ImageSharp.Formats.Tiff;
+using SixLabors.ImageSharp.Formats.Tiff.Constants;
 
 namespace CrystalRuntime
 {
@@ -78,6 +84,7 @@ namespace CrystalRuntime
                         w.WriteEndElement();
                     }
                     break;
+                case CR.CRExportFormatType.crEFTTaggedImageFileFormat: WriteTiff(r, lines, path); break;
                 default: throw new System.Runtime.InteropServices.COMException("Export format " + format + " is not supported.");
             }
         }
@@ -125,6 +132,32 @@ namespace CrystalRuntime
                 }
                 g?.Dispose();
                 doc.Save(path);
+            }
+        }
+
+        /// <summary>The lines in black on a white page of fax size (1728 dots wide at 204 by 196 dpi), stored one-bit, CCITT Group 3.</summary>
+        private static void WriteTiff(Report r, List<KeyValuePair<string, string>> lines, string path)
+        {
+            var text = new[] { r.ReportTitle }.Concat(lines.Select(x => x.Key + ": " + x.Value)).ToList();
+            int width = 1728, height = Math.Max(2200, 200 + text.Count * 40);
+            using (var bmp = new GDI.Bitmap(width, height, GDI.Imaging.PixelFormat.Format32bppArgb))
+            {
+                using (var g = GDI.Graphics.FromImage(bmp))
+                using (var font = new GDI.Font(GDI.FontFamily.GenericSansSerif, 28, GDI.GraphicsUnit.Pixel))
+                {
+                    g.Clear(GDI.Color.White);
+                    for (int i = 0; i < text.Count; i++) g.DrawString(text[i], font, GDI.Brushes.Black, 100, 100 + i * 40);
+                }
+                var data = bmp.LockBits(new GDI.Rectangle(0, 0, width, height), GDI.Imaging.ImageLockMode.ReadOnly, GDI.Imaging.PixelFormat.Format32bppArgb);
+                byte[] pixels = new byte[width * 4 * height];
+                System.Runtime.InteropServices.Marshal.Copy(data.Scan0, pixels, 0, pixels.Length);
+                bmp.UnlockBits(data);
+                using (var page = Image.LoadPixelData<Bgra32>(pixels, width, height))
+                {
+                    page.Metadata.HorizontalResolution = 204;
+                    page.Metadata.VerticalResolution = 196;
+                    page.Save(path, new TiffEncoder { BitsPerPixel = TiffBitsPerPixel.Bit1, Compression = TiffCompression.CcittGroup3Fax });
+                }
             }
         }
 

@@ -1,0 +1,65 @@
+Imports System.IO
+Imports galsazo
+Imports Xunit
+
+''' <summary>
+''' Delivery on this platform's paths: a Disk destination's new folder and its PDF options, the fax
+''' format, the Move Folder task and the command-line backup.
+''' </summary>
+Partial Public Class GalsazoTests
+
+    <Fact>
+    Public Sub DiskDestinationMakesItsFolderAndProtectsThePdfAsItsOptionsSay()
+        AddDiskSchedule(Now.AddDays(1))
+        Dim folder As String = Path.Combine(outDir, "a", "b")
+        Sql("UPDATE DestinationAttr SET OutputPath = @p0 WHERE DestinationID = 502", folder & "/")
+        ' The options as the destination's PDF options window stores them.
+        Sql("INSERT INTO ReportOptions (OptionID, DestinationID, ReportID, PDFSecurity, PDFPassword, UserPassword, CanPrint, CanCopy, CanEdit, " &
+            "CanNotes, CanFill, CanAccess, CanAssemble, CanPrintFull, PDFWaterMark, InfoTitle, InfoAuthor, InfoSubject, InfoKeyWords, InfoCreated, " &
+            "InfoProducer) VALUES (600, 502, 0, 1, @p0, @p1, 1, 0, 0, 0, 0, 1, 0, 1, '', 'Sales', 'Ops', '', '', '2026-01-01 00:00:00', '')",
+            _EncryptDBValue("owner"), _EncryptDBValue("reader"))
+
+        RunEngine("""-s schedulename=Daily Sales""")
+
+        Dim pdf As String = Path.Combine(folder, "Daily Sales.pdf")
+        Assert.True(File.Exists(pdf), ErrorLog())
+        Assert.Contains("/Encrypt", File.ReadAllText(pdf))
+    End Sub
+
+    <Fact>
+    Public Sub FaxDestinationExportsTheFaxFormatAndReachesTheFaxDevice()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("UPDATE DestinationAttr SET DestinationType = 'Fax', OutputFormat = 'Fax Format', SendTo = '5551234', " &
+            "Subject = 'Class1 Device on Port:1', Message = '', CC = '', BCC = '' WHERE DestinationID = 502")
+
+        RunEngine("""-s schedulename=Daily Sales""")
+
+        Assert.Contains("No Response to Command", ErrorLog())
+    End Sub
+
+    <Fact>
+    Public Sub MoveFolderTaskTakesAPathOfThisPlatform()
+        StartAsMainDoes()
+        Directory.CreateDirectory(Path.Combine(outDir, "src", "inner"))
+        Directory.CreateDirectory(Path.Combine(outDir, "dst"))
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, OrderID) VALUES (702, 701, 'MoveFolder', 'Move', @p0, @p1, 1)",
+            outDir & "/src/", outDir & "/dst/")
+
+        Assert.True(New clsMarsTask().ProcessTasks(701, "NONE"), gErrorDesc)
+        Assert.True(Directory.Exists(Path.Combine(outDir, "dst", "src", "inner")))
+    End Sub
+
+    <Fact>
+    Public Sub BackupOnTheCommandLineTakesAPathOfThisPlatform()
+        Dim target As String = Path.Combine(outDir, "backup")
+
+        RunEngine("-b/" & target)
+
+        Assert.True(Directory.Exists(target), ErrorLog())
+        Dim backup As String = Directory.GetDirectories(target, "Backup*").Single()
+        Assert.True(File.Exists(Path.Combine(backup, "crdlive.dat")))
+        ' The install's Cache folder is copied too, and nothing fails.
+        Assert.True(Directory.Exists(Path.Combine(backup, "Cache")))
+        Assert.Equal("", ErrorLog())
+    End Sub
+End Class
