@@ -151,8 +151,8 @@ Public Class clsMain
             Case "windowsapp"
                 RemoveBRILETEC5App()
                 InstallBAS()
-                System.Diagnostics.Process.Start(Application.StartupPath & "\crdapp.exe")
-                System.Diagnostics.Process.Start(Application.StartupPath & "\crdappmon.exe")
+                System.Diagnostics.Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "crdapp.exe")
+                System.Diagnostics.Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "crdappmon.exe")
             Case "windowsnt"
                 RemoveBRILETEC5Svc()
                 InstallNTScheduler()
@@ -161,7 +161,7 @@ Public Class clsMain
                 oSvc = New ServiceController("BRILETEC Monitor")
                 If oSvc.Status <> ServiceControllerStatus.Running Then oSvc.Start()
 
-                System.Diagnostics.Process.Start(Application.StartupPath & "\ServiceMonitor.exe")
+                System.Diagnostics.Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "ServiceMonitor.exe")
         End Select
         omsg.Close()
 

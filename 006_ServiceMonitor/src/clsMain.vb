@@ -15,8 +15,9 @@ Public Class clsMain
         Dim frmMain As frmMain
         Dim sAppPath As String
         sAppPath = My.Application.Info.DirectoryPath
-        ' Makes sure there is a trailing backslash so file names can be added directly.
-        If Not sAppPath.EndsWith("\") Then sAppPath = sAppPath & "\"
+        ' Makes sure there is a trailing separator so file names can be added directly. It is the
+        ' platform's own: under Mono a program started as "/a/bin\x.exe" gets /a as its base.
+        If Not sAppPath.EndsWith(IO.Path.DirectorySeparatorChar) Then sAppPath = sAppPath & IO.Path.DirectorySeparatorChar
         Dim SCManager As ServiceController
         Dim results As DialogResult
         Dim sched As String = SelreTor.Settings.clsSettingsManager.Appconfig.GetSettingValue("BRILETECService", "NONE", sAppPath & "crdlive.config", False)

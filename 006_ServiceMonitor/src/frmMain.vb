@@ -301,7 +301,7 @@ Public Class frmMain
         Try
             ' Launches briletec.exe from the application's startup folder. Any failure is swallowed
             ' silently.
-            System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\briletec.exe")
+            System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "briletec.exe")
         Catch
         End Try
     End Sub

@@ -66,7 +66,7 @@ Public Class frmMain
 
         Me.ShowInTaskbar = False
         Me.Visible = False
-        Dim AppPath As String = Application.StartupPath & "\" & "briletec.exe"
+        Dim AppPath As String = Application.StartupPath & IO.Path.DirectorySeparatorChar & "briletec.exe"
         Dim Parameters As String = "-hide"
         ' Must be set before any ReadRegistry(settingName, ...) call, because every setting is
         ' read from this file.
@@ -114,11 +114,12 @@ Public Class frmMain
         Timer1.Interval = 1000
         Timer1.Enabled = True
         Try
-            ' Starts crdappmon.exe only if no process by that name is running; any failure is
+            ' Starts crdappmon.exe only if no crdappmon is running (AppProcesses finds it under Mono
+            ' too, where every managed program's process is named "mono-sgen"); any failure is
             ' ignored.
-            Dim appmons() As Process = Process.GetProcessesByName("crdappmon")
+            Dim appmons() As Process = AppProcesses.Running(Application.StartupPath, "crdappmon.exe")
             If appmons.Length = 0 Then
-                Process.Start(Application.StartupPath & "\crdappmon.exe")
+                Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "crdappmon.exe")
             End If
         Catch
         End Try
@@ -185,7 +186,7 @@ Public Class frmMain
                 sProc = New Process
                 Me.ShowInTaskbar = False
                 Me.Visible = False
-                Dim AppPath As String = Application.StartupPath & "\" & "briletec.exe"
+                Dim AppPath As String = Application.StartupPath & IO.Path.DirectorySeparatorChar & "briletec.exe"
                 Dim Parameters As String = "-hide"
                 lastResult = schedulesToRun()
                 If lastResult > 0 Then
@@ -212,7 +213,7 @@ Public Class frmMain
     End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
-        Dim afile As String = Application.StartupPath & "\briletec.exe"
+        Dim afile As String = Application.StartupPath & IO.Path.DirectorySeparatorChar & "briletec.exe"
         Try
             Process.Start(afile)
         Catch ex As Exception
@@ -228,7 +229,8 @@ Public Class frmMain
         On Error Resume Next
         systray.Visible = False
         Dim p As Process
-        Dim appmons() As Process = Process.GetProcessesByName("crdappmon")
+        ' The watchdog goes first, or it would start this program again.
+        Dim appmons() As Process = AppProcesses.Running(Application.StartupPath, "crdappmon.exe")
         For Each p In appmons
             p.Kill()
         Next
@@ -506,7 +508,7 @@ Public Class frmMain
     Private Sub tmOthers_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmOthers.Elapsed
         Try
             Dim p As New Process
-            Dim AppPath As String = Application.StartupPath & "\" & "briletec.exe"
+            Dim AppPath As String = Application.StartupPath & IO.Path.DirectorySeparatorChar & "briletec.exe"
             p.StartInfo.FileName = AppPath
             p.StartInfo.Arguments = "!xo"
             p.Start()

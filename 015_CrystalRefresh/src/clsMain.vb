@@ -86,8 +86,8 @@ Public Class clsMain
             Dim sPath As String = Application.StartupPath
             Dim sInteropName As String
             Dim sInteropDLL As String
-            If Not sPath.EndsWith("\") Then
-                sPath &= "\"
+            If Not sPath.EndsWith(IO.Path.DirectorySeparatorChar) Then
+                sPath &= IO.Path.DirectorySeparatorChar
             End If
 
             ' CRAXVersion is the text after the first slash in the Comments field of briletec.exe's

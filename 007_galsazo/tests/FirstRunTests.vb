@@ -1,0 +1,87 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports galsazo
+Imports Xunit
+
+Partial Public Class GalsazoTests
+    ''' <summary>
+    ''' The editor's first run on a fresh system, behind the edition step: frmMain's Load installs
+    ''' the background-app scheduler and starts crdapp.exe and its watchdog crdappmon.exe from the
+    ''' editor's folder, then the options window opens for the first settings, and the main window
+    ''' opens behind it.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstRunStartsTheSchedulerAndItsWatchdogAndOpensTheEditor()
+        StartAsMainDoes()
+
+        Dim oUser As New clsMarsUsers
+        Assert.True(oUser.AddUser("admin", "secret", "Ad", "Min", "Administrator", True))
+        ' FirstRun stays unset: this is the first run. The tips are not part of it.
+        Dim oUI As New clsMarsUI
+        oUI.SaveRegistry("ShowTips", 0, False, "")
+        File.Delete(Path.Combine(dir, "bgservice.info"))
+
+        ' The user's part: the options window of the first run is closed as it comes.
+        Dim optionsShown As Boolean = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms.OfType(Of frmOptions)().FirstOrDefault()
+                               If f Is Nothing OrElse Not f.Visible Then Return
+                               optionsShown = True
+                               f.Close()
+                           End Sub
+        t.Start()
+
+        gImages = MarsCommon.InitImages
+        gVisible = True
+        _CheckAdminExists()
+        oMain = New frmMain
+        Try
+            oMain.Show()
+            t.Stop()
+            For i As Integer = 1 To 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+
+            Assert.True(optionsShown)
+            Assert.True(oMain.Visible)
+            Assert.True(oWindow(0).Visible)
+            Assert.Equal("WindowsApp", CStr(oUI.ReadRegistry("BRILETECService", "NONE", False, "")))
+
+            ' crdapp.exe runs: its status file is written once its start (5 s) is over and its timer
+            ' ticks. The watchdog beside it runs too.
+            Dim info As String = Path.Combine(dir, "bgservice.info")
+            For i As Integer = 1 To 300
+                If File.Exists(info) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(File.Exists(info), "crdapp.exe did not run")
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdapp.exe"))
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))
+        Finally
+            oMain.Close()
+            oMain.Dispose()
+            StopStartedPrograms()
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("BRILETEC", False)
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("CRDMON", False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Ends, by process ID, what the scheduler's start left running from this folder: the watchdog
+    ''' first (it would start crdapp.exe again), then crdapp.exe, then an engine it started.
+    ''' </summary>
+    Private Sub StopStartedPrograms()
+        For Each exe As String In {"crdappmon.exe", "crdapp.exe", "briletec.exe"}
+            For Each p As Process In crdappmon.AppProcesses.Running(dir, exe)
+                If p.Id = Process.GetCurrentProcess().Id Then Continue For
+                Try
+                    p.Kill()
+                    p.WaitForExit(5000)
+                Catch
+                End Try
+            Next
+        Next
+    End Sub
+End Class
