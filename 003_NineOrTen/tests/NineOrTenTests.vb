@@ -69,4 +69,44 @@ Public Class NineOrTenTests
         check.Close()
         frm.Dispose()
     End Sub
+
+    ' The Crystal-version step on an install with Crystal 11 and the background-app scheduler:
+    ' "Yes" puts the Crystal 11 build, interop11.dll, in briletec.exe's place, and the scheduler
+    ' and its watchdog that it then starts run from the install folder.
+    <Fact>
+    Public Sub VersionStepPutsTheCrystal11BuildInPlaceAndStartsTheScheduler()
+        Dim key As String = "Software\Business Objects\Suite 11.0\Shared Tools\Keycode.dll"
+        Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
+        Dim engine As String = Path.Combine(folder, "briletec.exe")
+        File.AppendAllText(engine, "older build")
+        File.WriteAllText(Path.Combine(folder, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
+                          "<setting name=""BRILETECService""><value>WindowsApp</value></setting></settings>")
+        ' Closed, so that the registry is written before nineorten reads it.
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(key)
+            k.SetValue("Path", "C:\keycode.dll")
+        End Using
+        Dim display As String = Nothing
+        Dim xvfb As Process = InstallFolder.StartDisplay(display)
+        Try
+            Dim nineorten As Process = InstallFolder.Start(folder, "nineorten.exe", display)
+            Assert.True(InstallFolder.PressReturnOn(display, "Crystal Versions"))
+
+            ' crdapp.exe writes its status file once its start (5 s) is over.
+            Dim info As String = Path.Combine(folder, "bgservice.info")
+            For i As Integer = 1 To 300
+                If File.Exists(info) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(File.Exists(info), "crdapp.exe did not run")
+            ' The one nineorten started runs, not one that the watchdog started in its place.
+            Dim parentOf = Function(p As Process) CInt(File.ReadAllText("/proc/" & p.Id & "/stat").Split(")"c).Last().Trim().Split(" "c)(1))
+            Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) parentOf(p) = nineorten.Id)
+            Assert.Single(AppProcesses.Running(folder, "crdappmon.exe"))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "interop11.dll")), File.ReadAllBytes(engine))
+        Finally
+            InstallFolder.Remove(folder, xvfb)
+            Registry.LocalMachine.DeleteSubKeyTree(key, False)
+            Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("BRILETEC", False)
+        End Try
+    End Sub
 End Class

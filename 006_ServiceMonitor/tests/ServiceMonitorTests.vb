@@ -24,4 +24,22 @@ Public Class ServiceMonitorTests
         Assert.False(frm.picStop.Enabled Or frm.picRestart.Enabled)
         frm.Dispose()
     End Sub
+
+    ' Started on a system not set up for the service scheduler, it offers to open the editor:
+    ' "Yes" starts briletec.exe from the install folder, which runs up to the licence step (its
+    ' loader's last message before it; link.exe is not here).
+    <Fact>
+    Public Sub YesOpensTheEditorBesideIt()
+        Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
+        Dim display As String = Nothing
+        Dim xvfb As Process = InstallFolder.StartDisplay(display)
+        Try
+            InstallFolder.Start(folder, "ServiceMonitor.exe", display)
+            Assert.True(InstallFolder.PressReturnOn(display, "Service Monitor"))
+            Assert.True(InstallFolder.Shown(display, "Building  application UX"))
+            Assert.Single(AppProcesses.Running(folder, "briletec.exe"))
+        Finally
+            InstallFolder.Remove(folder, xvfb)
+        End Try
+    End Sub
 End Class
