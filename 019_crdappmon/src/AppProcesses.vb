@@ -31,20 +31,24 @@ Public Module AppProcesses
     End Function
 
     Private Function RunsProgram(ByVal procDir As String, ByVal exeName As String, ByVal target As String) As Boolean
+        ' The program is the first argument after the runtime ("mono-sgen /…/crdapp.exe", "mono
+        ' --debug crdapp.exe") or the script's interpreter, past its options; a program named
+        ' further on ("xvfb-run -a mono crdapp.exe", "timeout 5 mono …") only starts it.
         Dim args() As String = File.ReadAllText(procDir & "/cmdline").Split(ChrW(0))
-        Dim cwd As String = Nothing
-        For Each arg As String In args
-            ' A path joined with "\" ("/…/bin/\crdapp.exe") is the same file under MONO_IOMAP.
-            Dim a As String = arg.Replace("\"c, "/"c)
-            If Not a.EndsWith("/" & exeName, StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(a, exeName, StringComparison.OrdinalIgnoreCase) Then Continue For
-            If Not Path.IsPathRooted(a) Then
-                If cwd Is Nothing Then cwd = ReadLink(procDir & "/cwd")
-                If cwd Is Nothing Then Continue For
-                a = Path.Combine(cwd, a)
-            End If
-            If String.Equals(Path.GetFullPath(a), target, StringComparison.OrdinalIgnoreCase) Then Return True
-        Next
-        Return False
+        Dim i As Integer = 1
+        While i < args.Length AndAlso args(i).StartsWith("-")
+            i += 1
+        End While
+        If i >= args.Length Then Return False
+        ' A path joined with "\" ("/…/bin/\crdapp.exe") is the same file under MONO_IOMAP.
+        Dim a As String = args(i).Replace("\"c, "/"c)
+        If Not a.EndsWith("/" & exeName, StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(a, exeName, StringComparison.OrdinalIgnoreCase) Then Return False
+        If Not Path.IsPathRooted(a) Then
+            Dim cwd As String = ReadLink(procDir & "/cwd")
+            If cwd Is Nothing Then Return False
+            a = Path.Combine(cwd, a)
+        End If
+        Return String.Equals(Path.GetFullPath(a), target, StringComparison.OrdinalIgnoreCase)
     End Function
 
     <DllImport("libc", EntryPoint:="readlink", SetLastError:=True)>
