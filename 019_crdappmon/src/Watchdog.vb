@@ -9,7 +9,7 @@ Public Module Watchdog
     ''' Time between two looks. The first look comes one period after the start, so a crdapp.exe
     ''' started at the same moment (the editor starts both, so does the logon) is running by then.
     ''' </summary>
-    Public ReadOnly CheckEvery As TimeSpan = TimeSpan.FromSeconds(10)
+    Private ReadOnly CheckEvery As TimeSpan = TimeSpan.FromSeconds(10)
 
     Public Sub Main()
         Dim folder As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
@@ -28,7 +28,7 @@ Public Module Watchdog
     ''' Starts crdapp.exe from the folder when no crdapp.exe of that folder runs. A failed start
     ''' (a file being replaced, say) is tried again at the next look.
     ''' </summary>
-    Public Sub KeepSchedulerRunning(ByVal folder As String)
+    Private Sub KeepSchedulerRunning(ByVal folder As String)
         If AppProcesses.Running(folder, "crdapp.exe").Length > 0 Then Return
         Try
             Process.Start(folder & Path.DirectorySeparatorChar & "crdapp.exe")
