@@ -168,7 +168,7 @@ Partial Public Class frmWindow
     End Sub
 
     ''' <summary>
-    ''' Design and Properties on the main window act on one selected schedule.
+    ''' Design and Properties on the main window's dock pane act on one selected schedule.
     ''' </summary>
     Private Sub lsvWindow_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvWindow.SelectedIndexChanged
         Dim bOne As Boolean = False
@@ -177,9 +177,9 @@ Partial Public Class frmWindow
             bOne = (GetDelimitedWord(lsvWindow.SelectedItems(0).Tag, 1, ":").ToLower <> "folder")
         End If
 
-        If oMain IsNot Nothing Then
-            oMain.btnDesign.Enabled = bOne
-            oMain.btnProperties.Enabled = bOne
+        If oMain IsNot Nothing AndAlso oMain.dock IsNot Nothing Then
+            oMain.dock.btnDesign.Enabled = bOne
+            oMain.dock.btnProperties.Enabled = bOne
         End If
     End Sub
 

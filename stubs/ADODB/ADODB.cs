@@ -98,7 +98,7 @@ namespace ADODB
         {
             if (Db == null) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
             var cmd = Db.CreateCommand();
-            cmd.CommandText = IsJet ? Jet.Translate(sql, args) : sql;
+            cmd.CommandText = IsJet ? Jet.Translate(sql, args, Db) : sql;
             foreach (var v in args ?? new object[0])
             {
                 var p = cmd.CreateParameter();

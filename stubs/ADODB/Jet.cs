@@ -1,9 +1,11 @@
 // Part of the ADODB stand-in: the Jet SQL the code sends to its system database, made fit for SQLite.
 // SELECT TOP n becomes LIMIT n, #date# literals become 'yyyy-MM-dd HH:mm:ss' text, & joins text as ||,
 // ? placeholders become @p0, @p1 ..., = 'text' and <> 'text' (or a text parameter) compare without regard to case,
-// and Jet's Now() and DateDiff('unit', a, b) are registered as SQLite functions.
+// and Jet's Now() and DateDiff('unit', a, b) are registered as SQLite functions. Text that an UPDATE ... SET
+// or INSERT ... VALUES writes to a date column is stored as a date is, as 'yyyy-MM-dd HH:mm:ss', as Jet would.
 using System;
 using System.Collections.Generic;
+using System.Data.Common;
 using System.Globalization;
 using System.IO;
 using System.Text;
@@ -33,9 +35,17 @@ namespace ADODB
 
         static readonly Regex Top = new Regex(@"\bSELECT(\s+DISTINCT)?\s+TOP\s+(\d+)\s+", RegexOptions.IgnoreCase);
 
-        internal static string Translate(string sql, IList<object> args = null)
+        static readonly Regex Written = new Regex(@"^\s*(?:UPDATE\s+\[?(\w+)\]?\s+SET\b|INSERT\s+INTO\s+\[?(\w+)\]?\s*\(([^)]*)\)\s*VALUES\s*\()", RegexOptions.IgnoreCase);
+        static readonly Regex SetColumn = new Regex(@"\[?(\w+)\]?\s*=$");
+
+        internal static string Translate(string sql, IList<object> args = null, DbConnection db = null)
         {
             int n = 0;
+            // The table an UPDATE or INSERT writes, its date columns, and an INSERT's column list.
+            Match w = Written.Match(sql);
+            var dates = w.Success && db != null ? DateColumns(db, w.Groups[1].Success ? w.Groups[1].Value : w.Groups[2].Value) : null;
+            string[] cols = w.Groups[3].Success ? Array.ConvertAll(w.Groups[3].Value.Split(','), x => x.Trim().Trim('[', ']')) : null;
+            int value = 0, nest = 0;
             // Outside quoted text and [names]: #date# literals and the & operator.
             var sb = new StringBuilder(sql.Length + 16);
             for (int i = 0; i < sql.Length; i++)
@@ -46,7 +56,12 @@ namespace ADODB
                     int j = i + 1;
                     while (j < sql.Length && (sql[j] != c || (j + 1 < sql.Length && sql[j + 1] == c && ++j > 0))) j++;
                     string before = sb.ToString().TrimEnd();
-                    sb.Append(sql, i, Math.Min(j + 1, sql.Length) - i);
+                    string col = cols == null ? SetColumn.Match(before).Groups[1].Value : i > w.Length && nest == 1 && value < cols.Length ? cols[value] : "";
+                    DateTime d;
+                    if (c == '\'' && dates != null && dates.Contains(col) && j < sql.Length
+                        && DateTime.TryParse(sql.Substring(i + 1, j - i - 1), CultureInfo.CurrentCulture, DateTimeStyles.None, out d))
+                        sb.Append('\'').Append(d.ToString(DateFormat, CultureInfo.InvariantCulture)).Append('\'');
+                    else sb.Append(sql, i, Math.Min(j + 1, sql.Length) - i);
                     // Jet compares text without regard to case.
                     if (c == '\'' && Compares(before)) sb.Append(" COLLATE NOCASE");
                     i = j;
@@ -75,7 +90,13 @@ namespace ADODB
                     else sb.Append(c);
                 }
                 else if (c == '&') sb.Append("||");
-                else sb.Append(c);
+                else
+                {
+                    if (c == '(') nest++;
+                    else if (c == ')') nest--;
+                    else if (c == ',' && nest == 1 && i > w.Length) value++;
+                    sb.Append(c);
+                }
             }
             sql = sb.ToString();
 
@@ -99,6 +120,20 @@ namespace ADODB
                     + " LIMIT " + m.Groups[2].Value + sql.Substring(end);
             }
             return sql;
+        }
+
+        // The columns of the table that the schema declares as dates.
+        static HashSet<string> DateColumns(DbConnection db, string table)
+        {
+            var dates = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            using (var cmd = db.CreateCommand())
+            {
+                cmd.CommandText = "PRAGMA table_info([" + table + "])";
+                using (var r = cmd.ExecuteReader())
+                    while (r.Read())
+                        if (Convert.ToString(r["type"]).IndexOf("DATE", StringComparison.OrdinalIgnoreCase) >= 0) dates.Add(Convert.ToString(r["name"]));
+            }
+            return dates;
         }
 
         static bool Compares(string before)

@@ -1,0 +1,85 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports galsazo
+Imports Xunit
+
+Partial Public Class GalsazoTests
+    <Fact>
+    Public Sub DockPropertiesOpensTheScheduleSelectedInTheExplorer()
+        StartAsMainDoes()
+        ' Main's next step for the editor, before the edition step: the report engine the properties window opens the report with.
+        _CreateCrystal()
+        AddDiskSchedule(Now.AddDays(1))
+        ' The rest of what the schedule wizard writes and the properties window reads.
+        Sql("UPDATE ScheduleAttr SET RepeatInterval = '0.25' WHERE ScheduleID = 501")
+        Assert.True(New clsMarsUsers().AddUser("admin", "secret", "Ad", "Min", "Administrator", True))
+        Dim oUI As New clsMarsUI
+        oUI.SaveRegistry("FirstRun", 0, False, "")
+        oUI.SaveRegistry("ShowTips", 0, False, "")
+        gImages = MarsCommon.InitImages
+        gVisible = True
+        _CheckAdminExists()
+        oMain = New frmMain
+        Try
+            oMain.Show()
+            Dim pump = Sub()
+                           For i As Integer = 1 To 20
+                               Application.DoEvents()
+                               Threading.Thread.Sleep(50)
+                           Next
+                       End Sub
+            pump()
+            Dim oWin As frmWindow = oWindow(0)
+            oWin.tvFolders.SelectedNode = oWin.tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Daily")
+            pump()
+            Assert.False(oMain.dock.btnProperties.Enabled)
+
+            oWin.lsvWindow.Items.Cast(Of ListViewItem).First(Function(n) n.Text = "Daily Sales").Selected = True
+            pump()
+            Assert.True(oMain.dock.btnProperties.Enabled)
+            Assert.True(oMain.dock.btnDesign.Enabled)
+
+            ' The user's click on the dock's Properties button; the window it opens is read and closed.
+            Dim shown As String = Nothing
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   t.Stop()
+                                   shown = f.Text
+                                   f.Close()
+                               End Sub
+            t.Start()
+            Dim button As Control = oMain.dock.Controls.Find("btnProperties", True).Single()
+            GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            t.Stop()
+
+            Assert.Equal("Single Report Schedule Properties - Daily Sales", shown)
+        Finally
+            oMain.Close()
+            oMain.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OtherChoresRecacheADueRefreshOnceUntilItsNextRun()
+        File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
+                          "<setting name=""AutoRefresh""><value>1</value></setting><setting name=""ErrorHandle""><value>log</value></setting></settings>")
+        AddDiskSchedule(Now.AddDays(1))
+        ' The cache is a copy of its own, so the refresh's removal of the old cache keeps the original.
+        Sql("UPDATE ReportAttr SET CachePath = @p0 WHERE ReportID = 500", Path.Combine(outDir, "old.rpt"))
+        Sql("INSERT INTO RefresherAttr (RefreshID, Frequency, NextRun, ObjectID, objectname, ObjectType, repeatevery, StartTime) " &
+            "VALUES (600, 'Daily', @p0, 500, 'Daily Sales', 'Report', 1, '08:00:00')", Now.AddMinutes(-5).ToString("yyyy-MM-dd HH:mm:ss"))
+
+        RunEngine("!xo")
+
+        Assert.False(TypeOf Sql("SELECT LastRefreshed FROM ReportAttr WHERE ReportID = 500") Is DBNull, ErrorLog())
+        Assert.Equal(Now.Date.AddDays(1).AddHours(8), CDate(Sql("SELECT NextRun FROM RefresherAttr WHERE RefreshID = 600")))
+
+        Sql("UPDATE ReportAttr SET LastRefreshed = NULL WHERE ReportID = 500")
+        RunEngine("!xo")
+
+        Assert.IsType(Of DBNull)(Sql("SELECT LastRefreshed FROM ReportAttr WHERE ReportID = 500"))
+    End Sub
+End Class
