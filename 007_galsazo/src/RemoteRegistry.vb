@@ -11,14 +11,22 @@ Namespace Global.RemoteRegistry
 
     Public Class clsRegistry
 
+        ''' <summary>
+        ''' Nothing when the value is missing or the remote registry can't be reached (Mono has no
+        ''' remote registry); the callers report a failed read as such.
+        ''' </summary>
         Public Function GetValue(ByVal hKey As HKEYs, ByVal sKey As String, ByVal sName As String, ByVal sPC As String) As Object
-            Using oBase As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(hKey, sPC)
-                Using oKey As Microsoft.Win32.RegistryKey = oBase.OpenSubKey(sKey)
-                    If oKey Is Nothing Then Return Nothing
+            Try
+                Using oBase As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(hKey, sPC)
+                    Using oKey As Microsoft.Win32.RegistryKey = oBase.OpenSubKey(sKey)
+                        If oKey Is Nothing Then Return Nothing
 
-                    Return oKey.GetValue(sName)
+                        Return oKey.GetValue(sName)
+                    End Using
                 End Using
-            End Using
+            Catch ex As Exception
+                Return Nothing
+            End Try
         End Function
 
         Public Sub SetValue(ByVal hKey As HKEYs, ByVal sKey As String, ByVal sName As String, ByVal oValue As Object, ByVal sPC As String)

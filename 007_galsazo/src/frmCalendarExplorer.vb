@@ -27,7 +27,8 @@ Public Class frmCalendarExplorer
         lsvList.Items.Clear()
         ' The date views are cleared before the early exit below, so a failed query leaves an
         ' empty screen rather than the dates of a calendar that is no longer listed.
-        Calendar.BoldedDates = Nothing
+        Calendar.RemoveAllBoldedDates()
+        Calendar.UpdateBoldedDates()
         lsvDates.Items.Clear()
 
         ' When GetData returns Nothing, the list simply stays empty and no error is raised.
@@ -375,7 +376,8 @@ Public Class frmCalendarExplorer
 
             clsMarsData.WriteData(sqlString, True, False)
 
-            Me.Calendar.BoldedDates = Nothing
+            Me.Calendar.RemoveAllBoldedDates()
+            Me.Calendar.UpdateBoldedDates()
             Me.lsvDates.Items.Clear()
 
             ' The list item is removed directly instead of reloading the list. The date views were

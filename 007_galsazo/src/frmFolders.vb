@@ -6,6 +6,11 @@ Public Class frmFolders
     ''' </summary>
     Dim isCancel As Boolean
     ''' <summary>
+    ''' The node selected when OK was clicked; Mono clears the tree's selection once the dialog
+    ''' closes, so GetFolder returns this one.
+    ''' </summary>
+    Dim oChosen As TreeNode
+    ''' <summary>
     ''' When True, selecting a "Desktop" node also enables OK.
     ''' </summary>
     Public SelectDeskTop As Boolean = False
@@ -59,10 +64,10 @@ Public Class frmFolders
             Return Values
         End If
 
-        ' OK is only enabled after a node is selected, so SelectedNode is set when the dialog
+        ' OK is only enabled after a node is selected, so oChosen is set when the dialog
         ' closes without cancelling.
-        Values(0) = tvFolders.SelectedNode.FullPath
-        Values(1) = GetDelimitedWord(tvFolders.SelectedNode.Tag, 2, ":")
+        Values(0) = oChosen.FullPath
+        Values(1) = GetDelimitedWord(oChosen.Tag, 2, ":")
 
         Return Values
 
@@ -105,6 +110,7 @@ Public Class frmFolders
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        oChosen = tvFolders.SelectedNode
         Me.Close()
     End Sub
 

@@ -119,9 +119,9 @@ Public Class frmRemoteAdmin
 
         ' A cancelled folder dialog leaves SelectedPath empty, which ends the add here.
         If sPath.Length = 0 Then Return
-        ' Only paths starting with two backslashes are accepted, because the PC name is later
-        ' taken from the UNC path.
-        If sPath.StartsWith("\\") = False Then
+        ' Only a UNC path, or a rooted path where the remote folder is mounted, is accepted,
+        ' because the PC name is later taken from the path.
+        If sPath.StartsWith("\\") = False And IO.Path.IsPathRooted(sPath) = False Then
             MessageBox.Show("Remote Administration requires the full UNC path of" & _
             "the remote system " & vbCrLf & _
             "e.g " & IO.Path.DirectorySeparatorChar & IO.Path.DirectorySeparatorChar & "MyServer" & _
@@ -180,8 +180,9 @@ Public Class frmRemoteAdmin
         Else
             Try
                 ' The third backslash-delimited word of the path is used as the PC name, both for
-                ' the registry call and as the return value.
-                sPC = GetDelimitedWord(sRemotePath, 3, "\")
+                ' the registry call and as the return value; a mounted path's separators count as
+                ' backslashes, so /mnt/server/... gives "server".
+                sPC = GetDelimitedWord(sRemotePath.Replace(IO.Path.DirectorySeparatorChar, "\"), 3, "\")
 
                 sCon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sRemotePath & "\crdlive.dat;Persist Security Info=False"
 

@@ -1,0 +1,101 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports galsazo
+Imports Xunit
+
+''' <summary>
+''' The editor's folder picker, smart folder menu, custom calendars and remote administration.
+''' </summary>
+Partial Public Class GalsazoTests
+
+    ''' <summary>
+    ''' Runs the user's part once the form of type T is shown, while the caller's modal dialog waits.
+    ''' </summary>
+    Private Sub WhenShown(Of T As Form)(ByVal userPart As Action(Of T))
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                If f Is Nothing OrElse f.Visible = False Then Return
+                                tm.Stop()
+                                userPart(f)
+                            End Sub
+        tm.Start()
+    End Sub
+
+    <Fact>
+    Public Sub FolderPickerReturnsTheFolderChosenWithOK()
+        StartAsMainDoes()
+        WhenShown(Of frmFolders)(Sub(f)
+                                     f.tvFolders.SelectedNode = f.tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Weekly")
+                                     f.cmdOK.PerformClick()
+                                 End Sub)
+
+        Dim chosen() As String = New frmFolders().GetFolder()
+
+        Assert.Equal("Desktop\Weekly", chosen(0))
+        Assert.Equal(CStr(Sql("SELECT FolderID FROM Folders WHERE FolderName = 'Weekly'")), chosen(1))
+    End Sub
+
+    <Fact>
+    Public Sub SmartFolderMenuOpensItsPropertiesWhichSave()
+        StartAsMainDoes()
+        Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'admin', '', 'Enabled', 'ALL')")
+        Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
+        Dim oUser As New clsMarsUsers
+        oUser.AddUser("admin", "secret", "Ad", "Min", "Administrator", True)
+        Dim oUI As New clsMarsUI
+        oUI.SaveRegistry("FirstRun", 0, False, "")
+        oUI.SaveRegistry("ShowTips", 0, False, "")
+        gImages = MarsCommon.InitImages
+        gVisible = True
+        _CheckAdminExists()
+        oMain = New frmMain
+        Try
+            oMain.Show()
+            Application.DoEvents()
+            Dim tree As TreeView = oWindow(0).tvSmartFolders
+            tree.SelectedNode = tree.Nodes(0)
+            ' The user's click on the smart folder, then the menu's Properties.
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {EventArgs.Empty})
+            WhenShown(Of frmSmartProp)(Sub(f)
+                                           f.txtDesc.Text = "Enabled schedules"
+                                           f.cmdOK.PerformClick()
+                                       End Sub)
+
+            tree.ContextMenuStrip.Items("mSmartProperties").PerformClick()
+
+            Assert.Equal("Enabled schedules", CStr(Sql("SELECT SmartDesc FROM SmartFolders WHERE SmartID = 600")))
+        Finally
+            oMain.Close()
+            oMain.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CalendarExplorerListsTheSavedCalendars()
+        StartAsMainDoes()
+        Sql("INSERT INTO CalendarAttr (CalendarID, CalendarDate, CalendarName) VALUES (610, @p0, 'Holidays')", Today.ToString("yyyy-MM-dd"))
+
+        Using f As New frmCalendarExplorer
+            f.Show()
+
+            Assert.Equal({"Holidays"}, f.lsvList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoteAdminConnectsToAMountedSystemFolder()
+        StartAsMainDoes()
+        ' The edition that the licence step would have set for this feature.
+        gnEdition = gEdition.ENTERPRISEPRO
+        Dim remote As String = Path.Combine(outDir, "server", "briletec")
+        Directory.CreateDirectory(remote)
+        File.Copy(dat, Path.Combine(remote, "crdlive.dat"))
+        Try
+            Assert.Equal(remote.Split("/"c)(2), New frmRemoteAdmin().ConnectRemote(remote))
+            Assert.Equal("", New frmRemoteAdmin().ConnectRemote(outDir))
+        Finally
+            gnEdition = Nothing
+        End Try
+    End Sub
+End Class
