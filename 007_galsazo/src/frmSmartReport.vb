@@ -392,9 +392,9 @@ Public Class frmSmartReport
             End If
 
             Me.myGrid.DataSource = oDS
-            ' Expand(-1) expands every row, and ParentRowsVisible below keeps the parent-row strip
-            ' shown.
-            myGrid.Expand(-1)
+            ' Row 0, the data set's only row, is expanded to its table link (Mono's Expand takes no
+            ' -1 for every row), and ParentRowsVisible below keeps the parent-row strip shown.
+            myGrid.Expand(0)
             myGrid.ColumnHeadersVisible = True
             myGrid.ReadOnly = True
             myGrid.ParentRowsVisible = True

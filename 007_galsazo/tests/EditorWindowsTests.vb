@@ -37,7 +37,7 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
-    Public Sub SmartFolderMenuOpensItsPropertiesWhichSave()
+    Public Sub SmartFolderMenuSavesItsPropertiesAndOpensItsReport()
         StartAsMainDoes()
         Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'admin', '', 'Enabled', 'ALL')")
         Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
@@ -65,6 +65,11 @@ Partial Public Class GalsazoTests
             tree.ContextMenuStrip.Items("mSmartProperties").PerformClick()
 
             Assert.Equal("Enabled schedules", CStr(Sql("SELECT SmartDesc FROM SmartFolders WHERE SmartID = 600")))
+
+            ' Print Report opens the smart folder's report in the editor.
+            tree.ContextMenuStrip.Items("mSmartPrint").PerformClick()
+
+            Assert.Contains(Application.OpenForms.OfType(Of frmSmartReport)(), Function(f) f.Visible)
         Finally
             oMain.Close()
             oMain.Dispose()
