@@ -1,7 +1,8 @@
 // Stand-in for Microsoft ActiveX Data Objects (ADODB), a COM library not available here.
 // A Jet connection (Provider=Microsoft.Jet.OLEDB.4.0;Data Source=F) opens the SQLite file F through
 // Mono.Data.Sqlite, with the Jet SQL the code sends rewritten (see Jet.cs); a DSN, "DSN=..." or MSDASQL
-// string opens System.Data.Odbc (unixODBC). Recordsets are buffered in memory, so RecordCount,
+// string opens System.Data.Odbc (unixODBC), on MariaDB with SQL Server's SQL rewritten (see MsSql.cs).
+// Recordsets are buffered in memory, so RecordCount,
 // MoveFirst and Filter work on any cursor, and can be saved to / opened from a plain XML file.
 using System;
 using System.Collections;
@@ -38,6 +39,7 @@ namespace ADODB
     {
         internal DbConnection Db;
         internal bool IsJet;
+        internal MsSql MsSql;  // on MariaDB, which stands in for the system database's SQL Server
         string _conStr = "";
 
         public ConnectModeEnum Mode { get; set; }
@@ -68,6 +70,7 @@ namespace ADODB
                 {
                     string n = k.Key.ToLowerInvariant();
                     if (n == "provider" || n == "persist security info" || n == "extended properties") continue;
+                    if ((n == "user id" || n == "password") && k.Value.Length == 0) continue;  // an empty login leaves the DSN's
                     odbc[n == "data source" ? "DSN" : n == "user id" ? "UID" : n == "password" ? "PWD" : k.Key] = k.Value;
                 }
                 if (!string.IsNullOrEmpty(UserID)) odbc["UID"] = UserID;
@@ -76,6 +79,7 @@ namespace ADODB
                 IsJet = false;
             }
             Db.Open();
+            MsSql = Db is OdbcConnection ? MsSql.For((OdbcConnection)Db) : null;
         }
 
         public void Close()
@@ -98,7 +102,7 @@ namespace ADODB
         {
             if (Db == null) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
             var cmd = Db.CreateCommand();
-            cmd.CommandText = IsJet ? Jet.Translate(sql, args) : sql;
+            cmd.CommandText = IsJet ? Jet.Translate(sql, args) : MsSql != null ? MsSql.Translate(sql) : sql;
             foreach (var v in args ?? new object[0])
             {
                 var p = cmd.CreateParameter();
@@ -395,7 +399,7 @@ namespace ADODB
                 cmd.Parameters.Add(p);
                 return _con.IsJet ? p.ParameterName : "?";
             };
-            Func<string, string> name = n => _con.IsJet ? "[" + n + "]" : n;
+            Func<string, string> name = n => _con.IsJet || _con.MsSql != null ? "[" + n + "]" : n;
             if (verb == "INSERT")
             {
                 var cols = Fields.List.Where(f => !(row[f.Ordinal] is DBNull)).ToList();
@@ -411,7 +415,7 @@ namespace ADODB
                 var where = Fields.List.Where(f => keys.Count == 0 ? !(orig[f.Ordinal] is byte[]) : keys.Contains(f.Name)).ToList();
                 sql.Append(" WHERE ").Append(string.Join(" AND ", where.Select(f => orig[f.Ordinal] is DBNull ? name(f.Name) + " IS NULL" : name(f.Name) + "=" + param(orig[f.Ordinal]))));
             }
-            cmd.CommandText = sql.ToString();
+            cmd.CommandText = _con.MsSql != null ? _con.MsSql.Translate(sql.ToString()) : sql.ToString();
             using (cmd) cmd.ExecuteNonQuery();
         }
 

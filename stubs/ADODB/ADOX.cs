@@ -51,7 +51,7 @@ namespace ADOX
                 }
             }
             else
-                using (var r = OdbcCatalog("SQLTABLES", null, null, null, null))
+                using (var r = OdbcCatalog("SQLTABLES", Database, null, null, null))
                     while (r.Read()) list.Add(new Table(this, Convert.ToString(r["TABLE_NAME"]), Convert.ToString(r["TABLE_TYPE"])));
             return list;
         }
@@ -77,7 +77,7 @@ namespace ADOX
             }
             else
             {
-                using (var r = OdbcCatalog("SQLCOLUMNS", null, null, table, null))
+                using (var r = OdbcCatalog("SQLCOLUMNS", Database, null, table, null))
                     while (r.Read())
                     {
                         int size;
@@ -97,6 +97,10 @@ namespace ADOX
                     while (r.Read()) list.Add(new Procedure(Convert.ToString(r["PROCEDURE_NAME"])));
             return list;
         }
+
+        // MariaDB lists every database's tables that the user may see; SQL Server, that it stands in
+        // for, lists the current database's.
+        string Database { get { return _con.MsSql != null ? _con.Db.Database : null; } }
 
         // The ODBC catalog functions (SQLTables, SQLColumns, SQLProcedures). System.Data.Odbc runs them
         // for GetSchema, which Mono cannot serve (its metadata resource is missing), so they are called

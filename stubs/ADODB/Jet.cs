@@ -77,8 +77,11 @@ namespace ADODB
                 else if (c == '&') sb.Append("||");
                 else sb.Append(c);
             }
-            sql = sb.ToString();
+            return TopToLimit(sb.ToString());
+        }
 
+        internal static string TopToLimit(string sql)
+        {
             // SELECT [DISTINCT] TOP n ... becomes SELECT [DISTINCT] ... LIMIT n at the end of that SELECT.
             Match m;
             while ((m = Top.Match(sql)).Success)
