@@ -98,8 +98,11 @@ namespace ADODB
                     sb.Append(c);
                 }
             }
-            sql = sb.ToString();
+            return TopToLimit(sb.ToString());
+        }
 
+        internal static string TopToLimit(string sql)
+        {
             // SELECT [DISTINCT] TOP n ... becomes SELECT [DISTINCT] ... LIMIT n at the end of that SELECT.
             Match m;
             while ((m = Top.Match(sql)).Success)
