@@ -13,30 +13,16 @@ Partial Public Class GalsazoTests
         AddDiskSchedule(Now.AddDays(1))
         ' The rest of what the schedule wizard writes and the properties window reads.
         Sql("UPDATE ScheduleAttr SET RepeatInterval = '0.25' WHERE ScheduleID = 501")
-        Assert.True(New clsMarsUsers().AddUser("admin", "secret", "Ad", "Min", "Administrator", True))
-        Dim oUI As New clsMarsUI
-        oUI.SaveRegistry("FirstRun", 0, False, "")
-        oUI.SaveRegistry("ShowTips", 0, False, "")
-        gImages = MarsCommon.InitImages
-        gVisible = True
-        _CheckAdminExists()
-        oMain = New frmMain
+        AddAdminOfAnInstalledSystem()
+        ShowEditor()
         Try
-            oMain.Show()
-            Dim pump = Sub()
-                           For i As Integer = 1 To 20
-                               Application.DoEvents()
-                               Threading.Thread.Sleep(50)
-                           Next
-                       End Sub
-            pump()
             Dim oWin As frmWindow = oWindow(0)
             oWin.tvFolders.SelectedNode = oWin.tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Daily")
-            pump()
+            Pump()
             Assert.False(oMain.dock.btnProperties.Enabled)
 
             oWin.lsvWindow.Items.Cast(Of ListViewItem).First(Function(n) n.Text = "Daily Sales").Selected = True
-            pump()
+            Pump()
             Assert.True(oMain.dock.btnProperties.Enabled)
             Assert.True(oMain.dock.btnDesign.Enabled)
 

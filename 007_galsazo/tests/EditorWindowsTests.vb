@@ -41,18 +41,9 @@ Partial Public Class GalsazoTests
         StartAsMainDoes()
         Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'admin', '', 'Enabled', 'ALL')")
         Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
-        Dim oUser As New clsMarsUsers
-        oUser.AddUser("admin", "secret", "Ad", "Min", "Administrator", True)
-        Dim oUI As New clsMarsUI
-        oUI.SaveRegistry("FirstRun", 0, False, "")
-        oUI.SaveRegistry("ShowTips", 0, False, "")
-        gImages = MarsCommon.InitImages
-        gVisible = True
-        _CheckAdminExists()
-        oMain = New frmMain
+        AddAdminOfAnInstalledSystem()
+        ShowEditor()
         Try
-            oMain.Show()
-            Application.DoEvents()
             Dim tree As TreeView = oWindow(0).tvSmartFolders
             tree.SelectedNode = tree.Nodes(0)
             ' The user's click on the smart folder, then the menu's Properties.

@@ -32,17 +32,9 @@ Partial Public Class GalsazoTests
                            End Sub
         t.Start()
 
-        gImages = MarsCommon.InitImages
-        gVisible = True
-        _CheckAdminExists()
-        oMain = New frmMain
+        ShowEditor()
+        t.Stop()
         Try
-            oMain.Show()
-            t.Stop()
-            For i As Integer = 1 To 20
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Next
 
             Assert.True(optionsShown)
             Assert.True(oMain.Visible)

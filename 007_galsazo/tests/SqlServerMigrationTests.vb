@@ -39,9 +39,7 @@ Partial Public Class GalsazoTests
     Public Sub MigrationMovesTheSystemToTheDsnAndBack()
         StartAsMainDoes()
         AddDiskSchedule(Now.AddDays(1))
-        Assert.True(New clsMarsUsers().AddUser("admin", "secret", "Ad", "Min", "Administrator", True))
-        clsMarsUI.MainUI.SaveRegistry("FirstRun", 0, False, "")
-        clsMarsUI.MainUI.SaveRegistry("ShowTips", 0, False, "")
+        AddAdminOfAnInstalledSystem()
 
         MigrateToDsn()
 
@@ -51,18 +49,10 @@ Partial Public Class GalsazoTests
         gConType = clsMarsUI.MainUI.ReadRegistry("ConType", "DAT")
         sCon = clsMarsUI.MainUI.ReadRegistry("ConString", "")
         clsMarsData.DataItem.OpenMainDataConnection()
-        gImages = MarsCommon.InitImages
-        gVisible = True
-        _CheckAdminExists()
         ' The edition that the licence step (link.exe, not here) gives a system on SQL Server/ODBC.
         gnEdition = gEdition.ENTERPRISE
-        oMain = New frmMain
         Try
-            oMain.Show()
-            For i As Integer = 1 To 20
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Next
+            ShowEditor()
             Assert.Equal("Connection : SQL Server/ODBC", oMain.DotNetBarManager1.GetItem("taskCon", True).Text)
             Assert.Contains("Daily", oWindow(0).tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Finally
