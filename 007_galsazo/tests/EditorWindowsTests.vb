@@ -7,21 +7,6 @@ Imports Xunit
 ''' The editor's folder picker, smart folder menu, custom calendars and remote administration.
 ''' </summary>
 Partial Public Class GalsazoTests
-
-    ''' <summary>
-    ''' Runs the user's part once the form of type T is shown, while the caller's modal dialog waits.
-    ''' </summary>
-    Private Sub WhenShown(Of T As Form)(ByVal userPart As Action(Of T))
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                If f Is Nothing OrElse f.Visible = False Then Return
-                                tm.Stop()
-                                userPart(f)
-                            End Sub
-        tm.Start()
-    End Sub
-
     <Fact>
     Public Sub FolderPickerReturnsTheFolderChosenWithOK()
         StartAsMainDoes()

@@ -63,21 +63,16 @@ Partial Public Class GalsazoTests
         AddEvent(820, "On mail")
 
         ' The user's part: the mailbox and a rule on the subject, then OK.
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim f As Form = Application.OpenForms.OfType(Of frmEventEmailExists)().FirstOrDefault()
-                               If f Is Nothing Then Return
-                               t.Stop()
-                               Dim boxes() As TextBox = f.Controls.OfType(Of TextBox)().ToArray()
-                               boxes(0).Text = "invoices"
-                               boxes(1).Text = "127.0.0.1:20620"
-                               boxes(2).Text = "reports"
-                               boxes(3).Text = "secret"
-                               boxes(4).Text = "invoice"
-                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Add rule").PerformClick()
-                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
-                           End Sub
-        t.Start()
+        WhenShown(Of frmEventEmailExists)(Sub(f)
+                                              Dim boxes() As TextBox = f.Controls.OfType(Of TextBox)().ToArray()
+                                              boxes(0).Text = "invoices"
+                                              boxes(1).Text = "127.0.0.1:20620"
+                                              boxes(2).Text = "reports"
+                                              boxes(3).Text = "secret"
+                                              boxes(4).Text = "invoice"
+                                              f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Add rule").PerformClick()
+                                              f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
+                                          End Sub)
         Call New frmEventEmailExists().AddCondition(820, 1)
 
         ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
