@@ -108,11 +108,10 @@ Public Class clsListener
 
             recvdData = returndata
 
-            'each item is processed by its own listener, so the next one received can't change its data
+            'each item is started before the next is accepted (a queued one waits in the listener's
+            'backlog), so two items never share the data connection or this listener's data at once
             If recvdData.IndexOf(";") > -1 Then
-                Dim oRunner As New clsListener With {.m_recievedData = returndata}
-                Dim oProcThread As New Threading.Thread(AddressOf oRunner.ProcessData)
-                oProcThread.Start()
+                ProcessData()
             End If
 
             tcpClient.Close()
