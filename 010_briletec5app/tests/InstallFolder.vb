@@ -21,7 +21,7 @@ Public Module InstallFolder
 
     ''' <summary>An Xvfb display that the test alone uses; display gets its name (":N").</summary>
     Public Function StartDisplay(ByRef display As String) As Process
-        Dim xvfb As Process = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim xvfb As Process = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp -noreset") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         display = ":" & xvfb.StandardOutput.ReadLine().Trim()
         Return xvfb
     End Function
