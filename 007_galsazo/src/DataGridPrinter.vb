@@ -19,16 +19,26 @@ Public Class DataGridPrinter
     End Sub
 
     Public Function DrawDataGrid(ByVal g As Graphics) As Boolean
-        Dim oBounds As Rectangle = oDocument.DefaultPageSettings.Bounds
+        ' The paper, turned for landscape (Mono's PageSettings.Bounds gives the area inside the margins).
+        Dim oPaper As Printing.PaperSize = oDocument.DefaultPageSettings.PaperSize
+        Dim oBounds As Rectangle = If(oDocument.DefaultPageSettings.Landscape, New Rectangle(0, 0, oPaper.Height, oPaper.Width), New Rectangle(0, 0, oPaper.Width, oPaper.Height))
         Dim oMargins As Printing.Margins = oDocument.DefaultPageSettings.Margins
-        Dim nLeft As Integer = oMargins.Left
-        Dim nWidth As Integer = oBounds.Width - oMargins.Left - oMargins.Right
-        Dim nBottom As Integer = oBounds.Height - oMargins.Bottom
+        ' The page settings are in hundredths of an inch. Mono places text in the surface's own unit
+        ' whatever the page unit (text in a rectangle is then lost), so a print is drawn in points, the
+        ' print surface's unit, and a preview in the Display unit, its bitmap's pixel.
+        Dim nScale As Single = 1
+        If oDocument.PrintController.IsPreview = False Then
+            g.PageUnit = GraphicsUnit.Point
+            nScale = 0.72F
+        End If
+        Dim nLeft As Integer = CInt(oMargins.Left * nScale)
+        Dim nWidth As Integer = CInt((oBounds.Width - oMargins.Left - oMargins.Right) * nScale)
+        Dim nBottom As Integer = CInt((oBounds.Height - oMargins.Bottom) * nScale)
         Dim oFont As Font = oGrid.Font
         Dim nRowHeight As Integer = CInt(oFont.GetHeight(g)) + 6
         Dim nCols As Integer = Math.Max(1, oTable.Columns.Count)
         Dim nColWidth As Integer = nWidth \ nCols
-        Dim y As Integer = oMargins.Top
+        Dim y As Integer = CInt(oMargins.Top * nScale)
         Dim i As Integer
 
         Using oBold As New Font(oFont, FontStyle.Bold)

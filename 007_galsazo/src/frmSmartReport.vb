@@ -1021,10 +1021,15 @@ Public Class frmSmartReport
                 ' instead of where the last print stopped.
                 Me.DataGridPrinter1.PageNumber = 1
                 Me.DataGridPrinter1.RowCount = 0
+                ' Mono's preview and print dialogs leave their controller on the document and reuse
+                ' one they find, so each starts from a plain one: else a print after a preview goes to
+                ' the preview, and a preview after a print to the printer.
+                Me.PrintDocument1.PrintController = New StandardPrintController
                 Me.PrintPreviewDialog1.ShowDialog()
             Case "btnprint"
                 Me.DataGridPrinter1.PageNumber = 1
                 Me.DataGridPrinter1.RowCount = 0
+                Me.PrintDocument1.PrintController = New StandardPrintController
                 ' Printing starts only when the user confirms the dialog; the reset above makes it
                 ' begin at the first row.
                 Me.PrintDialog1.Document = Me.PrintDocument1

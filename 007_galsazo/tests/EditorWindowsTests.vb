@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports galsazo
 Imports Xunit
@@ -22,8 +23,9 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
-    Public Sub SmartFolderMenuSavesItsPropertiesAndOpensItsReport()
+    Public Sub SmartFolderMenuSavesItsPropertiesAndPrintsItsReport()
         StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
         Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'admin', '', 'Enabled', 'ALL')")
         Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
         AddAdminOfAnInstalledSystem()
@@ -42,10 +44,20 @@ Partial Public Class GalsazoTests
 
             Assert.Equal("Enabled schedules", CStr(Sql("SELECT SmartDesc FROM SmartFolders WHERE SmartID = 600")))
 
-            ' Print Report opens the smart folder's report in the editor.
+            ' Print Report opens the smart folder's report in the editor; its toolbar's Preview shows
+            ' it, then Print prints it on the printer that the print dialog offers.
             tree.ContextMenuStrip.Items("mSmartPrint").PerformClick()
+            Dim toolbar As ToolStrip = Application.OpenForms.OfType(Of frmSmartReport)().First(Function(f) f.Visible).dtMan.Bars("bar1").Controls.OfType(Of ToolStrip)().First()
+            WhenShown(Of PrintPreviewDialog)(Sub(f) f.Close())
+            toolbar.Items("btnPreview").PerformClick()
+            WhenShown(Of Form)(Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick(), "Print")
 
-            Assert.Contains(Application.OpenForms.OfType(Of frmSmartReport)(), Function(f) f.Visible)
+            toolbar.Items("btnPrint").PerformClick()
+
+            ' The printed page's text: the strings that its PostScript shows.
+            Dim shown As String = String.Concat(Regex.Matches(File.ReadAllText(Directory.GetFiles(outDir, "*.ps").Single()), "\[([^\]]*)\]\s*TJ").Cast(Of Match)().
+                                                Select(Function(line) String.Concat(Regex.Matches(line.Groups(1).Value, "\(([^)]*)\)").Cast(Of Match)().Select(Function(m) m.Groups(1).Value)) & vbLf))
+            Assert.Equal("Schedule Type" & vbLf & "Name" & vbLf & "Owner" & vbLf & "Single Schedule" & vbLf & "Daily Sales" & vbLf & "BRILETECAdmin" & vbLf & "Page 1" & vbLf, shown)
         Finally
             oMain.Close()
             oMain.Dispose()
