@@ -831,8 +831,13 @@ ErrorHandler:
                     Loop
                 End If
 
-                clsMarsData.WriteData("UPDATE CodeGen SET CodeValue = " & _
-                sValue + 1, False, True)
+                ' The value is taken only where the counter still holds what was read, so two
+                ' processes that read it at once never both take it: the one that lost reads again.
+                Dim nTaken As Object = 0
+
+                clsMarsData.MakeCommand("UPDATE CodeGen SET CodeValue = ? WHERE CodeValue = ?", sValue + 1, oRs(0).Value).Execute(nTaken)
+
+                If nTaken = 0 Then Return CreateDataID(tableName, keyColumn)
 
             End If
 

@@ -82,7 +82,7 @@ Partial Public Class GalsazoTests
         Assert.True(CDate(Sql("SELECT LastPolled FROM EventConditions WHERE EventID = 820")) > Now.AddMinutes(-1))
     End Sub
 
-    <Fact(Skip:="Flaky: in about one full run in four, one of the two automations handed over at once is never run or recorded (issue 14 stays open until it is found)")>
+    <Fact>
     Public Sub ClusterMasterHandsDueItemsToItsSlave()
         ' The slave is a second install, in dir/slave, pointed at the master's folder, dir.
         Dim slave As String = Path.Combine(dir, "slave")
@@ -115,7 +115,8 @@ Partial Public Class GalsazoTests
         Using listener As Process = Process.Start(p)
             Try
                 For i As Integer = 1 To 60
-                    If Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(l) l.Port = 20621) Then Exit For
+                    ' Mono lists a closed connection that still waits on the port (TIME_WAIT) as a listener, so the state is asked.
+                    If Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Any(Function(c) c.LocalEndPoint.Port = 20621 AndAlso c.State = Net.NetworkInformation.TcpState.Listen) Then Exit For
                     Threading.Thread.Sleep(500)
                 Next
                 RunEngine("-hide")

@@ -142,6 +142,14 @@ namespace ADODB
             return new Parameter { Name = Name, Type = Type, Direction = Direction, Size = Size, Value = Value };
         }
 
+        // Runs CommandText with its parameters; RecordsAffected gets the number of rows an action query changed.
+        public Recordset Execute(ref object RecordsAffected)
+        {
+            var rs = new Recordset();
+            RecordsAffected = rs.Load(ActiveConnection, CommandText, Values());
+            return rs;
+        }
+
         internal List<object> Values()
         {
             return Parameters.List.Select(p => p.Value == null || p.Value is DBNull || p.Type == DataTypeEnum.adEmpty ? p.Value
@@ -262,7 +270,7 @@ namespace ADODB
 
         static readonly Regex SingleTable = new Regex(@"^\s*SELECT\s.*?\sFROM\s+(\[[^\]]+\]|[\w.]+)\s*(WHERE\s.*|ORDER\s.*)?$", RegexOptions.IgnoreCase | RegexOptions.Singleline);
 
-        internal void Load(Connection con, string sql, IList<object> args = null)
+        internal int Load(Connection con, string sql, IList<object> args = null)
         {
             _con = con; _source = sql; _args = args;
             var single = SingleTable.Match(sql);
@@ -271,7 +279,7 @@ namespace ADODB
             using (var cmd = con.Command(sql, args))
             using (var r = cmd.ExecuteReader())
             {
-                if (r.FieldCount == 0) { IsOpen = false; return; }
+                if (r.FieldCount == 0) { IsOpen = false; return r.RecordsAffected; }
                 var schema = r.GetSchemaTable();
                 for (int i = 0; i < r.FieldCount; i++)
                     Fields.List.Add(new Field(this, i, r.GetName(i), TypeOf(r.GetFieldType(i)), Convert.ToInt32(schema.Rows[i]["ColumnSize"])));
@@ -288,6 +296,7 @@ namespace ADODB
             }
             IsOpen = true;
             ApplyFilter();
+            return -1;
         }
 
         internal static DataTypeEnum TypeOf(Type t)
