@@ -835,7 +835,8 @@ ErrorHandler:
                 ' processes that read it at once never both take it: the one that lost reads again.
                 Dim nTaken As Object = 0
 
-                clsMarsData.MakeCommand("UPDATE CodeGen SET CodeValue = ? WHERE CodeValue = ?", sValue + 1, oRs(0).Value).Execute(nTaken)
+                clsMarsData.MakeCommand("UPDATE CodeGen SET CodeValue = " & _
+                sValue + 1 & " WHERE CodeValue = ?", oRs(0).Value).Execute(nTaken)
 
                 If nTaken = 0 Then Return CreateDataID(tableName, keyColumn)
 
