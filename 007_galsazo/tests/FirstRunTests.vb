@@ -54,26 +54,9 @@ Partial Public Class GalsazoTests
         Finally
             oMain.Close()
             oMain.Dispose()
-            StopStartedPrograms()
+            InstallFolder.StopPrograms(dir)
             Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("BRILETEC", False)
             Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("CRDMON", False)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' Ends, by process ID, what the scheduler's start left running from this folder: the watchdog
-    ''' first (it would start crdapp.exe again), then crdapp.exe, then an engine it started.
-    ''' </summary>
-    Private Sub StopStartedPrograms()
-        For Each exe As String In {"crdappmon.exe", "crdapp.exe", "briletec.exe"}
-            For Each p As Process In crdappmon.AppProcesses.Running(dir, exe)
-                If p.Id = Process.GetCurrentProcess().Id Then Continue For
-                Try
-                    p.Kill()
-                    p.WaitForExit(5000)
-                Catch
-                End Try
-            Next
-        Next
     End Sub
 End Class

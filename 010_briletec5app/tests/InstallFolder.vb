@@ -4,7 +4,7 @@ Imports System.IO
 ''' For tests that run the programs as a user would: a fresh install folder copied from the repo's
 ''' bin/ (which the solution's build fills) to a lower-case temporary path, a display of the test's
 ''' own for their windows, and xdotool to answer their message boxes there. Shared by the tests of
-''' 003, 006 and 010.
+''' 003, 006 and 010, and 007's first run, which stops what it started with StopPrograms.
 ''' </summary>
 Public Module InstallFolder
     ''' <summary>A copy of bin/ as built, without a system database, debug files or logs.</summary>
@@ -60,10 +60,9 @@ Public Module InstallFolder
 
     ''' <summary>
     ''' Ends, by process ID, what runs from the folder: the watchdog first (it would start
-    ''' crdapp.exe again), then the other programs; then the display, and removes the folder (with
-    ''' rm: a name holding "\" can't be reached through MONO_IOMAP).
+    ''' crdapp.exe again), then the other programs.
     ''' </summary>
-    Public Sub Remove(ByVal folder As String, ByVal xvfb As Process)
+    Public Sub StopPrograms(ByVal folder As String)
         For Each exe As String In {"crdappmon.exe", "crdapp.exe", "briletec.exe", "nineorten.exe", "ServiceMonitor.exe"}
             For Each p As Process In AppProcesses.Running(folder, exe)
                 Try
@@ -73,6 +72,14 @@ Public Module InstallFolder
                 End Try
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Stops the folder's programs, then the display, and removes the folder (with rm: a name
+    ''' holding "\" can't be reached through MONO_IOMAP).
+    ''' </summary>
+    Public Sub Remove(ByVal folder As String, ByVal xvfb As Process)
+        StopPrograms(folder)
         If xvfb IsNot Nothing Then xvfb.Kill()
         Process.Start("rm", "-rf """ & folder & """").WaitForExit()
     End Sub
