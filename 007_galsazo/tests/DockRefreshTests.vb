@@ -68,4 +68,26 @@ Partial Public Class GalsazoTests
 
         Assert.IsType(Of DBNull)(Sql("SELECT LastRefreshed FROM ReportAttr WHERE ReportID = 500"))
     End Sub
+
+    <Fact>
+    Public Sub CustomCalendarDatesKeepTheirWrittenFormSoTheNextDateIsAfterToday()
+        StartAsMainDoes()
+        ' The edition that the licence step would have set for custom calendars.
+        gnEdition = gEdition.ENTERPRISEPRO
+        Try
+            ' The user's part: pick today and next week, OK, and close the message that it is saved
+            ' (captioned with the program's product name).
+            WhenShown(Of frmAddCalendar)(Sub(f)
+                                             f.oCal.SetDate(Today)
+                                             f.oCal.SetDate(Today.AddDays(7))
+                                             f.cmdOK.PerformClick()
+                                         End Sub)
+            WhenShown(Of Form)(Sub(f) f.Close(), "briletec")
+            Assert.Equal("Holidays", New frmAddCalendar().AddCalendar("Holidays"))
+        Finally
+            gnEdition = Nothing
+        End Try
+
+        Assert.Equal(Today.AddDays(7), CDate(clsMarsScheduler.globalItem.GetCustomNextRunDate("Holidays")))
+    End Sub
 End Class
