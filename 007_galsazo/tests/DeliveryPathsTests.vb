@@ -51,15 +51,19 @@ Partial Public Class GalsazoTests
 
     <Fact>
     Public Sub BackupOnTheCommandLineTakesAPathOfThisPlatform()
+        ' A fresh install, with the folders the build ships.
+        Dim install As String = InstallFolder.Fresh(dir)
         Dim target As String = Path.Combine(outDir, "backup")
+        Try
+            RunEngine("-b/" & target, install)
 
-        RunEngine("-b/" & target)
-
-        Assert.True(Directory.Exists(target), ErrorLog())
-        Dim backup As String = Directory.GetDirectories(target, "Backup*").Single()
-        Assert.True(File.Exists(Path.Combine(backup, "crdlive.dat")))
-        ' The install's Cache folder is copied too, and nothing fails.
-        Assert.True(Directory.Exists(Path.Combine(backup, "Cache")))
-        Assert.Equal("", ErrorLog())
+            Dim log As String = Path.Combine(install, "crderror.log")
+            Assert.False(File.Exists(log), If(File.Exists(log), File.ReadAllText(log), ""))
+            Dim backup As String = Directory.GetDirectories(target, "Backup*").Single()
+            Assert.True(File.Exists(Path.Combine(backup, "crdlive.dat")))
+            Assert.True(Directory.Exists(Path.Combine(backup, "Cache")))
+        Finally
+            InstallFolder.Remove(install, Nothing)
+        End Try
     End Sub
 End Class

@@ -10,13 +10,20 @@ Imports Xunit
 ''' send-to override, and the lists that show each schedule's status.
 ''' </summary>
 Partial Public Class GalsazoTests
+    ''' <summary>The port, free when the test began, where WithMailServer listens.</summary>
+    Private mailPort As Integer
+
     ''' <summary>
-    ''' Mail goes by SMTP to this machine's port 20325, where WithMailServer listens.
+    ''' Mail goes by SMTP to this machine's mailPort.
     ''' </summary>
     Private Sub UseMailServer()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        mailPort = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
         File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
                           "<setting name=""ErrorHandle""><value>log</value></setting><setting name=""MailType""><value>SMTP</value></setting>" &
-                          "<setting name=""SMTPServer""><value>127.0.0.1:20325</value></setting>" &
+                          "<setting name=""SMTPServer""><value>127.0.0.1:" & mailPort & "</value></setting>" &
                           "<setting name=""SMTPSenderAddress""><value>briletec@localhost</value></setting></settings>")
         ' Main's _SetGlobalVars reads the mail type from those settings.
         MailType = gMailType.SMTP
@@ -35,11 +42,11 @@ Partial Public Class GalsazoTests
     End Sub
 
     ''' <summary>
-    ''' Runs the action while a mail server listens on 127.0.0.1:20325; returns what the mails
+    ''' Runs the action while a mail server listens on 127.0.0.1:mailPort; returns what the mails
     ''' carried (envelope and DATA).
     ''' </summary>
     Private Function WithMailServer(ByVal run As Action) As String
-        Dim listener As New TcpListener(IPAddress.Loopback, 20325)
+        Dim listener As New TcpListener(IPAddress.Loopback, mailPort)
         Dim mail As New Text.StringBuilder
         listener.Start()
         Dim server As Threading.Tasks.Task = Threading.Tasks.Task.Run(
@@ -114,6 +121,9 @@ Partial Public Class GalsazoTests
         Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, PackOrderID) VALUES (521, 'Ledger', 0, 520, 1)")
         Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, Status) VALUES (522, 520, 521, 1)")
         StartAsMainDoes()
+        ' The administrator, logged in as the login window does.
+        gUser = "admin"
+        gRole = "Administrator"
 
         ' The explorer: a folder's schedules, each with the icon of its state, and a package's reports.
         Dim win As New frmWindow

@@ -4,10 +4,11 @@ Imports System.IO
 ''' For tests that run the programs as a user would: a fresh install folder copied from the repo's
 ''' bin/ (which the solution's build fills) to a lower-case temporary path, a display of the test's
 ''' own for their windows, and xdotool to answer their message boxes there. Shared by the tests of
-''' 003, 006 and 010, and 007's first run, which stops what it started with StopPrograms.
+''' 003, 006 and 010, and 007's: its first run stops what it started with StopPrograms, its backup
+''' runs in a fresh install.
 ''' </summary>
 Public Module InstallFolder
-    ''' <summary>A copy of bin/ as built, without a system database, debug files or logs.</summary>
+    ''' <summary>A copy of bin/ as built, its folders empty, without a system database, debug files or logs.</summary>
     Public Function Fresh(ByVal testDir As String) As String
         Dim bin As String = Path.GetFullPath(Path.Combine(testDir, "..", "..", "..", "..", "bin"))
         Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "install" & Guid.NewGuid().ToString("N"))).FullName
@@ -15,6 +16,9 @@ Public Module InstallFolder
             Dim name As String = Path.GetFileName(f)
             If name = "crdlive.dat" OrElse name.EndsWith(".pdb") OrElse name.EndsWith(".info") OrElse name.EndsWith(".log") Then Continue For
             File.Copy(f, Path.Combine(folder, name))
+        Next
+        For Each d As String In Directory.GetDirectories(bin)
+            Directory.CreateDirectory(Path.Combine(folder, Path.GetFileName(d)))
         Next
         Return folder
     End Function
