@@ -99,8 +99,7 @@ Public Class NineOrTenTests
             Next
             Assert.True(File.Exists(info), "crdapp.exe did not run")
             ' The one nineorten started runs, not one that the watchdog started in its place.
-            Dim parentOf = Function(p As Process) CInt(File.ReadAllText("/proc/" & p.Id & "/stat").Split(")"c).Last().Trim().Split(" "c)(1))
-            Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) parentOf(p) = nineorten.Id)
+            Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) InstallFolder.ParentOf(p) = nineorten.Id)
             Assert.Single(AppProcesses.Running(folder, "crdappmon.exe"))
             Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "interop11.dll")), File.ReadAllBytes(engine))
         Finally

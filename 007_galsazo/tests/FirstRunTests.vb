@@ -49,7 +49,8 @@ Partial Public Class GalsazoTests
                 Threading.Thread.Sleep(100)
             Next
             Assert.True(File.Exists(info), "crdapp.exe did not run")
-            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdapp.exe"))
+            ' The one the editor started runs, not one that the watchdog started in its place.
+            Assert.Contains(crdappmon.AppProcesses.Running(dir, "crdapp.exe"), Function(p) InstallFolder.ParentOf(p) = Process.GetCurrentProcess().Id)
             Assert.Single(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))
         Finally
             oMain.Close()

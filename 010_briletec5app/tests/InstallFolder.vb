@@ -46,7 +46,7 @@ Public Module InstallFolder
         Return Xdotool(display, "key Return", 10000)
     End Function
 
-    Private Function Xdotool(ByVal display As String, ByVal args As String, ByVal timeout As Integer) As Boolean
+    Public Function Xdotool(ByVal display As String, ByVal args As String, ByVal timeout As Integer) As Boolean
         Dim psi As New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         psi.EnvironmentVariables("DISPLAY") = display
         Using p As Process = Process.Start(psi)
@@ -56,6 +56,11 @@ Public Module InstallFolder
             End If
             Return p.ExitCode = 0
         End Using
+    End Function
+
+    ''' <summary>The ID of the process that started p.</summary>
+    Public Function ParentOf(ByVal p As Process) As Integer
+        Return CInt(File.ReadAllText("/proc/" & p.Id & "/stat").Split(")"c).Last().Trim().Split(" "c)(1))
     End Function
 
     ''' <summary>
