@@ -57,6 +57,7 @@ Partial Public Class GalsazoTests
             Assert.Contains("Daily", oWindow(0).tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Finally
             gnEdition = 0
+            gVisible = False
             oMain.Close()
             oMain.Dispose()
         End Try
@@ -66,6 +67,10 @@ Partial Public Class GalsazoTests
         Assert.True(clsMigration.MigrateSystem(clsMigration.m_datConString, "", ""), ErrorLog())
         Assert.Equal("Daily Sales", CStr(Sql("SELECT ReportTitle FROM ReportAttr WHERE ReportID = 500")))
         Assert.Equal("Administrator", CStr(Sql("SELECT UserRole FROM BRILETECUsers WHERE UserID = 'admin'")))
+
+        ' The system back on the file goes to the DSN again.
+        StartAsMainDoes()
+        MigrateToDsn()
     End Sub
 
     <Fact>
@@ -79,5 +84,60 @@ Partial Public Class GalsazoTests
 
         Assert.True(File.Exists(Path.Combine(outDir, "Daily Sales.pdf")), ErrorLog())
         Assert.True(CDate(DsnValue("SELECT NextRun FROM ScheduleAttr WHERE ScheduleID = 501")) > Now)
+    End Sub
+
+    ''' <summary>
+    ''' The scheduler service crdsvc.exe, started beside briletec.exe as the README says, counts the
+    ''' due schedule on the DSN and starts the engine, which runs it.
+    ''' </summary>
+    <Fact>
+    Public Sub SchedulerServiceRunsADueScheduleOnTheDsn()
+        StartAsMainDoes()
+        AddDiskSchedule(Now.AddMinutes(-5))
+        MigrateToDsn()
+        File.Delete(dat)
+        Dim debug As String = Path.Combine(dir, "schedulesToRun.debug")
+        File.Delete(debug)
+
+        Using svc As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -l:""" & Path.Combine(outDir, "crdsvc.lock") & """ -d:""" & dir & """ crdsvc.exe") With {.UseShellExecute = False})
+            Try
+                Dim pdf As String = Path.Combine(outDir, "Daily Sales.pdf")
+                For i As Integer = 1 To 600
+                    If File.Exists(pdf) Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                Assert.True(File.Exists(pdf), ErrorLog())
+                Assert.Contains("501 added to queue", File.ReadAllText(debug))
+            Finally
+                svc.Kill()
+                InstallFolder.StopPrograms(dir)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Tools → Update ODBC Login Info on the system on the DSN: the login typed opens the DSN (Connect),
+    ''' finds the system's tables there (OK), and is saved as the connection string of the next start.
+    ''' </summary>
+    <Fact>
+    Public Sub OdbcLoginUpdateSavesTheLoginItCheckedOnTheDsn()
+        StartAsMainDoes()
+        MigrateToDsn()
+        WhenShown(Of frmODBCLogin)(Sub(f)
+                                       f.UcDSN.txtUserID.Text = "briletec"
+                                       f.UcDSN.txtPassword.Text = "briletec"
+                                       f.cmdTest.PerformClick()
+                                       f.cmdOK.PerformClick()
+                                       ' OK leaves the window open when its check fails.
+                                       If f.DialogResult = DialogResult.None Then f.cmdCancel.PerformClick()
+                                   End Sub)
+        ' "The new login information will take effect after BRILETEC is restarted", in a message box
+        ' captioned with the program's product name.
+        WhenShown(Of Form)(Sub(f) f.Close(), GetType(frmODBCLogin).Assembly.GetName().Name)
+
+        Assert.True(New frmODBCLogin().EditLogins(), ErrorLog())
+
+        Assert.Equal("Provider=MSDASQL.1;Password=briletec;Persist Security Info=True;User ID=briletec;Data Source=" & Dsn,
+                     CStr(clsMarsUI.MainUI.ReadRegistry("ConString", "")))
     End Sub
 End Class

@@ -282,7 +282,10 @@ namespace ADODB
                 if (r.FieldCount == 0) { IsOpen = false; return r.RecordsAffected; }
                 var schema = r.GetSchemaTable();
                 for (int i = 0; i < r.FieldCount; i++)
-                    Fields.List.Add(new Field(this, i, r.GetName(i), TypeOf(r.GetFieldType(i)), Convert.ToInt32(schema.Rows[i]["ColumnSize"])));
+                {
+                    int size = Convert.ToInt32(schema.Rows[i]["ColumnSize"]);
+                    Fields.List.Add(new Field(this, i, r.GetName(i), TypeOf(r.GetFieldType(i)), con.MsSql != null ? con.MsSql.Size(size, r.GetFieldType(i)) : size));
+                }
                 while (r.Read())
                 {
                     var row = new object[r.FieldCount];

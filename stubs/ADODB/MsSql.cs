@@ -3,7 +3,7 @@
 // database dbo (the dbo. owner). Here table names take the case they were created with (SQL Server
 // finds them in any case), the column Repeat (a word MariaDB reserves) is bracketed, SELECT TOP n
 // becomes LIMIT n, GetDate() becomes NOW(), DATEDIFF(unit, a, b) counts the unit's boundaries crossed
-// as SQL Server does, and '\' in text is a plain character.
+// as SQL Server does, and '\' in text is a plain character. A text column's size is given in characters.
 using System;
 using System.Collections.Generic;
 using System.Data.Odbc;
@@ -16,6 +16,7 @@ namespace ADODB
     {
         readonly OdbcConnection _db;
         Dictionary<string, string> _tables;
+        int _charBytes;  // the most bytes a character takes in the results' character set
 
         MsSql(OdbcConnection db) { _db = db; }
 
@@ -27,9 +28,13 @@ namespace ADODB
             {
                 cmd.CommandText = "SET SESSION sql_mode = CONCAT(@@sql_mode, ',NO_BACKSLASH_ESCAPES')";
                 cmd.ExecuteNonQuery();
+                cmd.CommandText = "SELECT MAXLEN FROM information_schema.CHARACTER_SETS WHERE CHARACTER_SET_NAME = @@character_set_results";
+                return new MsSql(db) { _charBytes = Convert.ToInt32(cmd.ExecuteScalar() ?? 1) };
             }
-            return new MsSql(db);
         }
+
+        // A text column's size in characters, as SQL Server's driver gives it; MariaDB's gives its bytes.
+        internal int Size(int size, Type type) { return type == typeof(string) ? size / _charBytes : size; }
 
         static readonly Regex Func = new Regex(@"\G(GETDATE\s*\(\s*\)|DATEDIFF\s*\(\s*(\w+)\s*,)", RegexOptions.IgnoreCase);
         static readonly Regex TableDdl = new Regex(@"^\s*(CREATE|DROP|ALTER|RENAME)\s+TABLE\b", RegexOptions.IgnoreCase);
