@@ -93,11 +93,7 @@ Public Class NineOrTenTests
 
             ' crdapp.exe writes its status file once its start (5 s) is over.
             Dim info As String = Path.Combine(folder, "bgservice.info")
-            For i As Integer = 1 To 300
-                If File.Exists(info) Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.True(File.Exists(info), "crdapp.exe did not run")
+            Assert.True(InstallFolder.WaitFor(info, 30), "crdapp.exe did not run")
             ' The one nineorten started runs, not one that the watchdog started in its place.
             Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) InstallFolder.ParentOf(p) = nineorten.Id)
             Assert.Single(AppProcesses.Running(folder, "crdappmon.exe"))

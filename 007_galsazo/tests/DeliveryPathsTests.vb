@@ -57,8 +57,7 @@ Partial Public Class GalsazoTests
         Try
             RunEngine("-b/" & target, install)
 
-            Dim log As String = Path.Combine(install, "crderror.log")
-            Assert.False(File.Exists(log), If(File.Exists(log), File.ReadAllText(log), ""))
+            Assert.False(File.Exists(Path.Combine(install, "crderror.log")), ErrorLog(install))
             Dim backup As String = Directory.GetDirectories(target, "Backup*").Single()
             Assert.True(File.Exists(Path.Combine(backup, "crdlive.dat")))
             Assert.True(Directory.Exists(Path.Combine(backup, "Cache")))

@@ -44,11 +44,7 @@ Partial Public Class GalsazoTests
             ' crdapp.exe runs: its status file is written once its start (5 s) is over and its timer
             ' ticks. The watchdog beside it runs too.
             Dim info As String = Path.Combine(dir, "bgservice.info")
-            For i As Integer = 1 To 300
-                If File.Exists(info) Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.True(File.Exists(info), "crdapp.exe did not run")
+            Assert.True(InstallFolder.WaitFor(info, 30), "crdapp.exe did not run")
             ' The one the editor started runs, not one that the watchdog started in its place.
             Assert.Contains(crdappmon.AppProcesses.Running(dir, "crdapp.exe"), Function(p) InstallFolder.ParentOf(p) = Process.GetCurrentProcess().Id)
             Assert.Single(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))

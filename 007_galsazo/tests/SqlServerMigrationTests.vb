@@ -102,10 +102,7 @@ Partial Public Class GalsazoTests
         Using svc As Process = Process.Start(New ProcessStartInfo("mono-service", "--no-daemon -l:""" & Path.Combine(outDir, "crdsvc.lock") & """ -d:""" & dir & """ crdsvc.exe") With {.UseShellExecute = False})
             Try
                 Dim pdf As String = Path.Combine(outDir, "Daily Sales.pdf")
-                For i As Integer = 1 To 600
-                    If File.Exists(pdf) Then Exit For
-                    Threading.Thread.Sleep(100)
-                Next
+                InstallFolder.WaitFor(pdf, 60)
                 Assert.True(File.Exists(pdf), ErrorLog())
                 Assert.Contains("501 added to queue", File.ReadAllText(debug))
             Finally

@@ -62,6 +62,15 @@ Public Module InstallFolder
         End Using
     End Function
 
+    ''' <summary>Waits up to the seconds given for the file to exist; tells whether it does.</summary>
+    Public Function WaitFor(ByVal file As String, ByVal seconds As Integer) As Boolean
+        For i As Integer = 1 To seconds * 10
+            If IO.File.Exists(file) Then Return True
+            Threading.Thread.Sleep(100)
+        Next
+        Return IO.File.Exists(file)
+    End Function
+
     ''' <summary>The ID of the process that started p.</summary>
     Public Function ParentOf(ByVal p As Process) As Integer
         Return CInt(File.ReadAllText("/proc/" & p.Id & "/stat").Split(")"c).Last().Trim().Split(" "c)(1))
