@@ -122,7 +122,7 @@ Public Class clsServiceController
         System.IO.File.Delete(Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\BRILETEC Service Monitor.lnk")
 
         ' ServiceMonitor processes, the target of that shortcut, are killed last.
-        Dim oServiceMonitors() As Process = Process.GetProcessesByName("servicemonitor")
+        Dim oServiceMonitors() As Process = AppProcesses.Running(sAppPath, "ServiceMonitor.exe")
         Dim oItem As Process
 
         For Each oItem In oServiceMonitors
@@ -351,10 +351,10 @@ Public Class clsServiceController
 
         If sServType = "WindowsApp" Then
 
-            ' GetProcessesByName returns an empty array when nothing is running, so the loops are
-            ' then skipped; monitor processes are killed before scheduler ones.
-            Dim oBRILETECMon() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("crdappmon")
-            Dim oBRILETEC() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("crdapp")
+            ' AppProcesses returns an empty array when none of the folder's copies runs, so the loops
+            ' are then skipped; monitor processes are killed before scheduler ones.
+            Dim oBRILETECMon() As System.Diagnostics.Process = AppProcesses.Running(sAppPath, "crdappmon.exe")
+            Dim oBRILETEC() As System.Diagnostics.Process = AppProcesses.Running(sAppPath, "crdapp.exe")
             Dim oItem As System.Diagnostics.Process
 
             For Each oItem In oBRILETECMon
@@ -415,8 +415,8 @@ Public Class clsServiceController
     ''' the caller.
     ''' </summary>
     Public Shared Sub RemoveBAS()
-        Dim oBRILETECMon() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("crdappmon")
-        Dim oBRILETEC() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("crdapp")
+        Dim oBRILETECMon() As System.Diagnostics.Process = AppProcesses.Running(sAppPath, "crdappmon.exe")
+        Dim oBRILETEC() As System.Diagnostics.Process = AppProcesses.Running(sAppPath, "crdapp.exe")
         Dim oItem As System.Diagnostics.Process
 
         For Each oItem In oBRILETECMon

@@ -73,10 +73,10 @@ Public Class clsSystemTools
                 .Start()
             End With
 
-            ' Every process with this name is killed, which can include the current one. If it
+            ' Every briletec.exe of this folder is killed, which can include the current one. If it
             ' survives, the End statement below terminates the application at once without running
             ' Finally blocks or disposing forms.
-            For Each oP In Process.GetProcessesByName("briletec")
+            For Each oP In AppProcesses.Running(sAppPath, "briletec.exe")
                 oP.Kill()
             Next
             End
@@ -116,7 +116,7 @@ Public Class clsSystemTools
             End With
 
             If ExitAfter = True Then
-                For Each oP In Process.GetProcessesByName("briletec")
+                For Each oP In AppProcesses.Running(sAppPath, "briletec.exe")
                     oP.Kill()
                 Next
             End If

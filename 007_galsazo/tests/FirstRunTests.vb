@@ -56,4 +56,65 @@ Partial Public Class GalsazoTests
             Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)?.DeleteValue("CRDMON", False)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Tools → Options, the scheduler choice: from the background app to none, answered Yes, stops
+    ''' the folder's crdapp.exe and its watchdog crdappmon.exe.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionsStopTheBackgroundSchedulerWhenNoneIsChosen()
+        StartAsMainDoes()
+        AddAdminOfAnInstalledSystem()
+        clsMarsUI.MainUI.SaveRegistry("BRILETECService", "WindowsApp", False, "")
+        clsServiceController.itemGlobal.StartScheduler()
+        ShowEditor()
+        Try
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdapp.exe"))
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))
+            ' The user's part: the Scheduling tab, No scheduling, Apply, Yes to "no reports will be sent
+            ' automatically", close.
+            WhenShown(Of frmOptions)(Sub(f)
+                                         f.tabOptions.SelectedTab = f.tbScheduling
+                                         f.optNoScheduling.Checked = True
+                                         WhenShown(Of Form)(Sub(m) m.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick(),
+                                                            GetType(frmMain).Assembly.GetName().Name)
+                                         f.cmdServiceApply.PerformClick()
+                                         f.Close()
+                                     End Sub)
+
+            Dim tools As ToolStripMenuItem = oMain.DotNetBarManager1.Bars("mainmenu").Controls.OfType(Of MenuStrip)().Single().Items("mnuTools")
+            tools.DropDownItems("item_130").PerformClick()
+            Pump()
+
+            Assert.Equal("NONE", CStr(clsMarsUI.MainUI.ReadRegistry("BRILETECService", "", False, "")))
+            Assert.Empty(crdappmon.AppProcesses.Running(dir, "crdapp.exe"))
+            Assert.Empty(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))
+        Finally
+            oMain.Close()
+            oMain.Dispose()
+            InstallFolder.StopPrograms(dir)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Both migrations (Tools → Migrate to File System, and frmSQLAdmin's Go) stop the scheduler
+    ''' before the data moves and start it after: then one crdapp.exe and one watchdog run.
+    ''' </summary>
+    <Fact>
+    Public Sub MigrationsRestartOneSchedulerAndItsWatchdog()
+        StartAsMainDoes()
+        clsMarsUI.MainUI.SaveRegistry("BRILETECService", "WindowsApp", False, "")
+        clsServiceController.itemGlobal.StartScheduler()
+        Try
+            clsServiceController.itemGlobal.StopScheduler()
+            clsServiceController.itemGlobal.StartScheduler()
+            ' crdapp.exe's Load (5 s) is over: it starts no watchdog beside the one there.
+            Threading.Thread.Sleep(7000)
+
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdapp.exe"))
+            Assert.Single(crdappmon.AppProcesses.Running(dir, "crdappmon.exe"))
+        Finally
+            InstallFolder.StopPrograms(dir)
+        End Try
+    End Sub
 End Class

@@ -130,9 +130,9 @@ Public Class frmMain
         If Poll <= 0 Then
             lastPoll = Now
             Poll = m_Poll
-            ' Counts processes with this program's name; if more than one runs, this instance ends
-            ' and leaves the work to the other.
-            Dim sRunning As Process() = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)
+            ' Counts the running copies of this program (under Mono, those of its folder); if more
+            ' than one runs, this instance ends and leaves the work to the other.
+            Dim sRunning As Process() = AppProcesses.Running(Application.StartupPath, "crdapp.exe")
 
             If sRunning.Length > 1 Then End
 
@@ -146,9 +146,9 @@ Public Class frmMain
                     Dim compactAt As Date = ReadRegistry("CompactDue", "")
                     If compactAt <= Now Then
                         Dim p As Process
-                        ' Every briletec process is killed first so the database file is free to copy,
-                        ' delete and replace.
-                        For Each p In Process.GetProcessesByName("briletec")
+                        ' Every briletec.exe of this folder is killed first so the database file is
+                        ' free to copy, delete and replace.
+                        For Each p In AppProcesses.Running(Application.StartupPath, "briletec.exe")
                             p.Kill()
                         Next
                         _CompactSystem()
