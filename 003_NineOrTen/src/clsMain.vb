@@ -170,12 +170,12 @@ Public Class clsMain
     Private Sub _StopServices()
         ' end the appropriate services
         On Error Resume Next
-        Dim prcs() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("briletec")
+        Dim prcs() As System.Diagnostics.Process = AppProcesses.Running(Application.StartupPath, "briletec.exe")
         For Each p As System.Diagnostics.Process In prcs
             p.Kill()
         Next
 
-        prcs = System.Diagnostics.Process.GetProcessesByName("crdapp")
+        prcs = AppProcesses.Running(Application.StartupPath, "crdapp.exe")
         For Each p As System.Diagnostics.Process In prcs
             p.Kill()
         Next

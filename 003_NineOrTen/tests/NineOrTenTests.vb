@@ -70,9 +70,10 @@ Public Class NineOrTenTests
         frm.Dispose()
     End Sub
 
-    ' The Crystal-version step on an install with Crystal 11 and the background-app scheduler:
-    ' "Yes" puts the Crystal 11 build, interop11.dll, in briletec.exe's place, and the scheduler
-    ' and its watchdog that it then starts run from the install folder.
+    ' The Crystal-version step on an install with Crystal 11 and the background-app scheduler
+    ' running: the scheduler is stopped, "Yes" puts the Crystal 11 build, interop11.dll, in
+    ' briletec.exe's place, and the scheduler and its watchdog that it then starts run from the
+    ' install folder, one of each.
     <Fact>
     Public Sub VersionStepPutsTheCrystal11BuildInPlaceAndStartsTheScheduler()
         Dim key As String = "Software\Business Objects\Suite 11.0\Shared Tools\Keycode.dll"
@@ -88,14 +89,24 @@ Public Class NineOrTenTests
         Dim display As String = Nothing
         Dim xvfb As Process = InstallFolder.StartDisplay(display)
         Try
+            ' crdapp.exe writes its status file once its start (5 s) is over. Its watchdog is
+            ' stopped: it would start crdapp.exe again by itself while nineorten asks.
+            Dim info As String = Path.Combine(folder, "bgservice.info")
+            InstallFolder.Start(folder, "crdapp.exe", display)
+            Assert.True(InstallFolder.WaitFor(info, 30))
+            For Each p As Process In AppProcesses.Running(folder, "crdappmon.exe")
+                p.Kill()
+                p.WaitForExit()
+            Next
+
             Dim nineorten As Process = InstallFolder.Start(folder, "nineorten.exe", display)
             Assert.True(InstallFolder.PressReturnOn(display, "Crystal Versions"))
-
-            ' crdapp.exe writes its status file once its start (5 s) is over.
-            Dim info As String = Path.Combine(folder, "bgservice.info")
+            ' Its closing message comes once it has started the scheduler.
+            Assert.True(InstallFolder.Shown(display, "^nineorten$"))
+            File.Delete(info)
             Assert.True(InstallFolder.WaitFor(info, 30), "crdapp.exe did not run")
-            ' The one nineorten started runs, not one that the watchdog started in its place.
-            Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) InstallFolder.ParentOf(p) = nineorten.Id)
+            ' The one nineorten started runs, alone.
+            Assert.Equal(nineorten.Id, InstallFolder.ParentOf(Assert.Single(AppProcesses.Running(folder, "crdapp.exe"))))
             Assert.Single(AppProcesses.Running(folder, "crdappmon.exe"))
             Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "interop11.dll")), File.ReadAllBytes(engine))
         Finally

@@ -27,9 +27,9 @@ Public Class clsMain
                 "change your scheduler options?", "Service Monitor", MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Exclamation)
             If results = DialogResult.Yes Then
-                ' briletec.exe is started only when no process named briletec is running. The End below
+                ' briletec.exe is started only when no briletec.exe of this folder is running. The End below
                 ' stops this program whichever button is chosen.
-                Dim liveBRILETEC As Integer = Process.GetProcessesByName("briletec").GetLength(0)
+                Dim liveBRILETEC As Integer = AppProcesses.Running(sAppPath, "briletec.exe").GetLength(0)
                 If liveBRILETEC < 1 Then System.Diagnostics.Process.Start(sAppPath & "briletec.exe")
                 End
             Else : End
@@ -48,7 +48,7 @@ Public Class clsMain
                 SCManager = New ServiceController(sSvcName)
                 Dim sRunning As String = SCManager.Status.ToString
             Catch ex As Exception
-                Dim liveBRILETEC As Integer = Process.GetProcessesByName("briletec").GetLength(0)
+                Dim liveBRILETEC As Integer = AppProcesses.Running(sAppPath, "briletec.exe").GetLength(0)
                 results = MessageBox.Show("The '" & sSvcName & "' service appears to be missing." & _
                     " Would you like to open BRILETEC and reinstall the service?", "Service Monitor", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
                 If results = DialogResult.Yes Then

@@ -27,7 +27,8 @@ Public Class ServiceMonitorTests
 
     ' Started on a system not set up for the service scheduler, it offers to open the editor:
     ' "Yes" starts briletec.exe from the install folder, which runs up to the licence step (its
-    ' loader's last message before it; link.exe is not here).
+    ' loader's last message before it; link.exe is not here); with the editor running, it starts
+    ' no second one.
     <Fact>
     Public Sub YesOpensTheEditorBesideIt()
         Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
@@ -37,7 +38,12 @@ Public Class ServiceMonitorTests
             InstallFolder.Start(folder, "ServiceMonitor.exe", display)
             Assert.True(InstallFolder.PressReturnOn(display, "Service Monitor"))
             Assert.True(InstallFolder.Shown(display, "Building  application UX"))
-            Assert.Single(AppProcesses.Running(folder, "briletec.exe"))
+            Dim editor As Process = Assert.Single(AppProcesses.Running(folder, "briletec.exe"))
+
+            Dim monitor As Process = InstallFolder.Start(folder, "ServiceMonitor.exe", display)
+            Assert.True(InstallFolder.PressReturnOn(display, "Service Monitor"))
+            Assert.True(monitor.WaitForExit(30000))
+            Assert.Equal(editor.Id, Assert.Single(AppProcesses.Running(folder, "briletec.exe")).Id)
         Finally
             InstallFolder.Remove(folder, xvfb)
         End Try

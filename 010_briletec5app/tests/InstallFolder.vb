@@ -4,8 +4,8 @@ Imports System.IO
 ''' For tests that run the programs as a user would: a fresh install folder copied from the repo's
 ''' bin/ (which the solution's build fills) to a lower-case temporary path, a display of the test's
 ''' own for their windows, and xdotool to answer their message boxes there. Shared by the tests of
-''' 003, 006 and 010, and 007's: its first run stops what it started with StopPrograms, its backup
-''' runs in a fresh install.
+''' 003, 006, 010, 015 and 016, and 007's: its first run stops what it started with StopPrograms, its
+''' backup runs in a fresh install.
 ''' </summary>
 Public Module InstallFolder
     ''' <summary>A copy of bin/ as built, its folders empty, without a system database, debug files or logs.</summary>

@@ -310,7 +310,7 @@ EndTask: WorkInProgress = False
 
     ''' <summary>
     ''' Runs only for the local DAT store when AutoCompact is "1". Mail processing is paused and
-    ''' every process named briletec is killed before compacting. An empty or unparsable CompactDue
+    ''' every briletec.exe of the service's folder is killed before compacting. An empty or unparsable CompactDue
     ''' throws, and the Catch re-enables the mailer.
     ''' </summary>
     Private Sub _AutoKompact()
@@ -326,7 +326,7 @@ EndTask: WorkInProgress = False
                 Dim nextRun As Date = oUI.ReadRegistry("CompactDue", "", False)
 
                 If nextRun <= Date.Now Then
-                    Dim oldKom As Process() = Process.GetProcessesByName("briletec")
+                    Dim oldKom As Process() = AppProcesses.Running(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "briletec.exe")
 
                     For Each kom As Process In oldKom
                         kom.Kill()

@@ -105,16 +105,31 @@ Public Class SchedulerServiceTests
         Assert.Equal(0, queued())
     End Sub
 
+    ' The service's compaction once it is due: the engine beside crdsvc.exe is stopped first, the
+    ' data stays, with a backup, and the next one is due a day later.
     <Fact>
-    Public Sub CompactingKeepsTheDataAndABackup()
+    Public Sub CompactingStopsTheEngineAndKeepsTheDataAndABackup()
         AddSchedule(7, 1, "Daily", Now, Now.AddDays(1))
         File.Delete(Path.Combine(dir, "crdlive.bak"))
+        Dim engine As String = Path.Combine(dir, "briletec.exe")
+        File.WriteAllText(engine, "#!/bin/sh" & vbLf & "while :; do sleep 1; done" & vbLf)
+        Process.Start("chmod", "+x """ & engine & """").WaitForExit()
+        Dim running As Process = Process.Start(engine)
+        Dim ui As New clsMarsUI
+        ui.SaveRegistry("AutoCompact", "1")
+        ui.SaveRegistry("CompactDue", "2024-03-15 03:00")
+        Dim svc As New briletec5svc.briletec5svc
+        GetType(briletec5svc.briletec5svc).GetField("oUI", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(svc, ui)
 
-        Call New clsMarsUI().CompactSystem()
+        GetType(briletec5svc.briletec5svc).GetMethod("_AutoKompact", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(svc, Nothing)
 
+        Dim stopped As Boolean = running.WaitForExit(5000)
+        If Not stopped Then running.Kill()
+        Assert.True(stopped, "the engine still runs")
         Assert.True(File.Exists(Path.Combine(dir, "crdlive.bak")))
         ' temp.tmp goes only once the compact into temp1.tmp, which becomes crdlive.dat, succeeded.
         Assert.False(File.Exists(Path.Combine(dir, "temp.tmp")))
         Assert.Equal(1, clsMarsData.GetData("SELECT * FROM ScheduleAttr WHERE ScheduleID = 7").RecordCount)
+        Assert.Equal("2024-03-16 03:00", ui.ReadRegistry("CompactDue", "", False))
     End Sub
 End Class

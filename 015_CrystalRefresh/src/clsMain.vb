@@ -53,7 +53,7 @@ Public Class clsMain
             ' windowsnt, in any case, stops no scheduler and so restarts none.
             Select Case keyData.ToLower
                 Case "windowsapp"
-                    For Each proc As Process In Process.GetProcessesByName("crdapp")
+                    For Each proc As Process In AppProcesses.Running(Application.StartupPath, "crdapp.exe")
                         serviceRunning = True
                         proc.Kill()
                     Next
@@ -76,7 +76,7 @@ Public Class clsMain
             myForm._ShowProgress("Stopping BRILETEC...")
             ' isRunning is True only if at least one briletec process was killed, and only then is
             ' briletec.exe relaunched at the end.
-            For Each proc As Process In Process.GetProcessesByName("briletec")
+            For Each proc As Process In AppProcesses.Running(Application.StartupPath, "briletec.exe")
                 isRunning = True
                 proc.Kill()
             Next

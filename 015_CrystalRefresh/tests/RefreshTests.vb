@@ -2,31 +2,39 @@ Imports System.IO
 Imports Xunit
 
 Public Class RefreshTests
-    Private Shared Function RunRefresh(dir As String) As Integer
-        Dim exe = Path.Combine(dir, "crfr.exe")
-        File.Copy(GetType(CrystalRefresh.clsMain).Assembly.Location, exe)
-        ' Any argument runs the swap without the progress window.
-        Dim psi As New ProcessStartInfo("mono", """" & exe & """ quiet") With {.UseShellExecute = False}
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p = Process.Start(psi)
-            Assert.True(p.WaitForExit(60000))
-            Return p.ExitCode
-        End Using
-    End Function
-
-    ' briletec.exe says in its version Comments which Crystal build it is ("…/110"), and the
-    ' swap puts the matching interop11.dll in its place.
+    ' On an install with the background-app scheduler, crdapp.exe and the editor running: crfr stops
+    ' both, puts the Crystal 11 build, interop11.dll (briletec.exe's version Comments end in "/110"),
+    ' in briletec.exe's place, and starts both again, the editor up to the licence step (its loader's
+    ' last message before it; link.exe is not here).
     <Fact>
-    Public Sub SwapsBriletecForTheInteropOfItsCrystalVersion()
-        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "crfr" & Guid.NewGuid().ToString("N"))).FullName
-        File.Copy(GetType(RefreshTests).Assembly.Location, Path.Combine(dir, "briletec.exe"))
-        File.WriteAllText(Path.Combine(dir, "interop11.dll"), "build for Crystal 11")
-        File.WriteAllText(Path.Combine(dir, "interop10.dll"), "build for Crystal 10")
+    Public Sub SwapsBriletecForTheInteropOfItsCrystalVersionAndRestartsWhatRan()
+        Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
+        Dim engine As String = Path.Combine(folder, "briletec.exe")
+        File.AppendAllText(engine, "older build")
+        File.WriteAllText(Path.Combine(folder, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
+                          "<setting name=""BRILETECService""><value>WindowsApp</value></setting></settings>")
+        Dim display As String = Nothing
+        Dim xvfb As Process = InstallFolder.StartDisplay(display)
+        Try
+            Dim crdapp As Process = InstallFolder.Start(folder, "crdapp.exe", display)
+            Dim editor As Process = InstallFolder.Start(folder, "briletec.exe", display)
+            Assert.True(InstallFolder.Shown(display, "Building  application UX"))
+            ' The watchdog that crdapp.exe starts would start crdapp.exe again by itself; stopped, so
+            ' that the crdapp.exe running afterwards is crfr's.
+            Assert.True(InstallFolder.WaitFor(Path.Combine(folder, "bgservice.info"), 30))
+            For Each p As Process In AppProcesses.Running(folder, "crdappmon.exe")
+                p.Kill()
+                p.WaitForExit()
+            Next
 
-        Assert.Equal(0, RunRefresh(dir))
-
-        Assert.Equal("build for Crystal 11", File.ReadAllText(Path.Combine(dir, "briletec.exe")))
-        Assert.True(File.Exists(Path.Combine(dir, "interop11.dll")))
-        Directory.Delete(dir, True)
+            Dim crfr As Process = InstallFolder.Start(folder, "crfr.exe", display)
+            Assert.True(crfr.WaitForExit(60000))
+            Assert.True(crdapp.HasExited And editor.HasExited)
+            Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "interop11.dll")), File.ReadAllBytes(engine))
+            Assert.True(InstallFolder.Shown(display, "Building  application UX"))
+            Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) p.Id <> crdapp.Id)
+        Finally
+            InstallFolder.Remove(folder, xvfb)
+        End Try
     End Sub
 End Class

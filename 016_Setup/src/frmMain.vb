@@ -89,9 +89,9 @@ Public Class frmMain
     ''' </summary>
     Private Sub cmdContinue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdContinue.Click
         Try
-            ' GetProcessesByName returns an empty array when nothing matches, so each loop
+            ' AppProcesses.Running returns an empty array when nothing matches, so each loop
             ' does nothing for an absent program.
-            Dim aProcess As Process() = Process.GetProcessesByName("crdappmon")
+            Dim aProcess As Process() = AppProcesses.Running(Application.StartupPath, "crdappmon.exe")
             'Kill the application monitor
             If Not aProcess Is Nothing Then
                 Dim eachProcess As Process
@@ -103,7 +103,7 @@ Public Class frmMain
                 Next
             End If
             'kill the briletec app
-            aProcess = Process.GetProcessesByName("crdapp")
+            aProcess = AppProcesses.Running(Application.StartupPath, "crdapp.exe")
             If Not aProcess Is Nothing Then
                 Dim eachProcess As Process
                 For Each eachProcess In aProcess
@@ -156,7 +156,7 @@ Public Class frmMain
             End Try
 
             'Kill the service if any
-            aProcess = Process.GetProcessesByName("briletec")
+            aProcess = AppProcesses.Running(Application.StartupPath, "briletec.exe")
             ' Catches service processes still running after the Stop requests above.
             If Not aProcess Is Nothing Then
                 Dim eachProcess As Process
@@ -166,7 +166,7 @@ Public Class frmMain
             End If
 
             'Kill the service monitor
-            aProcess = Process.GetProcessesByName("ServiceMonitor")
+            aProcess = AppProcesses.Running(Application.StartupPath, "ServiceMonitor.exe")
             If Not aProcess Is Nothing Then
                 Dim eachProcess As Process
                 For Each eachProcess In aProcess
@@ -175,7 +175,7 @@ Public Class frmMain
             End If
 
             'kill the briletec 5 app
-            aProcess = Process.GetProcessesByName("briletec5app")
+            aProcess = AppProcesses.Running(Application.StartupPath, "briletec5app.exe")
             If Not aProcess Is Nothing Then
                 Dim eachProcess As Process
                 For Each eachProcess In aProcess

@@ -30,4 +30,26 @@ Public Class SetupTests
             IO.Directory.Delete(sDir, True)
         End Try
     End Sub
+
+    ' Next, on an install whose background-app scheduler runs, stops the scheduler and its
+    ' watchdog before the installer's first message.
+    <Fact>
+    Public Sub NextStopsTheSchedulerOfItsFolder()
+        Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
+        Dim display As String = Nothing
+        Dim xvfb As Process = InstallFolder.StartDisplay(display)
+        Dim setup As Process = Nothing
+        Try
+            InstallFolder.Start(folder, "crdapp.exe", display)
+            Assert.True(InstallFolder.WaitFor(IO.Path.Combine(folder, "bgservice.info"), 30))
+            setup = InstallFolder.Start(folder, "Setup.exe", display)
+            Assert.True(InstallFolder.Xdotool(display, "search --sync --name ^&Next$ mousemove --window %1 5 5 click 1", 60000))
+            Assert.True(InstallFolder.Shown(display, "Important Message"))
+            Assert.Empty(AppProcesses.Running(folder, "crdapp.exe"))
+            Assert.Empty(AppProcesses.Running(folder, "crdappmon.exe"))
+        Finally
+            setup?.Kill()
+            InstallFolder.Remove(folder, xvfb)
+        End Try
+    End Sub
 End Class
