@@ -862,13 +862,13 @@ nextRecord:
 
         If windowName.IndexOf("*") > -1 Then
             For Each oProc In Process.GetProcesses
-                If oProc.MainWindowTitle.ToLower Like windowName.ToLower Then
+                If WindowTitles.MainWindowTitle(oProc).ToLower Like windowName.ToLower Then
                     Return oProc
                 End If
             Next
         Else
             For Each oProc In Process.GetProcesses
-                If oProc.MainWindowTitle.ToLower = windowName.ToLower Then
+                If WindowTitles.MainWindowTitle(oProc).ToLower = windowName.ToLower Then
                     Return oProc
                 End If
             Next
@@ -1105,7 +1105,7 @@ nextRecord:
 1210:                               ReDim pResults(6)
 
 1220:                               pResults(0) = oProc.ProcessName
-1230:                               pResults(1) = oProc.MainWindowTitle
+1230:                               pResults(1) = WindowTitles.MainWindowTitle(oProc)
 1240:                               pResults(2) = oProc.TotalProcessorTime.TotalMinutes
 1250:                               pResults(3) = oProc.UserProcessorTime.TotalMinutes
 1260:                               pResults(4) = WorkingSetLimit(oProc, True)
@@ -1227,13 +1227,15 @@ nextRecord:
 1970:                               ReDim resultData(6)
 
 1980:                               resultData(0) = oProc.ProcessName
-1990:                               resultData(1) = oProc.MainWindowTitle
+1990:                               resultData(1) = WindowTitles.MainWindowTitle(oProc)
 2000:                               resultData(2) = oProc.TotalProcessorTime
 2010:                               resultData(3) = oProc.UserProcessorTime
 2020:                               resultData(4) = WorkingSetLimit(oProc, True)
 2030:                               resultData(5) = WorkingSetLimit(oProc, False)
 2040:                               resultData(6) = oProc.Id
 2050:                           End If
+
+2060:                           m_resultsTable.Add(sSearch, resultData)
                         End Select
 
 2070:                   resultCount += 1
@@ -1707,8 +1709,9 @@ Start:
                         sSearch1 = oRs("search1").Value
 
                         For Each oProc As Process In Process.GetProcesses
-                            If oProc.MainWindowTitle.Length > 0 Then
-                                If (oProc.MainWindowTitle.ToLower.IndexOf(sSearch1.ToLower) > -1) = dReturn Then
+                            Dim title As String = WindowTitles.MainWindowTitle(oProc)
+                            If title.Length > 0 Then
+                                If (title.ToLower.IndexOf(sSearch1.ToLower) > -1) = dReturn Then
 
                                     bValue = True
 

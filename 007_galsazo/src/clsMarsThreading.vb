@@ -12,21 +12,22 @@ Public Class clsMarsThreading
     End Sub
 
     ''' <summary>
-    ''' Counts running processes named "briletec" that have an empty main window title, then subtracts
-    ''' one; for example, three such processes give 2, and none gives -1.
+    ''' Counts the running briletec.exe processes of this folder that have an empty main window
+    ''' title (the windowless engines), then subtracts one; for example, three such processes give
+    ''' 2, and none gives -1.
     ''' </summary>
     Public Shared Function GetThreadCount() As Integer
         Dim P As Process
         Dim intCount As Integer = 0
 
 
-        Dim PS As Process() = Process.GetProcessesByName("briletec")
+        Dim PS As Process() = AppProcesses.Running(sAppPath, "briletec.exe")
 
         For Each p In PS
             ' A process whose title cannot be read, such as one that has already exited, throws
             ' here and is left out of the count.
             Try
-                If p.MainWindowTitle = "" Then
+                If WindowTitles.MainWindowTitle(p) = "" Then
                     intCount += 1
                 End If
             Catch : End Try

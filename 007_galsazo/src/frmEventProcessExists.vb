@@ -85,8 +85,9 @@ Public Class frmEventProcessExists
                     For Each oProc In Process.GetProcesses
                         ' Only processes that have a non-empty main window title contribute a
                         ' caption.
-                        If Not oProc.MainWindowTitle Is Nothing And oProc.MainWindowTitle.Length > 0 Then
-                            Me.cmbName.Items.Add(oProc.MainWindowTitle)
+                        Dim title As String = WindowTitles.MainWindowTitle(oProc)
+                        If title.Length > 0 Then
+                            Me.cmbName.Items.Add(title)
                         End If
                     Next
             End Select

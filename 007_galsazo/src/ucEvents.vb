@@ -137,8 +137,9 @@ Public Class ucEvents
         oProcesses = System.Diagnostics.Process.GetProcesses
 
         For Each Proc In oProcesses
-            If Proc.MainWindowTitle.Length > 0 Then
-                Me.cmbWindowName.Items.Add(Proc.MainWindowTitle)
+            Dim title As String = WindowTitles.MainWindowTitle(Proc)
+            If title.Length > 0 Then
+                Me.cmbWindowName.Items.Add(title)
             End If
         Next
         AppStatus(False)

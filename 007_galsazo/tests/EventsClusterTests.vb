@@ -4,8 +4,8 @@ Imports galsazo
 Imports Xunit
 
 ''' <summary>
-''' Event conditions that watch a process or a POP3 mailbox, and a cluster of a master and a slave
-''' install on this machine.
+''' Event conditions that watch a process, a window or a POP3 mailbox, and a cluster of a master and a
+''' slave install on this machine.
 ''' </summary>
 Partial Public Class GalsazoTests
     Private Sub AddEvent(ByVal eventID As Integer, ByVal name As String)
@@ -27,6 +27,36 @@ Partial Public Class GalsazoTests
         End Using
 
         Assert.Equal(2L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID IN (810, 811) AND Status = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub HiddenPassFiresAWindowEventWhileTheWindowIsOpen()
+        StartAsMainDoes()
+        AddEvent(830, "On window")
+        ' Its task writes the ID of the process whose window the condition found.
+        Dim note As String = Path.Combine(outDir, "window.txt")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, RunWhen, AfterType, OrderID) VALUES (832, 830, 'WriteFile', 'Note', '<[e]popup;ID>', @p0, 1, 'AFTER', 'Delivery', 1)", note)
+
+        ' This test's own window, on the display that the engine's pass runs on; closed before the second pass.
+        Using f As New Form With {.Text = "Invoice ready"}
+            f.Show()
+            Dim condition As New frmEventProcessExists With {.m_Type = frmEventProcessExists.TYPES.WINDOW_EXISTS}
+            ' The user's part, once the form has listed the windows: a name, this window's title from the list, then OK.
+            AddHandler condition.Shown, Sub()
+                                            condition.txtName.Text = "popup"
+                                            condition.cmbName.SelectedIndex = condition.cmbName.Items.IndexOf("Invoice ready")
+                                            If condition.cmbName.SelectedIndex < 0 Then condition.Close() Else condition.btnOK.PerformClick()
+                                        End Sub
+            condition.AddCondition(830, 1)
+
+            RunEngine("-hide")
+        End Using
+        ' Its close reaches the X server as the messages are pumped.
+        Application.DoEvents()
+        RunEngine("-hide")
+
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID = 830"))
+        Assert.Equal(CStr(Process.GetCurrentProcess().Id), File.ReadAllText(note).Trim())
     End Sub
 
     ''' <summary>
