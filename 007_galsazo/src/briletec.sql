@@ -53,7 +53,7 @@ CREATE TABLE BurstingAttr (
 
 CREATE TABLE CalendarAttr (
   CalendarID INT PRIMARY KEY,
-  CalendarDate DATETIME,
+  CalendarDate VARCHAR(255),
   CalendarName VARCHAR(255)
 );
 
@@ -466,7 +466,7 @@ CREATE TABLE ReportAttr (
   CachePath VARCHAR(255),
   CheckBlank INT,
   DatabasePath VARCHAR(255),
-  Dynamic INT,
+  Dynamic INT DEFAULT 0,
   DynamicTasks INT,
   ExcelBurst INT,
   LastRefreshed DATETIME,
@@ -566,7 +566,7 @@ CREATE TABLE ReportTable (
 
 CREATE TABLE ScheduleAttr (
   ScheduleID INT PRIMARY KEY,
-  AutoID INT,
+  AutoID INT DEFAULT 0,
   CalendarName VARCHAR(255),
   Description VARCHAR(255),
   DisabledDate DATETIME,
@@ -575,11 +575,11 @@ CREATE TABLE ScheduleAttr (
   Frequency VARCHAR(255),
   KeyWord VARCHAR(255),
   NextRun DATETIME,
-  PackID INT,
+  PackID INT DEFAULT 0,
   [repeat] INT,
   RepeatInterval VARCHAR(255),
   RepeatUntil VARCHAR(255),
-  ReportID INT,
+  ReportID INT DEFAULT 0,
   SmartID INT,
   StartDate DATETIME,
   StartTime VARCHAR(255),

@@ -798,11 +798,11 @@ Public Class clsMarsTask
     End Sub
 
     Private Sub MoveFolder(ByVal sOriginal As String, ByVal sDestination As String)
-        Dim sFolders() As String = sOriginal.Split("\"c, "/"c)
+        Dim sFolders() As String = sOriginal.TrimEnd("\"c, "/"c).Split("\"c, "/"c)
         Dim nUpper As Integer = sFolders.GetUpperBound(0)
-        Dim sCurrentDir As String = sFolders(nUpper - 1)
+        Dim sCurrentDir As String = sFolders(nUpper)
 
-        IO.Directory.Move(sOriginal, sDestination & sCurrentDir)
+        IO.Directory.Move(sOriginal, sDestination.TrimEnd("\"c, "/"c) & "\" & sCurrentDir)
     End Sub
 
     Private Sub PrintFiles(ByVal sFile As String, ByVal sPrinter As String)

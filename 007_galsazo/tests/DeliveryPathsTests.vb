@@ -38,15 +38,19 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
-    Public Sub MoveFolderTaskTakesAPathOfThisPlatform()
+    Public Sub MoveFolderTaskTakesAPathOfThisPlatformWithOrWithoutTheEndingSeparator()
         StartAsMainDoes()
         Directory.CreateDirectory(Path.Combine(outDir, "src", "inner"))
+        Directory.CreateDirectory(Path.Combine(outDir, "src2"))
         Directory.CreateDirectory(Path.Combine(outDir, "dst"))
         Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, OrderID) VALUES (702, 701, 'MoveFolder', 'Move', @p0, @p1, 1)",
             outDir & "/src/", outDir & "/dst/")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, OrderID) VALUES (703, 701, 'MoveFolder', 'Move', @p0, @p1, 2)",
+            outDir & "/src2", outDir & "/dst")
 
         Assert.True(New clsMarsTask().ProcessTasks(701, "NONE"), gErrorDesc)
         Assert.True(Directory.Exists(Path.Combine(outDir, "dst", "src", "inner")))
+        Assert.True(Directory.Exists(Path.Combine(outDir, "dst", "src2")))
     End Sub
 
     <Fact>

@@ -70,24 +70,76 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
-    Public Sub CustomCalendarDatesKeepTheirWrittenFormSoTheNextDateIsAfterToday()
+    Public Sub DateRemovedFromASavedCalendarStaysRemovedAndItsCustomScheduleTakesTheNextDate()
         StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("UPDATE ScheduleAttr SET Frequency = 'Custom', CalendarName = 'Holidays' WHERE ScheduleID = 501")
         ' The edition that the licence step would have set for custom calendars.
         gnEdition = gEdition.ENTERPRISEPRO
         Try
-            ' The user's part: pick today and next week, OK, and close the message that it is saved
-            ' (captioned with the program's product name).
-            WhenShown(Of frmAddCalendar)(Sub(f)
-                                             f.oCal.SetDate(Today)
-                                             f.oCal.SetDate(Today.AddDays(7))
-                                             f.cmdOK.PerformClick()
-                                         End Sub)
-            WhenShown(Of Form)(Sub(f) f.Close(), "briletec")
-            Assert.Equal("Holidays", New frmAddCalendar().AddCalendar("Holidays"))
+            ' The user's part: pick today and the next two weeks, OK, and close the message that it is
+            ' saved (captioned with the program's product name); then in Edit, click next week to remove it.
+            For Each dates As Date() In {({Today, Today.AddDays(7), Today.AddDays(14)}), ({Today.AddDays(7)})}
+                WhenShown(Of frmAddCalendar)(Sub(f)
+                                                 For Each d As Date In dates
+                                                     f.oCal.SetDate(d)
+                                                 Next
+                                                 f.cmdOK.PerformClick()
+                                             End Sub)
+                WhenShown(Of Form)(Sub(f) f.Close(), "briletec")
+                Assert.Equal("Holidays", New frmAddCalendar().AddCalendar("Holidays"))
+            Next
         Finally
             gnEdition = Nothing
         End Try
 
-        Assert.Equal(Today.AddDays(7), CDate(clsMarsScheduler.globalItem.GetCustomNextRunDate("Holidays")))
+        Assert.Equal(Today.AddDays(14), CDate(Sql("SELECT NextRun FROM ScheduleAttr WHERE ScheduleID = 501")).Date)
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesKeepTheScheduleChangeOfAWizardMadeSchedule()
+        StartAsMainDoes()
+        _CreateCrystal()
+        AddAdminOfAnInstalledSystem()
+        ShowEditor()
+        Try
+            ' The user's part: the folder from the folder picker, the name, the report that the Open
+            ' dialog gives, a Disk destination (the row the destination window saves), Next to the
+            ' end and Finish.
+            WhenShown(Of frmSingleScheduleWizard)(Sub(f)
+                                                      ' Load ends by putting the end 100 years ahead (it lets events through before
+                                                      ' that); until then the next tick tries again.
+                                                      Assert.True(f.UcSet.EndDate.Value > Now.AddYears(99))
+                                                      WhenShown(Of frmFolders)(Sub(d)
+                                                                                   d.tvFolders.SelectedNode = d.tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Daily")
+                                                                                   d.cmdOK.PerformClick()
+                                                                               End Sub)
+                                                      f.cmdLoc.PerformClick()
+                                                      f.txtName.Text = "Wizard Sales"
+                                                      f.txtDBLoc.Text = report
+                                                      f.cmdNext.Enabled = True
+                                                      Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, " &
+                                                          "OutputFormat, EnabledStatus, DestOrderID) VALUES (502, 99999, 99999, 99999, 'Disk', 'Out', @p0, 'Acrobat Format (*.pdf)', 1, 0)", outDir & "/")
+                                                      f.UcDest.LoadAll()
+                                                      For i As Integer = 1 To 6
+                                                          f.cmdNext.PerformClick()
+                                                      Next
+                                                      f.cmdFinish.PerformClick()
+                                                  End Sub)
+            Call New frmSingleScheduleWizard().ShowDialog(oMain)
+            Dim id As Integer = CInt(Sql("SELECT ReportID FROM ReportAttr WHERE ReportTitle = 'Wizard Sales'"))
+
+            ' Properties, as the dock opens them: Weekly, then OK.
+            WhenShown(Of frmSingleProp)(Sub(f)
+                                            f.ucUpdate.optWeekly.Checked = True
+                                            f.cmdOK.PerformClick()
+                                        End Sub)
+            Call New frmSingleProp().EditSchedule(id)
+
+            Assert.Equal("Weekly", Sql("SELECT Frequency FROM ScheduleAttr WHERE ReportID = @p0", id))
+        Finally
+            oMain.Close()
+            oMain.Dispose()
+        End Try
     End Sub
 End Class

@@ -2,8 +2,7 @@
 // SELECT TOP n becomes LIMIT n, #date# literals become 'yyyy-MM-dd HH:mm:ss' text, & joins text as ||,
 // ? placeholders become @p0, @p1 ..., = 'text' and <> 'text' (or a text parameter) compare without regard to case,
 // and Jet's Now() and DateDiff('unit', a, b) are registered as SQLite functions. Text that an UPDATE ... SET
-// or INSERT ... VALUES writes to a date column is stored as a date is, as 'yyyy-MM-dd HH:mm:ss', as Jet would;
-// text already in the yyyy-MM-dd form stays as written.
+// or INSERT ... VALUES writes to a date column is stored as a date is, as 'yyyy-MM-dd HH:mm:ss', as Jet would.
 using System;
 using System.Collections.Generic;
 using System.Data.Common;
@@ -38,7 +37,6 @@ namespace ADODB
 
         static readonly Regex Written = new Regex(@"^\s*(?:UPDATE\s+\[?(\w+)\]?\s+SET\b|INSERT\s+INTO\s+\[?(\w+)\]?\s*\(([^)]*)\)\s*VALUES\s*\()", RegexOptions.IgnoreCase);
         static readonly Regex SetColumn = new Regex(@"\[?(\w+)\]?\s*=$");
-        static readonly Regex Iso = new Regex(@"\G\d{4}-\d\d-\d\d");
 
         internal static string Translate(string sql, IList<object> args = null, DbConnection db = null)
         {
@@ -60,7 +58,7 @@ namespace ADODB
                     string before = sb.ToString().TrimEnd();
                     string col = cols == null ? SetColumn.Match(before).Groups[1].Value : i > w.Length && nest == 1 && value < cols.Length ? cols[value] : "";
                     DateTime d;
-                    if (c == '\'' && dates != null && dates.Contains(col) && j < sql.Length && !Iso.IsMatch(sql, i + 1)
+                    if (c == '\'' && dates != null && dates.Contains(col) && j < sql.Length
                         && DateTime.TryParse(sql.Substring(i + 1, j - i - 1), CultureInfo.CurrentCulture, DateTimeStyles.None, out d))
                         sb.Append('\'').Append(d.ToString(DateFormat, CultureInfo.InvariantCulture)).Append('\'');
                     else sb.Append(sql, i, Math.Min(j + 1, sql.Length) - i);
