@@ -94,10 +94,7 @@ Public Class NineOrTenTests
             Dim info As String = Path.Combine(folder, "bgservice.info")
             InstallFolder.Start(folder, "crdapp.exe", display)
             Assert.True(InstallFolder.WaitFor(info, 30))
-            For Each p As Process In AppProcesses.Running(folder, "crdappmon.exe")
-                p.Kill()
-                p.WaitForExit()
-            Next
+            InstallFolder.StopProgram(folder, "crdappmon.exe")
 
             Dim nineorten As Process = InstallFolder.Start(folder, "nineorten.exe", display)
             Assert.True(InstallFolder.PressReturnOn(display, "Crystal Versions"))

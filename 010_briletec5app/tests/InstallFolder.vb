@@ -82,13 +82,18 @@ Public Module InstallFolder
     ''' </summary>
     Public Sub StopPrograms(ByVal folder As String)
         For Each exe As String In {"crdappmon.exe", "crdapp.exe", "briletec.exe", "nineorten.exe", "ServiceMonitor.exe"}
-            For Each p As Process In AppProcesses.Running(folder, exe)
-                Try
-                    p.Kill()
-                    p.WaitForExit(5000)
-                Catch
-                End Try
-            Next
+            StopProgram(folder, exe)
+        Next
+    End Sub
+
+    ''' <summary>Ends, by process ID, the copies of one program that run from the folder.</summary>
+    Public Sub StopProgram(ByVal folder As String, ByVal exe As String)
+        For Each p As Process In AppProcesses.Running(folder, exe)
+            Try
+                p.Kill()
+                p.WaitForExit(5000)
+            Catch
+            End Try
         Next
     End Sub
 

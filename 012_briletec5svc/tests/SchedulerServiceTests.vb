@@ -34,6 +34,14 @@ Public Class SchedulerServiceTests
         End Using
     End Sub
 
+    ''' <summary>Puts a stand-in briletec.exe, a shell script of that line, beside crdsvc.exe; gives its path.</summary>
+    Private Function StandInEngine(ByVal line As String) As String
+        Dim engine As String = Path.Combine(dir, "briletec.exe")
+        File.WriteAllText(engine, "#!/bin/sh" & vbLf & line & vbLf)
+        Process.Start("chmod", "+x """ & engine & """").WaitForExit()
+        Return engine
+    End Function
+
     Private Sub AddSchedule(id As Integer, status As Integer, frequency As String, nextRun As Date, endDate As Date)
         Run("INSERT INTO ScheduleAttr (ScheduleID, Status, Frequency, NextRun, EndDate) VALUES (@p0, @p1, @p2, @p3, @p4)",
             id, status, frequency, nextRun.ToString("yyyy-MM-dd HH:mm:ss"), endDate.ToString("yyyy-MM-dd HH:mm:ss"))
@@ -42,9 +50,7 @@ Public Class SchedulerServiceTests
     <Fact>
     Public Sub PollStartsTheHiddenEngineOnceAScheduleIsDue()
         ' A stand-in briletec.exe beside crdsvc.exe notes each start with its arguments.
-        Dim engine As String = Path.Combine(dir, "briletec.exe")
-        File.WriteAllText(engine, "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Path.Combine(dir, "started.txt") & """" & vbLf)
-        Process.Start("chmod", "+x """ & engine & """").WaitForExit()
+        StandInEngine("echo ""$@"" >> """ & Path.Combine(dir, "started.txt") & """")
 
         Dim svc As New briletec5svc.briletec5svc
         Try
@@ -111,10 +117,7 @@ Public Class SchedulerServiceTests
     Public Sub CompactingStopsTheEngineAndKeepsTheDataAndABackup()
         AddSchedule(7, 1, "Daily", Now, Now.AddDays(1))
         File.Delete(Path.Combine(dir, "crdlive.bak"))
-        Dim engine As String = Path.Combine(dir, "briletec.exe")
-        File.WriteAllText(engine, "#!/bin/sh" & vbLf & "while :; do sleep 1; done" & vbLf)
-        Process.Start("chmod", "+x """ & engine & """").WaitForExit()
-        Dim running As Process = Process.Start(engine)
+        Dim running As Process = Process.Start(StandInEngine("while :; do sleep 1; done"))
         Dim ui As New clsMarsUI
         ui.SaveRegistry("AutoCompact", "1")
         ui.SaveRegistry("CompactDue", "2024-03-15 03:00")

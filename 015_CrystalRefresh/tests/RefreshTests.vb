@@ -22,10 +22,7 @@ Public Class RefreshTests
             ' The watchdog that crdapp.exe starts would start crdapp.exe again by itself; stopped, so
             ' that the crdapp.exe running afterwards is crfr's.
             Assert.True(InstallFolder.WaitFor(Path.Combine(folder, "bgservice.info"), 30))
-            For Each p As Process In AppProcesses.Running(folder, "crdappmon.exe")
-                p.Kill()
-                p.WaitForExit()
-            Next
+            InstallFolder.StopProgram(folder, "crdappmon.exe")
 
             Dim crfr As Process = InstallFolder.Start(folder, "crfr.exe", display)
             Assert.True(crfr.WaitForExit(60000))
