@@ -37,7 +37,7 @@ Public Class clsCommandLines
             sCommandLine = sCommandLine & Environment.GetCommandLineArgs(ArgCount) & " "
         Next
 
-        sCommandLine = sCommandLine.Replace("-s", "").Trim
+        sCommandLine = sCommandLine.Trim.Substring(2).Trim
 
         ' Example: "schedulename=Daily;showmsg=yes" splits into two pieces on ";" and three on
         ' "=". oParams is sized from the "=" split, so it has a slot for every pair.
@@ -166,8 +166,8 @@ Public Class clsCommandLines
             sCommandLine = sCommandLine & Environment.GetCommandLineArgs(ArgCount) & " "
         Next
 
-        ' Every "-p" in the joined text is removed before the pairs are parsed.
-        sCommandLine = sCommandLine.Replace("-p", "").Trim
+        ' Only the leading "-p" switch is removed before the pairs are parsed.
+        sCommandLine = sCommandLine.Trim.Substring(2).Trim
 
         Dim oCommand() As String = sCommandLine.Split(";")
         Dim cmdData() As String = sCommandLine.Split("=")
