@@ -45,6 +45,7 @@ Partial Public Class ucXLConv
         Dim i As Integer = 0
         Dim sSaveAs As String = sOutputFile
         Dim sSheet As String
+        Dim sNewName As String
 
         Try
             ' A failed delete is ignored, because the final copy overwrites the output anyway.
@@ -60,11 +61,12 @@ Partial Public Class ucXLConv
             ' Empty paths are skipped.
             If sFiles(i).Length > 0 Then
                 sSheet = oMerge._GetWorkSheetName(sFiles(i), 1)
-                ' The default name "Sheet1" is replaced with the file name minus ".xls", so sheets
-                ' from different files get different names.
-                If sSheet = "Sheet1" Then sSheet = MarsCommon.ExtractFileName(sFiles(i)).Replace(".xls", "")
+                ' The copy keeps the sheet's name, but the default name "Sheet1" is replaced with the
+                ' file name minus ".xls", so sheets from different files get different names.
+                sNewName = sSheet
+                If sSheet = "Sheet1" Then sNewName = MarsCommon.ExtractFileName(sFiles(i)).Replace(".xls", "")
 
-                _CopySheet(sFiles(i), sSheet, sOutputFile)
+                _CopySheet(sFiles(i), sSheet, sNewName, sOutputFile)
             End If
         Next
 
@@ -73,13 +75,13 @@ Partial Public Class ucXLConv
         Return True
     End Function
 
-    Private Sub _CopySheet(ByVal sFile As String, ByVal sSheetName As String, ByVal sOuputFile As String)
+    Private Sub _CopySheet(ByVal sFile As String, ByVal sSheetName As String, ByVal sNewName As String, ByVal sOuputFile As String)
         Dim lRet As Long
 
         XLConv.Key = "YOUR-XLSCONVERTERX-KEY"
-        ' The sheet is placed after the existing sheets under its own name, and the result code is
+        ' The sheet is placed after the existing sheets under its new name, and the result code is
         ' not checked.
-        lRet = XLConv.CopySheet(sFile, sSheetName, sOuputFile, sSheetName, "", "lastlast", 0)
+        lRet = XLConv.CopySheet(sFile, sSheetName, sOuputFile, sNewName, "", "lastlast", 0)
 
     End Sub
 

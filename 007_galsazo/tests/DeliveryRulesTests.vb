@@ -7,7 +7,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Delivery as the engine and the editor's windows do it: bursting, deferred and queued mail, a
-''' send-to override, and the lists that show each schedule's status.
+''' send-to override, a package's reports merged into one Excel book, and the lists that show each
+''' schedule's status.
 ''' </summary>
 Partial Public Class GalsazoTests
     ''' <summary>The port, free when the test began, where WithMailServer listens.</summary>
@@ -209,5 +210,31 @@ Partial Public Class GalsazoTests
         Assert.True(sent, ErrorLog())
         Assert.Contains("RCPT TO:<boss@localhost>", mail)
         Assert.DoesNotContain("ops@localhost", mail)
+    End Sub
+
+    <Fact>
+    Public Sub PackageMergedIntoOneBookHoldsEachReportsSheet()
+        ' A package of two Excel reports, merged into one book on disk in out/, as the package
+        ' wizard and its report window write it.
+        Dim stock As String = Path.Combine(outDir, "Stock.rpt")
+        File.WriteAllText(stock, "Title=Stock" & vbLf & "Field=Items;Number" & vbLf)
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, AssumeFail, CheckBlank, Owner, FailOnOne, MergePDF, MergeXL, MergePDFName, " &
+            "MergeXLName, DateTimeStamp, StampFormat, Dynamic, AdjustPackageStamp) VALUES (600, 'Merged Book', 1, 0, 0, 0, 'BRILETECAdmin', 0, 0, 1, '', 'Merged Book', 0, '', 0, 0)")
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, PackID, ReportID, AutoID, SmartID, Frequency, Status) VALUES (601, 600, 0, 0, 0, 'Daily', 1)")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, IncludeAttach, EnabledStatus, " &
+            "DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
+        For Each r In {New With {.ID = 603, .Name = "Sales", .File = report}, New With {.ID = 605, .Name = "Stock", .File = stock}}
+            Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
+                "CachePath, PackOrderID) VALUES (@p0, 600, @p1, @p2, 0, @p3, 0, '', 'BRILETECAdmin', 0, 0, @p1, @p0)", r.ID, r.File, r.Name, r.ID & ":" & r.Name)
+            Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
+                "VALUES (@p0, 600, @p1, 'MS Excel 97-2000 (*.xls)', '', 0, '', '', 1, 0)", r.ID + 1, r.ID)
+        Next
+
+        RunEngine("""-p schedulename=Merged Book""")
+
+        Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(outDir, "Merged Book.xls")))
+            Dim titles = Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetAt(i).GetRow(0).GetCell(1).StringCellValue)
+            Assert.Equal({"Sales", "Stock"}, titles.Distinct())
+        End Using
     End Sub
 End Class
