@@ -763,7 +763,7 @@ CREATE TABLE TaskOptions (
 
 CREATE TABLE Tasks (
   TaskID INT PRIMARY KEY,
-  AfterType VARCHAR(255),
+  AfterType VARCHAR(255) DEFAULT 'Delivery',
   bcc VARCHAR(255),
   cc VARCHAR(255),
   filelist TEXT,
@@ -780,7 +780,7 @@ CREATE TABLE Tasks (
   ProgramParameters TEXT,
   ProgramPath VARCHAR(255),
   ReplaceFiles INT,
-  RunWhen VARCHAR(255),
+  RunWhen VARCHAR(255) DEFAULT 'AFTER',
   ScheduleID INT,
   sendto VARCHAR(255),
   subject VARCHAR(255),

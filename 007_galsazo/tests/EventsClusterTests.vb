@@ -113,6 +113,60 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub HiddenPassRunsTheTaskThatTheEventWizardAdded()
+        StartAsMainDoes()
+        Dim trigger As String = Path.Combine(outDir, "trigger.txt")
+        File.WriteAllText(trigger, "go")
+        AddAdminOfAnInstalledSystem()
+        ShowEditor()
+        ' The edition that the licence step would have set for event-based schedules.
+        gnEdition = gEdition.ENTERPRISEPROPLUS
+        Try
+            ' The user's part: a name, the folder, a file condition, no reports, and in the tasks step a
+            ' text file task; then Next and Finish.
+            WhenShown(Of frmEventWizard6)(Sub(f)
+                                              ' Load ends by giving the schedule list its images (it lets events through before
+                                              ' that); until then the next tick tries again.
+                                              Assert.Same(gImages, f.lsvSchedules.SmallImageList)
+                                              f.txtName.Text = "On trigger"
+                                              f.txtLocation.Text = "Daily"
+                                              f.txtLocation.Tag = 1
+                                              ' The condition's row, under the wizard's 99999, as the condition window saves it.
+                                              Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, FilePath, OrderID) VALUES (841, 99999, 'trigger', 'file exists', 1, @p0, 1)", trigger)
+                                              f.UcConditions1.LoadConditions()
+                                              f.cmbAnyAll.Text = "ANY"
+                                              f.optNone.Checked = True
+                                              For i As Integer = 1 To 3
+                                                  f.cmdNext.PerformClick()
+                                              Next
+                                              WhenShown(Of frmTaskSelection)(Sub(s)
+                                                                                 WhenShown(Of frmTaskWriteFile)(Sub(t)
+                                                                                                                    t.txtName.Text = "Note"
+                                                                                                                    t.txtPath.Text = Path.Combine(outDir, "fired.txt")
+                                                                                                                    t.txtText.Text = "fired"
+                                                                                                                    t.cmdOK.PerformClick()
+                                                                                                                End Sub)
+                                                                                 s.tvTaskTypes.SelectedNode = s.tvTaskTypes.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Write Text File")
+                                                                                 s.cmdSelect.PerformClick()
+                                                                                 s.Close()
+                                                                             End Sub)
+                                              f.UcTasks1.cmdAdd.PerformClick()
+                                              f.cmdNext.PerformClick()
+                                              f.cmdFinish.PerformClick()
+                                          End Sub)
+            Call New frmEventWizard6().ShowDialog(oMain)
+        Finally
+            gnEdition = Nothing
+            oMain.Close()
+            oMain.Dispose()
+        End Try
+
+        RunEngine("-hide")
+
+        Assert.Equal("fired", File.ReadAllText(Path.Combine(outDir, "fired.txt")).Trim())
+    End Sub
+
+    <Fact>
     Public Sub ClusterMasterHandsDueItemsToItsSlave()
         ' The slave is a second install, in dir/slave, pointed at the master's folder, dir.
         Dim slave As String = Path.Combine(dir, "slave")
