@@ -1039,7 +1039,7 @@ nextRecord:
 680:                                exitCond(resultCount) = True
 690:                            End If
 
-700:                            If returnValue = True Then
+700:                            If returnValue = True And exitCond(resultCount) = True Then
 710:                                ReDim resultData(3)
 
 720:                                Dim oV As FileVersionInfo = FileVersionInfo.GetVersionInfo(FilePath)

@@ -30,6 +30,29 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub HiddenPassPassesAnEventStillWaitingForItsFileAndFiresTheNextOne()
+        AddDiskSchedule(Now.AddDays(1))
+        Dim trigger As String = Path.Combine(outDir, "trigger.txt")
+        File.WriteAllText(trigger, "go")
+        AddEvent(850, "One")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, FilePath, OrderID) VALUES (851, 850, 'awaited', 'file exists', 1, @p0, 1)", Path.Combine(outDir, "absent.txt"))
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, RunWhen, AfterType, OrderID) VALUES (852, 850, 'WriteFile', 'Note', 'one', @p0, 1, 'AFTER', 'Delivery', 1)", Path.Combine(outDir, "one.txt"))
+        ' "Two" runs the existing single schedule, then its task.
+        AddEvent(860, "Two")
+        Sql("UPDATE EventAttr6 SET ScheduleType = 'existing' WHERE EventID = 860")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, FilePath, OrderID) VALUES (861, 860, 'trigger', 'file exists', 1, @p0, 1)", trigger)
+        Sql("INSERT INTO EventSchedule (ID, EventID, ScheduleID, ScheduleType, Status) VALUES (862, 860, 500, 'Report', 1)")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, RunWhen, AfterType, OrderID) VALUES (863, 860, 'WriteFile', 'Note', 'two', @p0, 1, 'AFTER', 'Delivery', 1)", Path.Combine(outDir, "two.txt"))
+
+        RunEngine("-hide")
+
+        Assert.True(File.Exists(Path.Combine(outDir, "Daily Sales.pdf")), ErrorLog())
+        Assert.Equal("two", File.ReadAllText(Path.Combine(outDir, "two.txt")).Trim())
+        Assert.False(File.Exists(Path.Combine(outDir, "one.txt")))
+        Assert.Equal("", ErrorLog())
+    End Sub
+
+    <Fact>
     Public Sub HiddenPassFiresAWindowEventWhileTheWindowIsOpen()
         StartAsMainDoes()
         AddEvent(830, "On window")
