@@ -4,7 +4,7 @@ Imports galsazo
 Imports Xunit
 
 ''' <summary>
-''' Event conditions that watch a process, a window or a POP3 mailbox, and a cluster of a master and a
+''' Event conditions that watch a process, a window, a file or a POP3 mailbox, and a cluster of a master and a
 ''' slave install on this machine.
 ''' </summary>
 Partial Public Class GalsazoTests
