@@ -26,6 +26,7 @@ namespace ADODB
     public enum ConnectModeEnum { adModeUnknown = 0, adModeReadWrite = 3, adModeShareDenyNone = 16 }
     public enum ExecuteOptionEnum { adOptionUnspecified = -1, adAsyncFetchNonBlocking = 64 }
     public enum FieldAttributeEnum { adFldUnspecified = -1 }
+    public enum ObjectStateEnum { adStateClosed = 0, adStateOpen = 1 }
     public enum PersistFormatEnum { adPersistADTG = 0, adPersistXML = 1 }
     public enum ParameterDirectionEnum { adParamInput = 1 }
     public enum DataTypeEnum
@@ -45,6 +46,7 @@ namespace ADODB
         public ConnectModeEnum Mode { get; set; }
         public string ConnectionString { get { return _conStr; } set { _conStr = value ?? ""; } }
         public string DefaultDatabase { get { return Db == null ? "" : Db.Database; } }
+        public ObjectStateEnum State { get { return Db == null ? ObjectStateEnum.adStateClosed : ObjectStateEnum.adStateOpen; } }
 
         public void Open(string ConnectionString = "", string UserID = "", string Password = "", int Options = -1)
         {
@@ -182,6 +184,9 @@ namespace ADODB
         public string Name { get; }
         public DataTypeEnum Type { get; }
         public int DefinedSize { get; }
+        // A decimal column's digits and those after the point, as the provider's schema gives them.
+        public int Precision { get; internal set; }
+        public int NumericScale { get; internal set; }
         public object Value { get { return _rs.GetValue(Ordinal); } set { _rs.SetValue(Ordinal, value); } }
     }
 
@@ -239,6 +244,7 @@ namespace ADODB
         public CursorTypeEnum CursorType { get; set; } = CursorTypeEnum.adOpenForwardOnly;
         internal LockTypeEnum LockType { get; set; } = LockTypeEnum.adLockReadOnly;
         internal bool IsOpen { get; private set; }
+        public ObjectStateEnum State { get { return IsOpen ? ObjectStateEnum.adStateOpen : ObjectStateEnum.adStateClosed; } }
 
         [IndexerName("Item")]
         public Field this[object Index] { get { return Fields[Index]; } }
@@ -285,6 +291,8 @@ namespace ADODB
                 {
                     int size = Convert.ToInt32(schema.Rows[i]["ColumnSize"]);
                     Fields.List.Add(new Field(this, i, r.GetName(i), TypeOf(r.GetFieldType(i)), con.MsSql != null ? con.MsSql.Size(size, r.GetFieldType(i)) : size));
+                    Fields.List[i].Precision = SchemaInt(schema.Rows[i], "NumericPrecision");
+                    Fields.List[i].NumericScale = SchemaInt(schema.Rows[i], "NumericScale");
                 }
                 while (r.Read())
                 {
@@ -300,6 +308,11 @@ namespace ADODB
             IsOpen = true;
             ApplyFilter();
             return -1;
+        }
+
+        static int SchemaInt(System.Data.DataRow row, string column)
+        {
+            return row.Table.Columns.Contains(column) && !(row[column] is DBNull) ? Convert.ToInt32(row[column]) : 0;
         }
 
         internal static DataTypeEnum TypeOf(Type t)
