@@ -102,7 +102,7 @@ Public Class clsMain
         Dim oDefV As Object
         oDefV = Value
         Try
-            oTargetKey = ParentKey.OpenSubKey(SubKey, True)
+            oTargetKey = ParentKey.OpenSubKey(SubKey, False)
             If oTargetKey Is Nothing Then
                 Return oDefV
             End If
@@ -189,7 +189,7 @@ Public Class clsMain
 
     Private Sub RemoveBRILETEC5App()
         On Error Resume Next
-        Dim rkey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        Dim rkey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         rkey.DeleteValue("GALSAZO")
     End Sub
 
