@@ -269,9 +269,7 @@ Public Class clsSettingsManager
                 encryptedStream.Read(ByteArray, 0, len)
 
                 ' put text back together
-                For i As Integer = 0 To len - 1
-                    retval &= Chr(ByteArray(i))
-                Next
+                retval = System.Text.Encoding.UTF8.GetString(ByteArray, 0, len)
             Finally
                 ' Flush crypto stream internal buffer to make sure all bytes written 
                 ' down, Throw this exception back to the client (Must catch this
