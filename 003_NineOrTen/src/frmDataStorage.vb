@@ -102,6 +102,7 @@ Public Class frmDataStorage
         Dim sSQL As String
 
         Dim sCon As String
+        Dim conSQLserver As ADODB.Connection = Nothing
 
         Dim frmSTS As New frmStatus
         Dim bBool As Boolean = False
@@ -145,7 +146,7 @@ Public Class frmDataStorage
 Retry:
             System.Threading.Thread.Sleep(3000)
 
-            Dim conSQLserver As New ADODB.Connection
+            conSQLserver = New ADODB.Connection
             Dim sCon2 As String = "Provider=SQLOLEDB.1;Integrated Security=SSPI;Persist Security Info=False;Initial Catalog=master;Data Source=" & Environment.MachineName
 
             Try
@@ -244,7 +245,7 @@ Retry:
                 Try
                     ' The fresh-install path inserts five root folders with ids 1 to 5 and parent
                     ' 0. The first statement is INSERT INTO Folders (folderid,foldername,parent)
-                    ' VALUES (1,'Daily',0). Any error stops the seeding silently.
+                    ' VALUES (1,'Daily',0). Any error stops the seeding and is passed on.
                     conSQLserver.Open(sCon)
 
                     Dim sBase(4) As String
@@ -271,6 +272,7 @@ Retry:
 
                     conSQLserver.Close()
                 Catch ex As Exception
+                    Throw
                 End Try
 
 
@@ -287,6 +289,8 @@ Retry:
 
 
         Catch ex As Exception
+            If conSQLserver IsNot Nothing AndAlso conSQLserver.State <> ADODB.ObjectStateEnum.adStateClosed Then conSQLserver.Close()
+            frmSTS.Close()
             MessageBox.Show(ex.ToString)
         End Try
 
@@ -319,7 +323,8 @@ Retry:
         'create
         Dim TextLine As String = ReadTextFromFile(Application.StartupPath & "\briletec.sql")
 
-        If TextLine.Length = 0 Then
+        If String.IsNullOrEmpty(TextLine) Then
+            consql.Close()
             Return False
         End If
 
@@ -341,6 +346,7 @@ Retry:
                     ' failure is shown and ends table creation with False.
                     If ex.Message.IndexOf("There is already an object named") = -1 Then
                         MessageBox.Show(ex.ToString, "BRILETECInstaller", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        consql.Close()
                         Return False
                     End If
                 End Try
@@ -364,12 +370,13 @@ Retry:
     ''' <summary>
     ''' Copies every row of every source table except tmpfolders into the table of the same name on
     ''' the target. It uses positional INSERT ... VALUES, so the column order in briletec.sql must match
-    ''' the Access tables. Rows that fail to insert are skipped silently.
+    ''' the Access tables. Rows that fail to insert are skipped, and their count is shown at the end.
     ''' </summary>
     Function _CopyData(ByVal sFromCon As String, ByVal sToCon As String) As Boolean
         Dim cbo As New ComboBox
         Dim conTo As New ADODB.Connection
         Dim rsData As Recordset
+        Dim nFailed As Integer = 0
         _GetTables(cbo, sFromCon)
         conTo.Open(sToCon)
 
@@ -419,6 +426,7 @@ Retry:
                         conTo.Execute(sDataCols)
 
                     Catch ex As Exception
+                        nFailed += 1
                     End Try
 
                     rsData.MoveNext()
@@ -426,6 +434,9 @@ Retry:
                 rsData.Close()
             Next
         End With
+        If nFailed > 0 Then
+            MessageBox.Show(CStr(nFailed) & " rows could not be copied.", "BRILETEC Installer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
         conTo.Close()
         conTo = Nothing
         rsData = Nothing
@@ -532,9 +543,11 @@ Retry:
             tbl = Nothing
             col = Nothing
             cat = Nothing
+            conX1.Close()
             conX1 = Nothing
 
         Catch ex As Exception
+            If conX1 IsNot Nothing AndAlso conX1.State <> ADODB.ObjectStateEnum.adStateClosed Then conX1.Close()
         End Try
     End Sub
     Function SQLPrepare(ByVal sIn As String) As String
@@ -582,6 +595,7 @@ Retry:
             Return True
 
         Catch ex As Exception
+            MessageBox.Show("The settings could not be saved: " & ex.Message, "BRILETEC Installer", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
 
         End Try
