@@ -42,6 +42,7 @@ Public Class DividerLabel
         ' Draw text
         Dim size As SizeF = g.MeasureString(Text, textFont, Width)
         g.DrawString(Text, textFont, strBrush, 0, 0, format)
+        strBrush.Dispose()
 
         ' Draw line
         Dim pt1 As Point
