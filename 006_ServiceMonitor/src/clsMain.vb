@@ -35,15 +35,25 @@ Public Class clsMain
             Else : End
             End If
         End If
-        ' Checks "BRILETEC" and then "BRILETEC Monitor". Reading Status asks the service manager, so a
-        ' service that is not installed throws here, and that exception is the test.
+        ' Checks the main service and then the monitor service picked by AppName. Reading Status asks the
+        ' service manager, so a service that is not installed throws here, and that exception is the test.
+        Dim sChkMain As String = "BRILETEC"
+        Dim sChkMon As String = "BRILETEC Monitor"
+        Select Case My.Settings.AppName.ToLower
+            Case "mars"
+                sChkMain = "MARS"
+                sChkMon = "MARS Monitor"
+            Case "sqlrd"
+                sChkMain = "SQL-RD"
+                sChkMon = "SQL-RD Monitor"
+        End Select
         For k As Integer = 0 To 1
             Dim sSvcName As String = ""
             Try
                 If k = 0 Then
-                    sSvcName = "BRILETEC"
+                    sSvcName = sChkMain
                 Else
-                    sSvcName = "BRILETEC Monitor"
+                    sSvcName = sChkMon
                 End If
                 SCManager = New ServiceController(sSvcName)
                 Dim sRunning As String = SCManager.Status.ToString
@@ -56,6 +66,9 @@ Public Class clsMain
                     End
                 Else : End
                 End If
+            Finally
+                If SCManager IsNot Nothing Then SCManager.Dispose()
+                SCManager = Nothing
             End Try
         Next
 
