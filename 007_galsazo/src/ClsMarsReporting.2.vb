@@ -7,10 +7,10 @@ Public Class clsPrinters
     Private Declare Function ClosePrinter Lib "winspool.drv" (ByVal hPrinter As Long) As Long
     Private Declare Function EndDocPrinter Lib "winspool.drv" (ByVal hPrinter As Long) As Long
     Private Declare Function EndPagePrinter Lib "winspool.drv" (ByVal hPrinter As Long) As Long
-    Private Declare Function OpenPrinter Lib "winspool.drv" Alias "OpenPrinterA" (ByRef pPrinterName As String, ByVal phPrinter As Long, ByVal pDefault As Long) As Long
+    Private Declare Function OpenPrinter Lib "winspool.drv" Alias "OpenPrinterA" (ByVal pPrinterName As String, ByRef phPrinter As Long, ByVal pDefault As Long) As Long
     Private Declare Function StartDocPrinter Lib "winspool.drv" Alias "StartDocPrinterA" (ByVal hPrinter As Long, ByVal Level As Long, ByVal pDocInfo As DOCINFO) As Long
     Private Declare Function StartPagePrinter Lib "winspool.drv" (ByVal hPrinter As Long) As Long
-    Private Declare Function WritePrinter Lib "winspool.drv" (ByVal hPrinter As Long, ByVal pBuf As Object, ByVal cdBuf As Long, ByVal pcWritten As Long) As Long
+    Private Declare Function WritePrinter Lib "winspool.drv" (ByVal hPrinter As Long, ByVal pBuf As String, ByVal cdBuf As Long, ByRef pcWritten As Long) As Long
 
     ''' <summary>
     ''' Shared by every method here for registry reads and writes.
@@ -175,6 +175,7 @@ Public Class clsPrinters
             If InitPrinter(GetDelimitedWord(PrinterName, 1, ",")) = False Then
                 ' Err.Raise throws into the Catch below, so the method returns False with this
                 ' message in gErrorDesc and Exit Function is never reached.
+                SetDefaultPrinter(sDefault.Split(",")(0))
                 Err.Raise(-2147072600, , "Could not initialise the selected printer (" & PrinterName & ")")
                 Exit Function
             End If
@@ -263,12 +264,16 @@ Public Class clsPrinters
         lJobCount = StartDocPrinter(lSpoolHandle, 1, MyDocInfo)
 
         Dim Content As String = " "
-        lRet = WritePrinter(lSpoolHandle, Content, Len(Content), 0)
+        Dim lWritten As Long
+        lRet = WritePrinter(lSpoolHandle, Content, Len(Content), lWritten)
+        If lJobCount <> 0 Then EndDocPrinter(lSpoolHandle)
         lRet = ClosePrinter(lSpoolHandle)
+        lSpoolHandle = 0
 
         Return True
 
 ErrorHandler:
+        If lSpoolHandle <> 0 Then ClosePrinter(lSpoolHandle)
         Return False
     End Function
 End Class
