@@ -35,6 +35,8 @@ Partial Public Class clsMarsUI
 
                     oRes = MessageBox.Show("The selected schedule cannot be deleted as it is in the middle is executing. Please wait and try again in a few minutes", Application.ProductName, MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation)
 
+                    Rs.Close()
+
                     If oRes = Windows.Forms.DialogResult.Retry Then
                         ' Retry calls this method again from the start, which runs the
                         ' TaskManager check again. Exit Sub then stops the outer call from
@@ -97,9 +99,9 @@ Partial Public Class clsMarsUI
             Catch
                 nScheduleID = 0
             End Try
-        End If
 
-        Rs.Close()
+            Rs.Close()
+        End If
 
         'delete the schedule properties
         clsMarsData.WriteData("DELETE FROM Tasks WHERE ScheduleID = " & nScheduleID, False, False)
@@ -163,7 +165,7 @@ Partial Public Class clsMarsUI
 
 
     ''' <summary>
-    ''' Clears one destination and its per-destination settings for whichever owner ID is
+    ''' Clears every destination and its per-destination settings for whichever owner ID is
     ''' positive, checked in the order report, package, smart. For example, (0, 7, 3) builds
     ''' "... WHERE  PackID =7" and ignores smartID. When all three are zero or negative, the
     ''' method exits without touching data.
@@ -189,9 +191,14 @@ Partial Public Class clsMarsUI
         ' A null recordset, or one with no rows, leaves every table unchanged.
         If rsDest Is Nothing Then Return
 
+        Dim destIDs As New System.Collections.Generic.List(Of Integer)
+
         If rsDest.EOF = False Then
-            ' Only the DestinationID of the first returned row is used.
-            nDestID = rsDest("destinationid").Value
+            ' Every returned DestinationID is collected.
+            Do While rsDest.EOF = False
+                destIDs.Add(rsDest("destinationid").Value)
+                rsDest.MoveNext()
+            Loop
         Else
             rsDest.Close()
             Return
@@ -199,22 +206,24 @@ Partial Public Class clsMarsUI
 
         rsDest.Close()
 
-        ' Child settings tables are cleared before DestinationAttr itself. ReportOptions is
-        ' cleared here by DestinationID, separately from the ReportID-based delete in
-        ' DeleteReport.
-        Dim sWhere As String = " WHERE DestinationID =" & nDestID
+        For Each nDestID In destIDs
+            ' Child settings tables are cleared before DestinationAttr itself. ReportOptions is
+            ' cleared here by DestinationID, separately from the ReportID-based delete in
+            ' DeleteReport.
+            Dim sWhere As String = " WHERE DestinationID =" & nDestID
 
-        clsMarsData.WriteData("DELETE FROM DeferDeliveryAttr" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM HouseKeepingAttr" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM PGPAttr" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM PrinterAttr" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM ReadReceiptsAttr" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM ReadReceiptsLog" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM ReportOptions" & sWhere, True, False)
-        clsMarsData.WriteData("DELETE FROM DestinationAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM DeferDeliveryAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM HouseKeepingAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM PGPAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM PrinterAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM ReadReceiptsAttr" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM ReadReceiptsLog" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM ReportOptions" & sWhere, True, False)
+            clsMarsData.WriteData("DELETE FROM DestinationAttr" & sWhere, True, False)
 
-        ' Same ForeignID table as in DeleteReport, here keyed by the destination ID.
-        clsMarsData.WriteData("DELETE FROM StampAttr WHERE ForeignID =" & nDestID, True, False)
+            ' Same ForeignID table as in DeleteReport, here keyed by the destination ID.
+            clsMarsData.WriteData("DELETE FROM StampAttr WHERE ForeignID =" & nDestID, True, False)
+        Next
     End Sub
 
     ''' <summary>
@@ -238,6 +247,8 @@ Partial Public Class clsMarsUI
                 Dim oRes As DialogResult
 
                 oRes = MessageBox.Show("The selected package cannot be deleted as it is in the middle is executing. Please wait and try again in a few minutes", Application.ProductName, MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation)
+
+                Rs.Close()
 
                 If oRes = Windows.Forms.DialogResult.Retry Then
                     ' A fresh call checks TaskManager again, and Exit Sub prevents the outer
@@ -484,7 +495,7 @@ Partial Public Class clsMarsUI
                     End With
                 Else
                     oWnd.lsvWindow.View = oView
-                    RefreshView(oWindow(nWindowCurrent))
+                    RefreshView(oWnd)
                 End If
             Catch : End Try
         Next
@@ -603,7 +614,7 @@ Partial Public Class clsMarsUI
     End Function
 
     ''' <summary>
-    ''' Returns False when parentID is among the folders whose Parent is folderID. A null
+    ''' Returns False when parentID is among the descendants of folderID. A null
     ''' recordset or any error during the read returns True.
     ''' </summary>
     Private Function IsMoveValid(ByVal folderID As Integer, ByVal parentID As Integer) As Boolean
@@ -619,7 +630,7 @@ Partial Public Class clsMarsUI
             Do While oData.EOF = False
                 Dim fid As Integer = oData("folderid").Value
 
-                If fid = parentID Then
+                If fid = parentID OrElse Not IsMoveValid(fid, parentID) Then
                     isGood = False
                     Exit Do
                 End If
