@@ -45,6 +45,7 @@ Public Class DividerLabel
         Dim labelSize As SizeF = g.MeasureString(Me.Text, myFont, Me.Width)
 
         g.DrawString(Me.Text, myFont, myBrush, 0, 0, myFormat)
+        myBrush.Dispose()
 
         If labelSize.Width + Me.Spacing < Me.Width Then
             Dim location As Point
