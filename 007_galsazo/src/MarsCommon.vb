@@ -8,9 +8,9 @@ Module MarsCommon
     Private Const WAIT_INFINITE As Long = -1&
     Private Const SYNCHRONIZE As Integer = &H100000
 
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Long) As Long
-    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Long, ByVal bInheritHandle As Long, ByVal dwProcessId As Long) As Long
-    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Long, ByVal dwMilliseconds As Long) As Long
+    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As IntPtr) As Integer
+    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As IntPtr
+    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As IntPtr, ByVal dwMilliseconds As Integer) As Integer
 
     
     Public Function InitImages() As ImageList
@@ -78,7 +78,7 @@ ErrHandler:
 
         'basically return path without filename
 
-        sTmp = sIn.Replace(sFile, String.Empty)
+        sTmp = sIn.Substring(0, sIn.Length - sFile.Length)
 
         If sTmp Is Nothing Then sTmp = ""
 
@@ -207,6 +207,8 @@ ErrHandler:
 
         Dim FFile As StreamReader
 
+        ReadTextFromFile = String.Empty
+
         FFile = IO.File.OpenText(sPath)
 
         ReadTextFromFile = FFile.ReadToEnd()
@@ -215,12 +217,12 @@ ErrHandler:
     End Function
     Function SaveTextToFile(ByVal strData As String,
         ByVal FullPath As String,
-        Optional ByVal ErrInfo As String = "",
+        Optional ByRef ErrInfo As String = "",
         Optional ByVal Append As Boolean = False,
         Optional ByVal addCR As Boolean = True) As Boolean
         Dim bAns As Boolean = False
 
-        Dim objReader As System.IO.StreamWriter
+        Dim objReader As System.IO.StreamWriter = Nothing
 
         Try
             If Not strData.StartsWith(vbCrLf) And Not strData.StartsWith(Environment.NewLine) And addCR = True Then strData = vbCrLf & strData
@@ -233,6 +235,8 @@ ErrHandler:
         Catch ex As Exception
             ErrInfo = ex.Message
             bAns = False
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
         End Try
 
         Return bAns
@@ -243,7 +247,7 @@ ErrHandler:
         Cursor.Current = Cursors.WaitCursor
 
         Dim lPID As Long
-        Dim lHnd As Long
+        Dim lHnd As IntPtr
 
         lPID = Shell(sCmd, AppWinStyle.Hide, False, WAIT_INFINITE)
         lHnd = OpenProcess(SYNCHRONIZE, WAIT_INFINITE, lPID)
@@ -262,6 +266,8 @@ ErrHandler:
             Temp = ReadTextFromFile(sFile)
 
             I = Temp.ToLower.IndexOf(">first</a> <", 0)
+
+            If I < 0 Then Continue For
 
             Temp = Temp.Substring(0, I)
 
