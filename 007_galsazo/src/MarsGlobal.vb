@@ -492,6 +492,7 @@ Module MarsGlobal
 
                 oAdmin.ShowDialog()
             End If
+            oRs.Close()
         Else
             Dim oadmin As New frmSetupAdmin
 
@@ -1063,7 +1064,7 @@ Module MarsGlobal
 
             If System.Environment.GetCommandLineArgs.Length = 1 Then
                 sPath = Application.ExecutablePath.ToLower.Replace(assemblyName, "crdlive.dat")
-            ElseIf System.Environment.GetCommandLineArgs(1).IndexOf("syspath") = -1 Then
+            ElseIf System.Environment.GetCommandLineArgs(1).ToLower.IndexOf("syspath") = -1 Then
                 sPath = Application.ExecutablePath.ToLower.Replace(assemblyName, "crdlive.dat")
             Else
                 Dim oParam As String
@@ -1409,7 +1410,7 @@ Module MarsGlobal
             ElseIf TypeOf (oHold) Is DividerLabel Then
                 '//do not format dividerlabels
 
-                Exit Sub
+                Continue For
             Else
                 If bBold = True Then
                     oHold.Font = New System.Drawing.Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point, 0)
