@@ -142,9 +142,9 @@ Public Class clsClustering
                         bException = False
                     End Try
 
-                    ' A date in the exception calendar skips the run, yet the slot index below
-                    ' still advances for it.
-                    If clsMarsScheduler.IsDateAnException(dNext, sCalendar) = False Then
+                    ' With exceptions in use, a date in the exception calendar skips the run, yet
+                    ' the slot index below still advances for it.
+                    If bException = False OrElse clsMarsScheduler.IsDateAnException(dNext, sCalendar) = False Then
                         ' Package takes priority over report, and autoid is the last fallback;
                         ' package 12 yields "package;12", while a row with all three at zero
                         ' leaves vParam empty.
@@ -257,6 +257,8 @@ Public Class clsClustering
             Else
                 _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             End If
+        Finally
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
 
 
