@@ -241,6 +241,7 @@ Public Class clsFolders
             oRs.Close()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
             Exit Sub
         End Try
 
@@ -260,10 +261,15 @@ Public Class clsFolders
                     oTemp.MoveNext()
                 Loop
 
+                oTemp.Close()
+
                 oRs.MoveNext()
             Loop
+
+            oRs.Close()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
             Exit Sub
         End Try
 
