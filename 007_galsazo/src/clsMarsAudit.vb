@@ -61,9 +61,11 @@ Public Class clsMarsAudit
 
             oConx.Open(sDSN, sUser, sPassword)
 
-            oConx.Execute(SQL)
-
-            oConx.Close()
+            Try
+                oConx.Execute(SQL)
+            Finally
+                oConx.Close()
+            End Try
             oConx = Nothing
         Catch : End Try
 
@@ -79,6 +81,7 @@ Public Class clsMarsAudit
             Dim oItem As ListViewItem
 
             oConx.Open(sDSN, sUser, sPassword)
+            Try
 
             SQL = "SELECT * FROM BRILETECAuditTrail ORDER BY EntryDate"
 
@@ -103,8 +106,10 @@ Public Class clsMarsAudit
                 oRs.MoveNext()
             Loop
 
-            oRs.Close()
-            oConx.Close()
+            Finally
+                If oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+                oConx.Close()
+            End Try
 
             Return True
         Catch ex As Exception
