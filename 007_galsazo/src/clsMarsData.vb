@@ -105,7 +105,7 @@ Partial Public Class clsMarsData
     Public Shared Function ConvertToFieldType(ByVal SQL As String, ByVal iCon As ADODB.Connection, ByVal sColumn As String, ByVal sValue As Object)
         Try
             Dim nPos, nLen As Integer
-            nPos = SQL.ToLower.IndexOf("from")
+            nPos = System.Text.RegularExpressions.Regex.Match(SQL, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
             nLen = SQL.Length - nPos
 
             SQL = SQL.Substring(nPos, nLen)
@@ -168,6 +168,7 @@ Partial Public Class clsMarsData
         If oRs Is Nothing Then Return False
 
         If oRs.EOF = True Then
+            oRs.Close()
             Return False
         Else
             If IsNull(oRs(0).Value, "") = "1" Then
@@ -202,11 +203,14 @@ Partial Public Class clsMarsData
         If oRs Is Nothing Then Return False
 
         If oRs.EOF = True Then
+            oRs.Close()
             Return False
         Else
             If IsNull(oRs(0).Value, "") = "1" Then
+                oRs.Close()
                 Return True
             Else
+                oRs.Close()
                 Return False
             End If
         End If
@@ -253,6 +257,7 @@ Partial Public Class clsMarsData
 
             Try
                 oCon.Open(conString)
+                oCon.Close()
             Catch ex As Exception
                 Dim oProc As New Process
 
@@ -422,9 +427,9 @@ Partial Public Class clsMarsData
 
     Public Sub GetStoredProcedures(ByVal oCombo As ComboBox, ByVal sDSN As String, Optional ByVal sUserID As String = "", Optional ByVal sPassword As String = "")
 
+        Dim oCon As ADODB.Connection = New ADODB.Connection
         Try
             Dim oProc As ADOX.Catalog = New ADOX.Catalog
-            Dim oCon As ADODB.Connection = New ADODB.Connection
             Dim sResult As String
 
             With oCombo
@@ -447,6 +452,8 @@ Partial Public Class clsMarsData
 
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            If oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
         End Try
 
     End Sub
@@ -538,6 +545,7 @@ Partial Public Class clsMarsData
             oTable = Nothing
             oCol = Nothing
             oCata = Nothing
+            oCon.Close()
             oCon = Nothing
 
         Catch ex As Exception
@@ -551,11 +559,11 @@ Partial Public Class clsMarsData
     ByVal sDSN As String, _
     ByVal sUserID As String, _
     ByVal sPassword As String)
+        Dim oCon As New ADODB.Connection
         Try
             Dim oTable As New ADOX.Table
             Dim oCol As New ADOX.Column
             Dim oCata As New ADOX.Catalog
-            Dim oCon As New ADODB.Connection
             Dim sResult As String
             Dim bisExcel As Boolean = False
             Dim sConString As String
@@ -610,12 +618,15 @@ Partial Public Class clsMarsData
             oTable = Nothing
             oCol = Nothing
             oCata = Nothing
+            oCon.Close()
             oCon = Nothing
 
         Catch ex As Exception
 
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
 
+        Finally
+            If oCon IsNot Nothing AndAlso oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
         End Try
     End Sub
 
@@ -692,11 +703,11 @@ Partial Public Class clsMarsData
     ByVal sDSN As String, ByVal sTable As String, _
     Optional ByVal sUserID As String = "", _
     Optional ByVal sPassword As String = "")
+        Dim oCon As New ADODB.Connection
         Try
             Dim oTable As New ADOX.Table
             Dim oCol As New ADOX.Column
             Dim oCata As New ADOX.Catalog
-            Dim oCon As New ADODB.Connection
             Dim sResult As String
             Dim bAdded As Boolean
             Dim sName As String
@@ -756,12 +767,15 @@ Partial Public Class clsMarsData
             oTable = Nothing
             oCol = Nothing
             oCata = Nothing
+            oCon.Close()
             oCon = Nothing
 
         Catch ex As Exception
 
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
 
+        Finally
+            If oCon IsNot Nothing AndAlso oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
         End Try
     End Sub
 
@@ -791,10 +805,12 @@ Partial Public Class clsMarsData
         Loop
 
         Me.DisposeRecordset(oRs)
+        oCon.Close()
 
         Exit Sub
 
 ErrorHandler:
+        If oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Function CreateDataID(Optional ByVal tableName As String = "", _
@@ -970,8 +986,10 @@ ErrorHandler:
             Dim oRs As ADODB.Recordset = clsMarsData.GetData(sSQL)
 
             If oRs.EOF = False Then
+                oRs.Close()
                 Return True
             Else
+                oRs.Close()
                 Return False
             End If
         Catch
@@ -1082,6 +1100,7 @@ ErrorHandler:
                         End If
                     Next
                 End If
+                oCon.Close()
             Catch : End Try
 
         End If
@@ -1102,7 +1121,8 @@ ErrorHandler:
 
             WriteData(SQL, False, False)
 
-            If WriteData(SQL, False, False) = False Then
+            If WriteData(SQL, False, False) = True Then
+                WriteData("DELETE FROM Folders WHERE FolderName LIKE '%{ProbeTest}%'", False, False)
 
                 SQL = "SELECT * INTO tmpFolders FROM Folders"
 
@@ -1162,19 +1182,22 @@ ErrorHandler:
         sCols = sCols.ToLower
 
         sVals = sCols
+        Dim valParts() As String = sVals.Split(",")
 
-        sVals = sVals.Replace(sIDCol.ToLower, nID)
+        ReplaceColumn(valParts, sIDCol.ToLower, nID)
 
-        If sNameCol.Length > 0 Then sVals = sVals.Replace(sNameCol.ToLower, "'" & SQLPrepare(sNameValue) & "'")
+        If sNameCol.Length > 0 Then ReplaceColumn(valParts, sNameCol.ToLower, "'" & SQLPrepare(sNameValue) & "'")
 
-        If nReportID > 0 Then sVals = sVals.Replace("reportid", nReportID)
-        If nPackID > 0 Then sVals = sVals.Replace("packid", nPackID)
-        If nAutoID > 0 Then sVals = sVals.Replace("autoid", nAutoID)
-        If nEventID > 0 Then sVals = sVals.Replace("eventid", nEventID)
-        If nScheduleID > 0 Then sVals = sVals.Replace("scheduleid", nScheduleID)
-        If nDestID > 0 Then sVals = sVals.Replace("destinationid", nDestID)
-        If nParent > 0 Then sVals = sVals.Replace("parent", nParent)
-        If CachePath.Length > 0 Then sVals = sVals.Replace("cachepath", "'" & SQLPrepare(CachePath) & "'")
+        If nReportID > 0 Then ReplaceColumn(valParts, "reportid", nReportID)
+        If nPackID > 0 Then ReplaceColumn(valParts, "packid", nPackID)
+        If nAutoID > 0 Then ReplaceColumn(valParts, "autoid", nAutoID)
+        If nEventID > 0 Then ReplaceColumn(valParts, "eventid", nEventID)
+        If nScheduleID > 0 Then ReplaceColumn(valParts, "scheduleid", nScheduleID)
+        If nDestID > 0 Then ReplaceColumn(valParts, "destinationid", nDestID)
+        If nParent > 0 Then ReplaceColumn(valParts, "parent", nParent)
+        If CachePath.Length > 0 Then ReplaceColumn(valParts, "cachepath", "'" & SQLPrepare(CachePath) & "'")
+
+        sVals = String.Join(",", valParts)
 
         SQL = "INSERT INTO " & sTable & "(" & sCols & ") SELECT " & sVals & " FROM " & sTable & " " & sWhere
 
@@ -1184,6 +1207,12 @@ ErrorHandler:
             Return 0
         End If
     End Function
+
+    Private Shared Sub ReplaceColumn(ByVal parts() As String, ByVal sName As String, ByVal sValue As String)
+        For I As Integer = 0 To parts.Length - 1
+            If parts(I) = sName Then parts(I) = sValue
+        Next
+    End Sub
     Public Function UpdatePackOrder()
         Try
             Dim nReportID As Integer
@@ -1202,8 +1231,7 @@ ErrorHandler:
                     nReportID = oRs(0).Value
                     sTitle = oRs(1).Value
 
-                    If sTitle.IndexOf(":") > -1 Then
-                        nOrderID = sTitle.Split(":")(0)
+                    If sTitle.IndexOf(":") > -1 AndAlso Integer.TryParse(sTitle.Split(":")(0), nOrderID) Then
 
                         SQL = "UPDATE ReportAttr SET PackOrderID = " & nOrderID & " WHERE ReportID =" & nReportID
 
@@ -1224,7 +1252,9 @@ ErrorHandler:
         Dim returnedIndex As Integer = 0
 
         For Each col As ADODB.Field In oRs.Fields
-            If col.Name.ToLower.IndexOf(columnName.ToLower) > -1 Then
+            If col.Name.ToLower = columnName.ToLower Then
+                Return index
+            ElseIf col.Name.ToLower.IndexOf(columnName.ToLower) > -1 Then
                 returnedIndex = index
             End If
 
