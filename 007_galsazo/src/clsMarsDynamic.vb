@@ -58,7 +58,7 @@ Public Class clsMarsDynamic
 
 140:                End If
 
-150:                nPos = sLink.ToLower.IndexOf("from")
+150:                nPos = System.Text.RegularExpressions.Regex.Match(sLink, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
 
 160:                sLink = sLink.Substring(nPos, sLink.Length - nPos)
 
@@ -93,14 +93,16 @@ Public Class clsMarsDynamic
 360:                        End If
 361:                        oCol = oCol.Replace("[", "").Replace("]", "")
 370:                        Try
-380:                            sIn = sIn.Replace(sField, oRs(oCol).Value)
+380:                            sIn = sIn.Replace(sField, IsNull(oRs(oCol).Value, ""))
 
 
 390:                        Catch
                                 'might be a table/field situation!
 
-400:                            If oTable.Length > 0 Then
+400:                            If Not oTable Is Nothing AndAlso oTable.Length > 0 Then
 410:                                sIn = sIn.Replace(sField, oRs(oTable & "." & oCol).Value)
+                                Else
+                                    sIn = sIn.Replace(sField, String.Empty)
 420:                            End If
 
 430:                        End Try
@@ -123,6 +125,10 @@ Public Class clsMarsDynamic
             gErrorSource = System.Reflection.MethodBase.GetCurrentMethod.Name
             gErrorNumber = Err.Number
             Return Nothing
+        Finally
+            If oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            If Not oData Is Nothing AndAlso oData.State <> ADODB.ObjectStateEnum.adStateClosed Then oData.Close()
+            If cn.State <> ADODB.ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
 
     End Function
@@ -132,11 +138,12 @@ Public Class clsMarsDynamic
     Public Function _GetDynamicData(ByVal nID As String, ByVal sKey As String, ByVal sValue As Object, _
     Optional ByVal sType As String = "Report") As String()
 
+        Dim oRs As New ADODB.Recordset
+        Dim cn As New ADODB.Connection
+
         Try
 
             Dim sSQL As String
-            Dim oRs As New ADODB.Recordset
-            Dim cn As New ADODB.Connection
             Dim nCounter As Integer = 0
             Dim stuff() As String
             Dim sLink, nPos As String
@@ -203,6 +210,7 @@ Public Class clsMarsDynamic
 
 240:            End If
 
+                oData.Close()
 250:        End If
 
 260:        If stuff Is Nothing Then
@@ -218,6 +226,9 @@ Public Class clsMarsDynamic
             gErrorSource = System.Reflection.MethodBase.GetCurrentMethod.Name
             gErrorNumber = Err.Number
             Return Nothing
+        Finally
+            If oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            If cn.State <> ADODB.ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
 
 
