@@ -21,6 +21,7 @@ Public Class clsMarsMessaging
         Dim sSender As String
         Dim bUseUnicode As Boolean
         Dim oSMSConst As clsSMSConstants
+        Dim bSent As Boolean = False
 
         Try
 
@@ -122,10 +123,12 @@ Public Class clsMarsMessaging
 
                         Return False
                     Else
-                        Return True
+                        bSent = True
                     End If
                 End If
             Next
+
+            Return bSent
 
         Catch ex As Exception
             gErrorDesc = ex.Message
@@ -210,6 +213,7 @@ Public Class clsMarsMessaging
                             .FaxFiles = sPath
                         End If
 
+                        FaxComplete = False
                         .SendFax()
                     End With
 
@@ -274,7 +278,10 @@ Public Class clsMarsMessaging
         rsRR = clsMarsData.GetData(SQL)
 
         If rsRR Is Nothing Then Exit Sub
-        If rsRR.EOF = True Then Exit Sub
+        If rsRR.EOF = True Then
+            rsRR.Close()
+            Exit Sub
+        End If
 
         WaitLength = rsRR("waitlength").Value
 
@@ -1248,6 +1255,7 @@ defaultSMTP:
 
 1650:
                         oRs.Close()
+                        nBackID = 0
 
 1660:
                         Return True
@@ -1257,6 +1265,7 @@ defaultSMTP:
 
 1690:
                 oRs.Close()
+                nBackID = 0
 1700:
             End If
 
@@ -1386,6 +1395,7 @@ defaultSMTP:
 
             FTPReport = False
             Dim sFTPError As String = oFTP.sError & ": Connection failure. " & oFTP.sErrorDesc
+            gErrorDesc = sFTPError
         End If
     End Function
 
@@ -1654,6 +1664,8 @@ defaultSMTP:
 
 
     Sub ProcessEmailQueue()
+        Dim oData As New clsMarsData
+        Dim oRS As ADODB.Recordset
         Try
 
 
@@ -1677,8 +1689,6 @@ defaultSMTP:
             Dim destinationID As Integer
             Dim sMailFormat As String
             Dim sEmbedFile As String
-            Dim oData As New clsMarsData
-            Dim oRS As ADODB.Recordset
             Dim SQL As String
             Dim sSMTPName As String
             Dim IncludeAttach As Boolean
@@ -1787,6 +1797,9 @@ defaultSMTP:
             oData.DisposeRecordset(oRS)
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            _ErrorHandle(ex.Message, Err.Number, System.Reflection.MethodBase.GetCurrentMethod.Name, _
+            _GetLineNumber(ex.StackTrace))
+            oData.DisposeRecordset(oRS)
         End Try
     End Sub
 
@@ -1989,6 +2002,7 @@ defaultSMTP:
         Dim bFound As Boolean = False
         Dim TempPath As String
         Dim bRpt As Boolean
+        Dim ostream As System.IO.FileStream = Nothing
 
         Try
 
@@ -2012,7 +2026,6 @@ defaultSMTP:
                 Dim MessageText As Object
 
                 Dim oMsg As Quiksoft.EasyMail.Parse.EmailMessage
-                Dim ostream As System.IO.FileStream
                 Dim sPath As String
                 Dim tempBody As String
 
@@ -2057,7 +2070,7 @@ defaultSMTP:
                     End If
                 Next
 
-                If SearchBody.Length > 0 Then
+                If SearchBody.Length > 0 And bRpt = False Then
                     Try
                         If tempBody.IndexOf(SearchBody.ToLower) > -1 Then
 
@@ -2101,6 +2114,11 @@ defaultSMTP:
 
             Return bFound
         Catch ex As Exception
+            If ostream IsNot Nothing Then ostream.Close()
+
+            Try : POP3.Disconnect()
+            Catch : End Try
+
             _ErrorHandle(ex.Message, Err.Number, System.Reflection.MethodBase.GetCurrentMethod.Name, _
             _GetLineNumber(ex.StackTrace))
             Return False
