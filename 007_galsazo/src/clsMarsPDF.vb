@@ -369,20 +369,30 @@ Public Class clsMarsPDF
                             End If
                         End If
 
-                        ImgData = mStream.GetBuffer
+                        ImgData = mStream.ToArray
 
                         lSize = ImgData.Length
 
+                        Dim hImg As GCHandle = GCHandle.Alloc(ImgData, GCHandleType.Pinned)
 
-                        sImageData = System.Runtime.InteropServices.Marshal.UnsafeAddrOfPinnedArrayElement(ImgData, 0).ToInt64()
+                        sImageData = hImg.AddrOfPinnedObject().ToInt64()
 
                         ' The byte array's address and length are passed to the toolkit together
                         ' with the image type chosen above.
                         Mark.SetImageByMemory(sImageData, lSize, Mark.ImageType)
 
                         Water.InsertImageWatermark(Mark)
+                        hImg.Free()
+
+                        pic.Image.Dispose()
+                        pic.Dispose()
+                        mStream.Dispose()
                 End Select
             End If
+
+            oRs.Close()
+        Else
+            Return Nothing
         End If
 
         ' The stamped document is saved beside sFile under a CreateDataID name. The original is
@@ -452,6 +462,7 @@ Public Class clsMarsPDF
         IO.File.Delete(sFile)
         IO.File.Move(sOutput, sFile)
 
+        Return True
     End Function
 
     ''' <summary>
@@ -478,8 +489,8 @@ Public Class clsMarsPDF
 
                 ' Page counts and titles are gathered in the same order as sFiles, which matches
                 ' the order MergeDocs appends them. AddBookMarks can therefore turn these counts
-                ' into start pages. Any failure here is swallowed, leaving the arrays only as long
-                ' as the files read so far.
+                ' into start pages. Any failure here is swallowed and the merge goes on without
+                ' bookmarks.
                 For Each s As String In sFiles
                     ReDim Preserve nPages(nCount)
                     ReDim Preserve sFileTitles(nCount)
@@ -495,7 +506,9 @@ Public Class clsMarsPDF
 
                     nCount += 1
                 Next
-            Catch : End Try
+            Catch
+                AddBookmarks = False
+            End Try
         End If
 
         Doc.MergeDocs(sFiles)
@@ -510,19 +523,24 @@ Public Class clsMarsPDF
         ' overwritten.
         sOut = sAppPath & "Output\" & sOutput
 
+        Dim sTempOut As String = Nothing
+
         Try
             ' With bookmarks, the merged temporary file gets its outline in a second new file, and
-            ' that file is what gets copied to sOut. Copy or bookmark errors are swallowed here.
+            ' that file is what gets copied to sOut. Copy or bookmark errors reach the caller.
             If AddBookmarks = True Then
-                Dim sTempOut As String
-
                 sTempOut = Me.AddBookMarks(sTemp, nPages, sFileTitles, sParentTree)
 
                 File.Copy(sTempOut, sOut, True)
             Else
                 File.Copy(sTemp, sOut, True)
             End If
-        Catch : End Try
+        Catch ex As Exception
+            Throw
+        Finally
+            File.Delete(sTemp)
+            If sTempOut IsNot Nothing Then File.Delete(sTempOut)
+        End Try
 
         Return sOut
     End Function
