@@ -154,6 +154,8 @@ Public Class clsMarsPGP
             result(1) = ""
 
             Return result
+        Finally
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Function
 End Class
