@@ -14,6 +14,7 @@ Public Class clsMarsParser
         While sIn.IndexOf("<[m]") > -1
             nStart = sIn.IndexOf("<[m]")
             nEnd = sIn.IndexOf(">", nStart) + 1
+            If nEnd = 0 Then Exit While
 
             sTemp = sIn.Substring(nStart, nEnd - nStart)
 
@@ -75,7 +76,7 @@ Public Class clsMarsParser
 
                     sFormula = oRs("formuladef").Value
 
-                    sFormula = ParseString(sFormula, ForHTML, ForSQL)
+                    sFormula = ParseString(sFormula, ForHTML, False)
 
                     If ForSQL = True Then
                         sFormula = SQLPrepare(sFormula)
@@ -84,7 +85,8 @@ Public Class clsMarsParser
                     sIn = sIn.Replace(sTemp, sFormula)
                 End If
             Catch ex As Exception
-                Exit While
+                If oRs IsNot Nothing Then oRs.Close()
+                Throw
             End Try
 
             oRs.Close()
@@ -207,6 +209,8 @@ Public Class clsMarsParser
 
             If oRs Is Nothing Then Return ""
 
+            Try
+
             If oRs.EOF = True Then
                 Return ""
             Else
@@ -234,6 +238,8 @@ Public Class clsMarsParser
 
                         oCon.Open(connectionString, connectionUser, connectionPass)
 
+                        Try
+
                         Dim keyValue As String = IsNull(results(clsMarsEvent.m_Pointer), "")
 
                         keyValue = clsMarsData.ConvertToFieldType(searchC, oCon, keyColumn, keyValue)
@@ -257,12 +263,16 @@ Public Class clsMarsParser
                                 keyValue = keyValue.Replace(ControlChars.CrLf, "<BR>")
                             End If
                         Else
+                            oCb.Close()
                             Throw New Exception("At the time of executing the query, no records matching the selection criteria were found.")
                         End If
 
                         oCb.Close()
 
                         Return keyValue
+                        Finally
+                            oCon.Close()
+                        End Try
                     Case "file exists", "file has been modified"
                         Select Case fieldName.ToLower
                             Case "filename"
@@ -337,10 +347,11 @@ Public Class clsMarsParser
                 End Select
             End If
 
-
+            Finally
             Try
                 oRs.Close()
             Catch
+            End Try
             End Try
 
         Catch ex As Exception
@@ -362,7 +373,9 @@ Public Class clsMarsParser
             End If
 
             Console.WriteLine(fullText.IndexOf(fieldMarker))
-            Dim startPos As Integer = fullText.ToLower.IndexOf(fieldMarker.ToLower) + fieldMarker.Length
+            Dim startPos As Integer = fullText.ToLower.IndexOf(fieldMarker.ToLower)
+            If startPos = -1 Then Return ""
+            startPos += fieldMarker.Length
             Dim endPos As Integer = fullText.IndexOf(ControlChars.CrLf, startPos)
 
             If endPos = -1 Then endPos = fullText.Length
@@ -692,6 +705,7 @@ Public Class clsMarsParser
                     End If
                 Next
             Catch
+                Return False
             End Try
 
             Return True
