@@ -390,6 +390,9 @@ Partial Public Class clsMarsReport
             ' taken on cancellation.
             gScheduleName = String.Empty
 
+            If rs1.State <> ADODB.ObjectStateEnum.adStateClosed Then rs1.Close()
+            If con.State <> ADODB.ObjectStateEnum.adStateClosed Then con.Close()
+
         End Try
     End Function
 
@@ -585,8 +588,8 @@ Partial Public Class clsMarsReport
                             Return False
                         End If
 
-                        ' Only the last key's result decides whether AFTERDEL runs.
-                        If gResult = True Then
+                        ' When tasks are enabled, only the last key's result decides whether AFTERDEL runs.
+                        If gResult = True And PrintDateAndTime = False Then
                             oTask.TaskPreProcessor(CurrentTaskSchedule, clsMarsTask.enRunTime.AFTERDEL)
                         End If
                     Else
@@ -620,6 +623,9 @@ Partial Public Class clsMarsReport
 
             ' Cleared on every exit, including early cancellation Returns.
             gScheduleName = String.Empty
+
+            If rs1.State <> ADODB.ObjectStateEnum.adStateClosed Then rs1.Close()
+            If con.State <> ADODB.ObjectStateEnum.adStateClosed Then con.Close()
 
         End Try
     End Function
