@@ -233,14 +233,14 @@ Partial Public Class clsMarsReport
 840:                        ClearPar(oRpt)
 
 850:                        If SetReportParameters(oRpt, nReportID) = False Then
-860:                            Return False
+860:                            Throw New Exception(gErrorDesc)
 870:                        End If
 
 
 880:                        Dim oSub As New clsSubReports
 
-890:                        If oSub.SetSubParameters(oRpt, nReportID) = False Then Return False
-1010:                       If oSub.SetSubReportLogin(oRpt, nReportID) = False Then Return False
+890:                        If oSub.SetSubParameters(oRpt, nReportID) = False Then Throw New Exception(gErrorDesc)
+1010:                       If oSub.SetSubReportLogin(oRpt, nReportID) = False Then Throw New Exception(gErrorDesc)
 1040:                   End If
 
 1050:                   oBurst.oCombo = oCombo
@@ -311,7 +311,7 @@ Partial Public Class clsMarsReport
 1194:                                   sWhere = "{" & burstField & "} = " & sDate
                                 ' Thousands separators are stripped before ToNumber, so a
                                 ' group value of "1,250" becomes ToNumber(1250).
-                                Case CRAXDRT.CRFieldValueType.crNumberField
+                                Case CRAXDRT.CRFieldValueType.crNumberField.ToString.ToLower
                                     sValue = sValue.Replace(",", "")
 
 1195:                                   sWhere = "{" & burstField & "} = ToNumber(" & sValue & ")"
@@ -374,7 +374,7 @@ Partial Public Class clsMarsReport
 1470:                       sOutput = ProcessReport(sFormat, oRpt, _
                         DateStamp, nReportID, m_OutputFolder & sValue, customName, "", 0, customExt, selectionFormula, False, False, True, nPackID, nRetry)
 
-1480:                       If sOutput.ToLower = "{error}" Then Return "{error}"
+1480:                       If sOutput.ToLower = "{error}" Then Throw New Exception(gErrorDesc)
 
 1510:                       If DoExcelBursting = True Then
 1520:                           Try
@@ -529,7 +529,8 @@ Partial Public Class clsMarsReport
 
 2030:                       End If
 
-                    Catch
+                    Catch ex As Exception
+                        Throw
                     End Try
 2040:               End If
             End If
@@ -590,11 +591,18 @@ Partial Public Class clsMarsReport
             ' The same marker that the bursting loop returns when a group export fails.
             sOutput = "{error}"
 
+            Try
+                Marshal.FinalReleaseComObject(oRpt)
+            Catch
+            End Try
+
             oRpt = Nothing
 
             ' The error path records a failed history entry with the package name and error
-            ' number. It skips the closing wait and the COM release.
+            ' number. It skips the closing wait but still releases the COM report.
             oScheduler.SetScheduleHistory(False, gErrorDesc & " (" & gErrorNumber & ")", nReportID, nPackID, 0, 0)
+        Finally
+            If oData IsNot Nothing Then oData.Close()
         End Try
 
         Return sOutput
