@@ -269,6 +269,7 @@ Partial Public Class clsMarsReport
 
                 ' ProcessReport exports the report filtered to the current group. It returns
                 ' either the output file path or one of the marker strings checked below.
+                HTMLPath = ""
                 Dim sFilename As String = ProcessReport(outputFormat, RDCreport, sDate, nReportID, _
                 m_OutputFolder & sName, sName, "", nDestination, _
                 expFile, SQLString, False, False, False, 0, 0)
@@ -314,8 +315,8 @@ Partial Public Class clsMarsReport
 
                 '**********start post PROCESSING
                 Try
-                    ' If anything in zipping throws, the exception is swallowed and delivery
-                    ' continues with the unzipped file.
+                    ' If anything in zipping throws, the exception is passed on and the run
+                    ' fails.
                     If oRs("compress").Value = 1 Then
                         oUI.BusyProgress(60, "Zipping report...")
 
@@ -338,6 +339,7 @@ Partial Public Class clsMarsReport
                         HTMLPath = ""
                     End If
                 Catch
+                    Throw
                 End Try
 
                 If frmMain.m_UserCancel = True Then
@@ -414,6 +416,8 @@ Partial Public Class clsMarsReport
                                 bIncludeAttach = True
                             End Try
 
+                            Dim sAttachHtml As String = HTMLPath
+
                             Try
                                 If bEmbed = True Then
                                     ' MAPI and GroupWise always get a plain-text body, because
@@ -440,13 +444,13 @@ Partial Public Class clsMarsReport
                             Catch
                             End Try
 
-                            ' HTMLPath may have been set by the main export or by the embedded
-                            ' HTML body export above. Either way, the attachment becomes a
+                            ' sAttachHtml holds the main export's HTML folder, if any, taken
+                            ' before the embedded body export. The attachment then becomes a
                             ' semicolon-separated list of every file in that folder.
-                            If HTMLPath.Length > 0 Then
+                            If sAttachHtml.Length > 0 Then
                                 sFilename = String.Empty
 
-                                For Each sHtmlFile As String In Directory.GetFiles(HTMLPath)
+                                For Each sHtmlFile As String In Directory.GetFiles(sAttachHtml)
                                     sFilename = sFilename & sHtmlFile & ";"
                                 Next
                             End If
@@ -495,6 +499,7 @@ Partial Public Class clsMarsReport
                             ' "\\srv\out|D:\copy" delivers the same file to both folders.
                             sOutput = oRs("outputpath").Value
 
+                            Try
                             For Each sItem As String In sOutput.Split("|"c)
                                 If sItem.Length > 0 Then
                                     sPath = oParser.ParseString(sItem)
@@ -511,8 +516,8 @@ Partial Public Class clsMarsReport
 
                                     If HTMLPath.Length = 0 Then
                                         Try
-                                            ' Existing files are overwritten. Other failures are
-                                            ' swallowed. When the copy fails with Err.Number 57,
+                                            ' Existing files are overwritten. Other failures end
+                                            ' the run. When the copy fails with Err.Number 57,
                                             ' every process named excel is killed and the copy
                                             ' is tried once more.
                                             File.Copy(sFilename, sPath & sFile, True)
@@ -523,6 +528,8 @@ Partial Public Class clsMarsReport
                                                 Next
 
                                                 File.Copy(sFilename, sPath & sFile, True)
+                                            Else
+                                                Throw
                                             End If
                                         End Try
                                     Else
@@ -542,7 +549,7 @@ Partial Public Class clsMarsReport
                                 ' file name.
                                 oComp._HouseKeeping(nDestination, sPath, sName)
                             Next
-
+                            Finally
                             Try
                                 If UseDun = True Then
                                     ' Errors while disconnecting are ignored, so a dial-up
@@ -551,6 +558,7 @@ Partial Public Class clsMarsReport
                                     oNetwork._Disconnect()
                                 End If
                             Catch
+                            End Try
                             End Try
                         Case "ftp"
                             Dim oFtpTask As New clsMarsTask
@@ -590,6 +598,7 @@ Partial Public Class clsMarsReport
                                     ' Port 21 is always used, whatever the FTP type.
                                     oFtpTask.FTPUpload(sServer, 21, sUser, sPassword, sFtpPath, sFilename, sFtpType)
                                 Else
+                                    sUpload = ""
                                     For Each sHtmlFile As String In Directory.GetFiles(HTMLPath)
                                         ' For HTML output, the folder's files are joined with
                                         ' "|" into one argument for a single FTPUpload call.
@@ -661,6 +670,7 @@ Partial Public Class clsMarsReport
             ' This runs on every exit, including the early returns for cancellation and skip,
             ' so the schedule name never leaks into the next run.
             MarsGlobal.gScheduleName = String.Empty
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Function
 
