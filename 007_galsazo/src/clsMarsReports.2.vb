@@ -495,8 +495,7 @@ Partial Public Class clsMarsReport
                                         ' _PostProcessPDF receives the security switch and each
                                         ' permission column, then the passwords and the watermark.
                                         ' SetPDFSummary then writes the same metadata again. A
-                                        ' failure on one file is swallowed so that the remaining
-                                        ' PDFs are still processed.
+                                        ' failure on any file stops this destination's delivery.
                                         _PostProcessPDF(rptFileNames(n), sInfoTitle, sInfoAuthor, sInfoSub, sInfoKey, sInfoProd, dCreated, _
                                                 IsDynamic, 0, Nothing, Convert.ToBoolean(oRsOptions("pdfsecurity").Value), False, oRsOptions("canprint").Value, _
                                                 oRsOptions("cancopy").Value, oRsOptions("canedit").Value, oRsOptions("cannotes").Value, _
@@ -506,7 +505,10 @@ Partial Public Class clsMarsReport
 1110:
                                         oPDF.SetPDFSummary(sInfoTitle, sInfoAuthor, sInfoSub, sInfoKey, dCreated, sInfoProd, rptFileNames(n))
 1120:
-                                    Catch : End Try
+                                    Catch
+                                        oRsOptions.Close()
+                                        Throw
+                                    End Try
 1140:
                                 End If
 1150:
@@ -546,14 +548,16 @@ Partial Public Class clsMarsReport
                                 If IsNull(oData(0).Value, "0") = "1" Then
                                     ' The password is decrypted from its database form and applied
                                     ' to the last entry in rptFileNames. Any failure in this block
-                                    ' is ignored.
+                                    ' stops this destination's delivery.
                                     oXL._SetWorkBookPassword(rptFileNames(rptFileNames.GetUpperBound(0)), _DecryptDBValue(oData(1).Value))
                                 End If
                             End If
 
                             oData.Close()
 
-                        Catch : End Try
+                        Catch
+                            Throw
+                        End Try
 1220:
                     End If
 
@@ -577,7 +581,7 @@ Partial Public Class clsMarsReport
 
 1223:
                         For Each s As String In rptFileNames
-                            If s.Length > 0 Then
+                            If s IsNot Nothing AndAlso s.Length > 0 Then
 1224:
                                 ' EncryptFile returns an array: element 0 is a success flag and
                                 ' element 1 is text that is appended to the stored path. Any
@@ -589,12 +593,12 @@ Partial Public Class clsMarsReport
                                     Throw New Exception("PGP Encryption Error: " & vbCrLf & _CreateErrorString)
                                 End If
 1226:
-                                ' The counter n only advances for non-empty entries, so it follows
-                                ' the position of each processed file in rptFileNames.
+                                ' The counter n advances for every entry, so it follows
+                                ' the position of each file in rptFileNames.
                                 rptFileNames(n) = rptFileNames(n) & oResult(1)
-1227:
-                                n += 1
                             End If
+1227:
+                            n += 1
                         Next
                     End If
 
@@ -791,7 +795,7 @@ Partial Public Class clsMarsReport
                         Exit Try
 
                     Else
-                        Dim sTo As String
+                        Dim sTo As String = ""
                         Dim sSubject As String
                         Dim sBody As String
 
@@ -1013,6 +1017,7 @@ Partial Public Class clsMarsReport
 
 
                                 oUI.BusyProgress(75, "Copying reports...", False)
+                                Try
 
 1606:
                                 If IsDynamic = False Or nStatic = True Then
@@ -1185,13 +1190,15 @@ Partial Public Class clsMarsReport
                                     Next
                                 End If
 2010:
-                                ' The dial-up connection is dropped after the copies. Errors while
-                                ' disconnecting are ignored.
+                                Finally
+                                ' The dial-up connection is dropped after the copies, also when a
+                                ' copy fails. Errors while disconnecting are ignored.
                                 Try
                                     If bDun = True Then
                                         oNet._Disconnect()
                                     End If
                                 Catch
+                                End Try
                                 End Try
 2020:
                             Case "printer"
@@ -1266,6 +1273,7 @@ Partial Public Class clsMarsReport
                                         ' sAllFiles is a pipe-terminated list of file paths passed
                                         ' to FTPUpload. Port 21 is always passed, whatever the
                                         ' transfer type.
+                                        sAllFiles = ""
                                         For Each sFile In rptFileNames
                                             sAllFiles &= sFile & "|"
 2100:
@@ -1311,6 +1319,7 @@ Partial Public Class clsMarsReport
                                             sFtpPath = _CheckForDynamic(IsDynamic, sFtpPath, nPackID, sKeyParameter, sKeyValue, "Package")
 
 2154:
+                                            sAllFiles = ""
                                             For Each sFile In rptFileNames
                                                 sAllFiles &= sFile & "|"
 
@@ -1329,7 +1338,7 @@ Partial Public Class clsMarsReport
 
 2190:
                             Case "fax"
-                                Dim ssend As String
+                                Dim ssend As String = ""
                                 Dim ssub As String
                                 Dim smessage As String
                                 Dim sFaxCC, sFaxBCC As String
@@ -1400,7 +1409,7 @@ Partial Public Class clsMarsReport
                                 End If
 
                             Case "sms"
-                                Dim ssend As String
+                                Dim ssend As String = ""
                                 Dim smessage As String
 
 3120:
@@ -1453,7 +1462,7 @@ Partial Public Class clsMarsReport
                     ' For a non-dynamic destination, the failure is logged through _ErrorHandle
                     ' and added to gErrorCollection. oRes is then forced to True so that one
                     ' failed destination does not mark the whole package as failed. A dynamic
-                    ' destination's error is swallowed and oRes keeps its previous value.
+                    ' destination's error is stored in the global error fields and oRes is set to False.
                     If IsDynamic = False Then
 
 2972:
@@ -1477,6 +1486,12 @@ Partial Public Class clsMarsReport
 
 2976:
                         oRes = True
+                    Else
+                        gErrorDesc = "Destination Error: " & sDestName & vbCrLf & ex.Message
+                        gErrorNumber = Err.Number
+                        gErrorSource = "clsMarsReport._RunPackageSchedule"
+                        gErrorLine = Erl()
+                        oRes = False
                     End If
 
                 End Try
@@ -1552,6 +1567,8 @@ Partial Public Class clsMarsReport
             ' Finally also runs on every early Return False, so gScheduleName is always cleared,
             ' whether the run is cancelled, fails or succeeds.
             oUI = Nothing
+
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
 
             gScheduleName = String.Empty
         End Try
