@@ -235,7 +235,10 @@ Partial Public Class clsMarsReport
 
 470:                    oRs2 = clsMarsData.GetData(sSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-480:                    If oRs2 Is Nothing Then GoTo NoFiles
+480:                    If oRs2 Is Nothing Then
+                            nSuccess = False
+                            GoTo NextDestination
+                        End If
 
 481:                    If oRs2.EOF = True Then
 482:                        oRs2.Close()
@@ -247,9 +250,9 @@ Partial Public Class clsMarsReport
                         SaveTextToFile(Date.Now & ", " & nPackID & ", loading reports...", sAppPath & "package.debug", "", True, True)
 
 490:                    Do While oRs2.EOF = False
-                            ' A per-report handler. An exception only prints its message to the
-                            ' console, writes no schedule history, and the loop moves to the next
-                            ' report.
+                            ' A per-report handler. An exception prints its message to the
+                            ' console and writes schedule history. With failOnOne the destination
+                            ' is abandoned; otherwise the loop moves to the next report.
                             Try
                                 ' The number shown is nCount + 1, which counts collected files
                                 ' rather than report rows, so it can jump when one report adds a
@@ -355,9 +358,11 @@ Partial Public Class clsMarsReport
 
 800:                            Return False
                             Catch ex As Exception
-                                ' No history entry or retry happens here; the failed report simply
-                                ' contributes no file.
+                                ' No retry happens here; the failed report contributes no file.
                                 Console.WriteLine(ex.Message)
+                                gErrorDesc = ex.Message
+                                oTask.SetScheduleHistory(False, gErrorDesc, 0, nPackID, 0, 0)
+                                If failOnOne = True Then GoTo NextDestination
                             End Try
 NextReport:
 820:                        oRs2.MoveNext()
@@ -405,15 +410,16 @@ NextReport:
                             ' Reached only with the merge PDF option on: PreparePDF merges the
                             ' output under sPDFMerge. Every entry whose path contains ".pdf"
                             ' (case-sensitive) then gets security, document info and watermark
-                            ' from PackageOptions, and any error for an entry is swallowed.
+                            ' from PackageOptions, and an error for any entry stops this
+                            ' destination's delivery.
                             Dim oPDF As New clsMarsPDF
 
                             ' The passwords go to _PostProcessPDF as stored, while the info fields
                             ' are expanded through ParseString first.
                             Dim sUserPassword, sOwnerPassword, sWatermark, sTitle, sAuthor, sSubject As String
                             Dim sKeyWords, sProducer As String
-                            ' Taken straight from infocreated; a null there throws, and the
-                            ' swallowing catch skips that file's post-processing.
+                            ' Taken straight from infocreated; a null there throws, which stops
+                            ' this destination's delivery.
                             Dim dtCreation As Date
 
 970:                        For i As Integer = 0 To rptFileNames.GetUpperBound(0)
@@ -449,6 +455,8 @@ NextReport:
 1110:                                   oPDF.SetPDFSummary(sTitle, sAuthor, sSubject, sKeyWords, dtCreation, sProducer, rptFileNames(i))
 1120:
                                     Catch
+                                        oRs2.Close()
+                                        Throw
                                     End Try
 1140:
                                 End If
@@ -465,8 +473,9 @@ NextReport:
 1210:                   PrepareXLS(m_OutputFolder & oParser.ParseString(sXLMerge, False, False))
 
                         ' Protection is applied only to the last entry of rptFileNames after
-                        ' PrepareXLS. A missing options row or any other error is silently
-                        ' ignored.
+                        ' PrepareXLS. A missing options row is ignored; any other error stops
+                        ' this destination's delivery.
+                        Dim oProt As ADODB.Recordset = Nothing
                         Try
                             ' Wrapper whose _SetWorkBookPassword is given the workbook path and
                             ' the plain password.
@@ -474,7 +483,7 @@ NextReport:
 
                             sSQL = "SELECT ProtectExcel, ExcelPassword FROM PackageOptions WHERE PackID = " & nPackID
 
-                            Dim oProt As ADODB.Recordset = clsMarsData.GetData(sSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
+                            oProt = clsMarsData.GetData(sSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
                             If oProt.EOF = False Then
                                 ' The flag is compared as text, so only a stored value of "1"
@@ -487,10 +496,12 @@ NextReport:
                                 End If
                             End If
 
-                            ' Closed only on the success path; if an earlier step throws, the
-                            ' catch leaves it open.
+                            ' Closed here on the success path; if an earlier step throws, the
+                            ' catch closes it.
                             oProt.Close()
                         Catch
+                            If oProt IsNot Nothing AndAlso oProt.State = ADODB.ObjectStateEnum.adStateOpen Then oProt.Close()
+                            Throw
                         End Try
 1220:
                     End If
@@ -590,8 +601,7 @@ NextReport:
                     End If
 
 1290:
-' Also reached directly when the report query returns Nothing. nCount is still 0 then, so
-' AFTERPROD runs and the function returns True without delivering.
+' Reached after the output steps above; AFTERPROD runs before delivery.
 NoFiles:
 1300:               Try
 1310:                   gExportedFileName = ""
@@ -679,6 +689,9 @@ NoFiles:
                             'single reports.
 
                             Dim sendTo, sCC, sBcc, sSubject, sEMessage As String
+                            sendTo = ""
+                            sCC = Nothing
+                            sBcc = Nothing
                             ' Passed to every mail transport unchanged.
                             Dim Extras As String
 
@@ -801,6 +814,7 @@ NoFiles:
                             End If
 
 1593:                       oUI.BusyProgress(75, "Copying reports...", False)
+                            Try
 
 1606:                       If IsDynamic = False Or staticDest = True Then
 
@@ -942,11 +956,13 @@ NoFiles:
                                 Next
                             End If
 
+                            Finally
 2010:                       Try
-                                ' A disconnect error is ignored. If copying threw earlier, this
-                                ' step is not reached.
+                                ' A disconnect error is ignored. This step also runs when
+                                ' copying throws.
                                 If useDun = True Then oNet._Disconnect()
                             Catch
+                            End Try
                             End Try
 2020:
                         ' Server, user, password, path and type are parallel "|"-separated lists.
@@ -1004,6 +1020,7 @@ NoFiles:
 2095:                           dir_type = ftpType.Split("|"c)(X)
 
 2096:                           If IsDynamic = False Or staticDest = True Then
+                                sFTPFileList = ""
 2097:                               For Each s As String In rptFileNames
                                         ' Files are passed as one "|"-joined string.
                                         sFTPFileList &= s & "|"
@@ -1038,6 +1055,7 @@ NoFiles:
 
 2153:                                   dir_path = _CheckForDynamic(IsDynamic, dir_path, nPackID, sKeyParameter, sKeyValue, "Package")
 
+                                    sFTPFileList = ""
 2154:                                   For Each s As String In rptFileNames
                                             ' One upload is made per entry returned by the
                                             ' "Report" dynamic lookup. User, password and path get
@@ -1063,7 +1081,7 @@ NoFiles:
                             Dim sCC As String
                             Dim sBcc As String
                             Dim sEmessage As String
-                            Dim sendTo As String
+                            Dim sendTo As String = ""
 
 2955:                       sSubject = oParser.ParseString(oRs("subject").Value, False, False)
 
@@ -1110,7 +1128,7 @@ NoFiles:
                         ' file sent.
                         Case "sms"
 
-                            Dim sendTo As String
+                            Dim sendTo As String = ""
                             Dim sEmessage As String
 
 3120:
@@ -1152,7 +1170,8 @@ NoFiles:
                 Catch ex As Exception
                     ' For a fixed destination, the error is reported, added to gErrorCollection,
                     ' and nSuccess is forced True so the run still counts as successful. For a
-                    ' dynamic one, the error is dropped and nSuccess is left as it was.
+                    ' dynamic one, the error is stored in the global error fields and nSuccess
+                    ' is set to False.
                     If IsDynamic = False Then
 2972:                   Dim sErr As String
 
@@ -1163,6 +1182,12 @@ NoFiles:
 2975:                   gErrorCollection &= sErr & vbCrLf & vbCrLf
 
 2976:                   nSuccess = True
+                    Else
+                        gErrorDesc = "Destination Error: " & sDestination & vbCrLf & ex.Message
+                        gErrorNumber = Err.Number
+                        gErrorSource = "clsMarsReport._RunPackageSchedule"
+                        gErrorLine = Erl()
+                        nSuccess = False
                     End If
                 End Try
 ' Reached after normal delivery, a failOnOne abort, deferral or a caught destination error.
@@ -1218,8 +1243,10 @@ NextDestination:
             Return False
         Finally
 
-            ' Runs on every exit, including the early returns, and drops the progress UI
-            ' reference.
+            ' Runs on every exit, including the early returns, closes any recordset left
+            ' open and drops the progress UI reference.
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+            If oRs2 IsNot Nothing AndAlso oRs2.State = ADODB.ObjectStateEnum.adStateOpen Then oRs2.Close()
             oUI = Nothing
         End Try
 
