@@ -40,18 +40,19 @@ Partial Public Class clsMarsReport
             ' With no recordset, the report's connection properties stay as they were.
             If oData Is Nothing Then Exit Sub
 
+            Try
             Do While oData.EOF = False
                 ' This is reset for every row, because zero means no table of that name was found,
                 ' and CRAXDRT table indexes start at 1.
                 Dim nMatchTable As Integer = 0
 
                 sTableName = oData("tablename").Value
-                sUsername = oData("rptuserid").Value
+                sUsername = MarsCommon.IsNull(oData("rptuserid").Value, "")
                 ' Only the password is decrypted before it goes to the report, and the other
                 ' fields are used as stored.
                 sPassword = MarsCommon._DecryptDBValue(oData("rptpassword").Value)
-                sServer = oData("rptserver").Value
-                sCatalog = oData("rptdatabase").Value
+                sServer = MarsCommon.IsNull(oData("rptserver").Value, "")
+                sCatalog = MarsCommon.IsNull(oData("rptdatabase").Value, "")
                 ' A null database type becomes an empty string, so ToLower below does not fail and
                 ' the row falls into Case Else.
                 sDBType = MarsCommon.IsNull(oData("rptdatabasetype").Value, "")
@@ -168,8 +169,9 @@ Partial Public Class clsMarsReport
 
                 oData.MoveNext()
             Loop
-
-            oData.Close()
+            Finally
+                oData.Close()
+            End Try
 
         Catch ex As Exception
 
