@@ -26,6 +26,8 @@ Partial Public Class clsMarsReport
             ' at its end to advance and reach EOF.
             oRsA = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
+            Try
+
             Do While oRsA.EOF = False
                 ' Only the exact text "Crystal Engine" uses the direct Crystal print path; any
                 ' other method value takes the PDF export path.
@@ -210,6 +212,10 @@ Partial Public Class clsMarsReport
                 End If
                 oRsA.MoveNext()
             Loop
+            Catch
+                oRsA.Close()
+                Throw
+            End Try
 
             oRsA.Close()
             oRsA = Nothing
