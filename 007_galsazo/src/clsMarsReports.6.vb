@@ -40,7 +40,7 @@ Partial Public Class clsMarsReport
         Dim nScheduleID As Integer = 0
         Dim oParse As New clsMarsParser
         ' One report object is opened per call and shared by every destination. It is released
-        ' only after the destination loop ends, or dropped in the outer Catch.
+        ' after the destination loop ends or on an early return, or dropped in the outer Catch.
         Dim Report As CRAXDRT.Report = Nothing
         ' Reset to False for each destination before that destination's ReportOptions row is read,
         ' so one destination's burst setting never leaks into the next.
@@ -547,7 +547,7 @@ TryAgain1:
 
 1194:                                       sSelect = "{" & burstColumn & "} = " & sdate
 
-                                        Case 7
+                                        Case "crnumberfield", "7"
                                             slValue = slValue.Replace(",", "")
 
 1195:                                       sSelect = "{" & burstColumn & "} = ToNumber(" & slValue & ")"
@@ -746,6 +746,8 @@ TryAgain1:
                                                  CInt(oPdfRs("canprintfull").Value), oPdfRs("pdfpassword").Value, oPdfRs("userpassword").Value, _
                                                  oPdfRs("pdfwatermark").Value, 0)
                                     End If
+
+                                    oPdfRs.Close()
                                 End If
                             End If
 1435:
@@ -780,8 +782,8 @@ TryAgain1:
                             GoTo SkipDest
                         End If
 
-                        ' Workbook protection failures are ignored by the empty Catch, and the
-                        ' unprotected file is still delivered.
+                        ' A workbook protection failure is passed on, and this destination
+                        ' fails.
                         Try
 1461:                       If reportFormat.ToLower.IndexOf("excel") > -1 Then
 
@@ -800,7 +802,9 @@ TryAgain1:
                                 oData.Close()
 1469:
                             End If
-                        Catch : End Try
+                        Catch
+                            Throw
+                        End Try
 
 1470:                   If HTMLPath.Length > 0 Then HTMLPath = GetDirectory(HTMLPath)
 
@@ -857,8 +861,8 @@ TryAgain1:
                                 encryptZip = CBool(oRs("encryptzip").Value)
                                 zipPW = IsNull(oRs("encryptzipcode").Value, "")
                             Catch
-                                ' Any failure in the zip step, including in ZipFiles, is swallowed
-                                ' by the surrounding empty Catch, and outPath stays unzipped.
+                                ' Any failure in the zip step, including in ZipFiles, is passed on
+                                ' by the surrounding Catch, and this destination fails.
                                 encryptZip = False
                             End Try
 
@@ -869,7 +873,7 @@ TryAgain1:
                         End If
 1600:
                     Catch ex As Exception
-1610:
+1610:                   Throw
                     End Try
 
 1620:               'check if the report is to be delayed
@@ -1091,6 +1095,7 @@ TryAgain1:
                             End If
 
 2352:                       oUI.BusyProgress(75, "Copying reports...", False)
+                            Try
 
 2360:                       Dim sTemp As String = ExtractFileName(outPath)
 
@@ -1193,7 +1198,7 @@ TryAgain1:
 
                                             ' When the copy fails with error 57, every running
                                             ' Excel process is ended and the copy is tried once
-                                            ' more. Other copy failures are swallowed.
+                                            ' more. Other copy failures are passed on.
                                             Try
 2750:                                           IO.File.Copy(outPath, sCheckPath & sTemp, True)
 2751:
@@ -1204,6 +1209,8 @@ TryAgain1:
 2755:
                                                     Next
 2756:                                               IO.File.Copy(outPath, sCheckPath & sTemp, True)
+                                                Else
+                                                    Throw
                                                 End If
                                             End Try
 2760:
@@ -1226,8 +1233,8 @@ TryAgain1:
                                 End If
                             Next
 
-                            ' Disconnect errors are ignored once the copies and housekeeping have
-                            ' run.
+                            Finally
+                            ' Disconnect errors are ignored, also when a copy has failed.
                             Try
 2841:                           If useDun = True Then
 2842:                               dial._Disconnect()
@@ -1235,6 +1242,7 @@ TryAgain1:
                                 End If
 2844:
                             Catch
+                            End Try
                             End Try
 2850:
                         ' The FTP settings hold parallel pipe-separated lists, one entry per
@@ -1283,10 +1291,10 @@ TryAgain1:
                                         End If
 2890:
                                     Else
+                                        sFilesFTP = ""
 2900:                                   For Each s As String In Directory.GetFiles(HTMLPath)
                                             ' HTML output uploads every file in the folder as one
-                                            ' pipe-separated list. sFilesFTP is not cleared
-                                            ' between servers, so it keeps growing across passes.
+                                            ' pipe-separated list.
                                             sFilesFTP &= s & "|"
                                         Next
 
@@ -1315,6 +1323,7 @@ TryAgain1:
                                             If sent = False Then Throw New Exception(_CreateErrorString())
 2947:
                                         Else
+                                            sFilesFTP = ""
 2948:                                       For Each s As String In Directory.GetFiles(HTMLPath)
 2949:                                           sFilesFTP &= s & "|"
 2950:
@@ -1345,7 +1354,7 @@ TryAgain1:
                             Dim faxBCC As String
                             Dim sMessage As String
 
-                            Dim faxRec As String
+                            Dim faxRec As String = ""
 
 2955:                       sSubject = oParse.ParseString(CStr(oRs("subject").Value), False, False)
 2956:                       faxCC = oParse.ParseString(CStr(oRs("cc").Value), False, False)
@@ -1388,7 +1397,7 @@ TryAgain1:
                         ' lookup value adds a bare semicolon.
                         Case "sms"
 3120:                       Dim sMessage As String
-                            Dim sTelNo As String
+                            Dim sTelNo As String = ""
 
 3130:                       sMessage = oParse.ParseString(CStr(oRs("message").Value), False, False)
 
@@ -1429,6 +1438,12 @@ TryAgain1:
 3310:                   gErrorCollection &= sDest & vbCrLf & vbCrLf
 
 3320:                   sent = False
+                    Else
+                        gErrorDesc = "Destination Error: " & destinationName & vbCrLf & ex.Message
+                        gErrorNumber = Err.Number
+                        gErrorSource = "clsMarsReport._RunSingleSchedule"
+                        gErrorLine = Erl()
+                        sent = False
                     End If
                 End Try
 ' Reached from the skip, deferral and embed shortcuts as well as after normal completion; it only
@@ -1531,6 +1546,18 @@ SkipDest:
             ' Runs on every exit path, including the cancel returns, so the shared schedule name
             ' is always cleared.
             gScheduleName = String.Empty
+
+            Try
+                If Not oRs Is Nothing Then
+                    If oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+                End If
+
+                If Not Report Is Nothing Then
+                    System.Runtime.InteropServices.Marshal.FinalReleaseComObject(Report)
+                    Report = Nothing
+                End If
+            Catch
+            End Try
 3540:
         End Try
     End Function
