@@ -138,15 +138,6 @@ Partial Public Class clsMarsReport
 
 460:                    oTemp.Close()
 470:                End If
-
-480:                gRunByEvent = False
-490:                gSubject = ""
-500:                gBody = ""
-510:                gTo = ""
-520:                gCc = ""
-530:                gBcc = ""
-540:                gFrom = ""
-550:                gEventID = 0
                 End If
 
 551:            Try
@@ -397,7 +388,20 @@ Partial Public Class clsMarsReport
 
             ' The caller sees only False. Parameter values already added to oRpt before the
             ' failure remain on the report.
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+
             Return False
+        Finally
+            If gRunByEvent = True And nPos > 0 Then
+                gRunByEvent = False
+                gSubject = ""
+                gBody = ""
+                gTo = ""
+                gCc = ""
+                gBcc = ""
+                gFrom = ""
+                gEventID = 0
+            End If
         End Try
     End Function
 End Class
