@@ -196,7 +196,7 @@ Partial Public Class clsMarsReport
 
                 nNewDestinationNo = clsMarsData.DataItem.CopyRow("DestinationAttr", CInt(oRsDestWE(0).Value), " WHERE DestinationID = " & oRsDestWE(0).Value, "DestinationID", "", "", 0, CInt(NewID), 0, 0, 0, 0, "", 0)
 12:
-                If nNewDestinationNo = Nothing Then GoTo RollBack
+                If nNewDestinationNo = Nothing Then oRsDestWE.Close() : GoTo RollBack
 13:
 
                 Dim sCols1 As String = "PrinterID,ReportID,PackID,PrinterName,Copies,DestinationID"
@@ -215,7 +215,7 @@ Partial Public Class clsMarsReport
 14:
                     ' The printer copy receives both the new package ID and nNewDestinationNo. A
                     ' zero result abandons the whole copy.
-                    If clsMarsData.DataItem.CopyRow("PrinterAttr", CInt(oRsPr(0).Value), " WHERE PrinterID =" & oRsPr(0).Value, "PrinterID", "", "", 0, CInt(NewID), 0, 0, 0, nNewDestinationNo, "", 0) = Nothing Then GoTo RollBack
+                    If clsMarsData.DataItem.CopyRow("PrinterAttr", CInt(oRsPr(0).Value), " WHERE PrinterID =" & oRsPr(0).Value, "PrinterID", "", "", 0, CInt(NewID), 0, 0, 0, nNewDestinationNo, "", 0) = Nothing Then oRsPr.Close() : oRsDestWE.Close() : GoTo RollBack
 15:
                     oRsPr.MoveNext()
                 Loop
@@ -236,7 +236,7 @@ Partial Public Class clsMarsReport
 
             Do While oRsDestWE.EOF = False
 17:
-                If clsMarsData.DataItem.CopyRow("Tasks", CInt(oRsDestWE(0).Value), " WHERE TaskID =" & oRsDestWE(0).Value, "TaskID", "", "", 0, CInt(NewID), 0, 0, CInt(NewScheduleID), 0, "", 0) = Nothing Then GoTo RollBack
+                If clsMarsData.DataItem.CopyRow("Tasks", CInt(oRsDestWE(0).Value), " WHERE TaskID =" & oRsDestWE(0).Value, "TaskID", "", "", 0, CInt(NewID), 0, 0, CInt(NewScheduleID), 0, "", 0) = Nothing Then oRsDestWE.Close() : GoTo RollBack
 18:
                 oRsDestWE.MoveNext()
             Loop
@@ -333,10 +333,16 @@ RollBack:
         With clsMarsData.DataItem
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & NewID, True, False)
             clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE PackID = " & NewID, True, False)
+            If NewID > 0 Then clsMarsData.MakeCommand("DELETE FROM PrinterAttr WHERE DestinationID IN (SELECT DestinationID FROM DestinationAttr WHERE PackID = ?)", NewID).Execute(Nothing)
             clsMarsData.WriteData("DELETE FROM DestinationAttr WHERE PackID = " & NewID, True, False)
             clsMarsData.WriteData("DELETE FROM ReportAttr WHERE PackID = " & NewID, True, False)
             clsMarsData.WriteData("DELETE FROM PackagedReportAttr WHERE PackID = " & NewID, True, False)
             clsMarsData.WriteData("DELETE FROM Tasks WHERE ScheduleID = " & NewScheduleID, True, False)
+            If NewID > 0 Then
+                clsMarsData.MakeCommand("DELETE FROM BlankReportAlert WHERE PackID = ?", NewID).Execute(Nothing)
+                clsMarsData.MakeCommand("DELETE FROM DynamicAttr WHERE PackID = ?", NewID).Execute(Nothing)
+                clsMarsData.MakeCommand("DELETE FROM DynamicLink WHERE PackID = ?", NewID).Execute(Nothing)
+            End If
         End With
 
         UI.BusyProgress(0, "Ready", True)
@@ -472,6 +478,8 @@ RollBack:
             gErrorLine = _GetLineNumber(ex.StackTrace)
 
             Return False
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
         End Try
     End Function
 
