@@ -139,6 +139,7 @@ Partial Public Class clsMarsReport
                     ' the AFTERPROD and AFTERDEL tasks.
                     If oRs1.EOF = True Then
                         oRs1.Close()
+                        oRs.Close()
 
                         Return True
                     Else
@@ -166,6 +167,8 @@ Partial Public Class clsMarsReport
                                 ' package with False at once; "{skip}" marks success but adds no
                                 ' file.
                                 If failonOne = True And (sAttach.Length = 0 Or sAttach = "{error}") Then
+                                    oRs1.Close()
+                                    oRs.Close()
                                     Return False
                                 ElseIf sAttach = "{skip}" Then
                                     allOK = True
@@ -192,12 +195,16 @@ Partial Public Class clsMarsReport
                                             gExportedFileName = file
                                             fileCounter += 1
                                         Next
+
+                                        HTMLPath = String.Empty
                                     End If
 
                                 Else
                                     ' Reached when failonOne is False and the export came back
                                     ' empty or "{error}", so a failed report ends the run with
                                     ' False here as well.
+                                    oRs1.Close()
+                                    oRs.Close()
                                     Return False
                                 End If
                             Catch ex As Exception
@@ -226,6 +233,8 @@ Partial Public Class clsMarsReport
                         Next
 
                         If reportExported = False Then
+                            oRs1.Close()
+                            oRs.Close()
                             Return False
                         End If
 
@@ -372,6 +381,7 @@ Partial Public Class clsMarsReport
                         End If
 
                         oUI1.BusyProgress(75, "Copying reports...", False)
+                        Try
 
                         ' Every file is copied to every non-empty '|'-separated output path, so
                         ' three files and two paths give six copies; allOK ends up holding only
@@ -415,11 +425,12 @@ Partial Public Class clsMarsReport
                             Next
                         Next
 
+                        Finally
                         Try
-                            ' Disconnect errors are ignored because the files have already been
-                            ' copied.
+                            ' Disconnect errors are ignored, also when a copy has failed.
                             If UseDUN = True Then oNet._Disconnect()
                         Catch : End Try
+                        End Try
 
 
                     Case "printer"
@@ -470,6 +481,7 @@ Partial Public Class clsMarsReport
                             ftpDirectory = directory.Split("|"c)(n)
                             ftpMode = ftpType.Split("|"c)(n)
 
+                            files = ""
                             For Each file As String In rptFileNames
                                 files &= file & "|"
                             Next
@@ -609,6 +621,7 @@ Partial Public Class clsMarsReport
                     ' exported are not returned.
                     If frmMain.m_UserCancel = True Then
                         CancelExecution("RunPackageSchedule")
+                        oRs.Close()
                         Return Nothing
                     End If
 
@@ -647,6 +660,7 @@ Partial Public Class clsMarsReport
 
 200:
 
+                            oRs.Close()
                             Return Nothing
                         Else
 220:
@@ -730,6 +744,8 @@ Partial Public Class clsMarsReport
                     oRs.MoveNext()
 450:
                 Loop
+
+                oRs.Close()
             End If
 
 451:
