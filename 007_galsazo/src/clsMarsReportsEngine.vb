@@ -211,8 +211,12 @@ Partial Public Class clsMarsReport
                 ' tasks or delivery. Both markers return before the after-delivery tasks run.
                 Select Case sFileName.ToLower
                     Case "{error}"
+                        rsTemp.Close()
+                        oUI.BusyProgress(0, "Ready", True)
                         Return False
                     Case "{skip}"
+                        rsTemp.Close()
+                        oUI.BusyProgress(0, "Ready", True)
                         Return True
                 End Select
 
@@ -238,6 +242,8 @@ Partial Public Class clsMarsReport
                 oRes = oPGP.EncryptFile(sFileName, nDestinationID)
 
                 If oRes(0) = False Then
+                    rsTemp.Close()
+                    oUI.BusyProgress(0, "Ready", True)
                     Return False
                 Else
                     sFileName &= oRes(1)
@@ -304,6 +310,8 @@ Partial Public Class clsMarsReport
                             IncludeAttach = 1
                         End Try
 
+                        Dim sKeepHTMLPath As String = HTMLPath
+
                         Try
                             If embed = True Then
                                 ' MAPI and GroupWise always get a text body when embedding,
@@ -329,6 +337,8 @@ Partial Public Class clsMarsReport
                             End If
                         Catch
                         End Try
+
+                        HTMLPath = sKeepHTMLPath
 
                         If HTMLPath.Length > 0 Then
                             ' The attachment becomes every file in the folder, each followed by
@@ -382,6 +392,7 @@ Partial Public Class clsMarsReport
 
                         End If
 
+                        Try
                         oUI.BusyProgress(75, "Copying reports...", False)
 
                         Dim sTemp As String = ExtractFileName(sFileName)
@@ -426,13 +437,15 @@ Partial Public Class clsMarsReport
 
                         Next
 
-                        ' Errors while disconnecting are ignored, so they cannot fail a copy that
-                        ' already finished.
+                        Finally
+                        ' Errors while disconnecting are ignored, so they cannot change the outcome
+                        ' of the copy.
                         Try
                             If bUseDUN = True Then
                                 oRas._Disconnect()
                             End If
                         Catch
+                        End Try
                         End Try
                     Case "ftp"
 
@@ -479,6 +492,7 @@ Partial Public Class clsMarsReport
                                                 sFileName, theProtocol)
                             Else
                                 files = IO.Directory.GetFiles(HTMLPath)
+                                SourceFiles = ""
 
                                 For Each file As String In files
                                     ' The folder's files are joined with "|" so one upload call
