@@ -294,6 +294,7 @@ Public Class clsMarsScheduler
             Rs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
             If Rs Is Nothing Then
+                clsMarsData.WriteData("DELETE FROM ThreadManager WHERE " & sWhere & " = " & nID, False, False)
                 Return
             End If
 
@@ -347,6 +348,10 @@ Public Class clsMarsScheduler
 
                     gErrorDesc = "Schedule not executed as execution date was included in exception calendar"
                     gErrorNumber = 0
+
+                    If oType = enScheduleType.REPORT Then TaskManager("Remove", nID, 0, 0)
+                    If oType = enScheduleType.PACKAGE Then TaskManager("Remove", 0, nID, 0)
+                    If oType = enScheduleType.AUTOMATION Then TaskManager("Remove", 0, 0, nID)
 
                     GoTo skip
                 End If
@@ -959,7 +964,7 @@ skip:
                         ' with a fixed message. Because bUseExceptionCalendar is True, the NextRun
                         ' block below still runs, so the skipped run is rescheduled and logged as
                         ' a failure.
-                        If IsDateAnException(dueDate, sException) = True And bUseExceptionCalendar = True Then
+                        If IsDateAnException(nDueDate, sException) = True And bUseExceptionCalendar = True Then
                             oStatus = False
 
                             gErrorDesc = "Schedule not executed as execution date was included in exception calendar"
@@ -1153,12 +1158,10 @@ skip:
                         End If
 
 1330:
-                        ' NextRun is advanced here only for inline runs or when the exception
-                        ' calendar is in use. With threading on and no exception calendar, the
-                        ' scan leaves NextRun and history to ScheduleThread. With the exception
-                        ' calendar on, this block also runs for rows that were launched as
-                        ' children.
-                        If bThreading = False Or bUseExceptionCalendar = True Then
+                        ' NextRun is advanced here only for inline runs or for rows skipped by
+                        ' the exception calendar. For rows launched as children, the scan leaves
+                        ' NextRun and history to ScheduleThread.
+                        If bThreading = False Or (bUseExceptionCalendar = True AndAlso IsDateAnException(nDueDate, sException) = True) Then
 1340:                       isRepeatTemp = False
 
                             ' A null or missing repeat flag is treated as no repeat.
@@ -1273,6 +1276,7 @@ skip:
 1430:               oRs.MoveNext()
 1431:
                 Loop
+                oRs.Close()
 1440:
             Else
 1450:           ScheduleForCluster()
@@ -1449,8 +1453,8 @@ skip:
     ''' <summary>
     ''' Delivers every deferred delivery whose due time has passed. On success the owning schedule's
     ''' after-delivery tasks run and a success history row is written. On failure a failed row with
-    ''' the global error text is written. Exceptions, including a missing recordset, end the loop
-    ''' silently.
+    ''' the global error text is written. An exception in one delivery is reported and the loop
+    ''' moves on; a missing recordset is reported and ends the loop.
     ''' </summary>
     Public Sub ScheduleDeferred()
         'get deferred deliveries and run them
@@ -1480,38 +1484,44 @@ skip:
 
         Try
             Do While oRs.EOF = False
-                ' DeliverDefered receives the DeferID and reports success as a Boolean.
-                oStatus = oRpt.DeliverDefered(oRs("deferid").Value)
-
-                If oStatus = True Then
-
-                    Dim oTask As New clsMarsTask
-                    Dim ThisNextID As Integer
-
+                Try
                     nReportID = oRs("reportid").Value
                     nPackID = oRs("packid").Value
 
-                    'run the tasks!
-                    If nPackID > 0 Then
-                        ' GetScheduleID tests the report ID first. It is cleared when a package ID
-                        ' is present so that the lookup returns the package's schedule.
-                        nReportID = 0
+                    ' DeliverDefered receives the DeferID and reports success as a Boolean.
+                    oStatus = oRpt.DeliverDefered(oRs("deferid").Value)
+
+                    If oStatus = True Then
+
+                        Dim oTask As New clsMarsTask
+                        Dim ThisNextID As Integer
+
+                        'run the tasks!
+                        If nPackID > 0 Then
+                            ' GetScheduleID tests the report ID first. It is cleared when a package ID
+                            ' is present so that the lookup returns the package's schedule.
+                            nReportID = 0
+                        End If
+
+                        ThisNextID = GetScheduleID(nReportID, nPackID, 0)
+
+                        ' Tasks set to run after delivery (AFTERDEL) are processed for that schedule.
+                        oTask.TaskPreProcessor(ThisNextID, clsMarsTask.enRunTime.AFTERDEL)
+
+                        SetScheduleHistory(True, "Deferred delivery peformed successfully", nReportID, nPackID)
+                    Else
+                        SetScheduleHistory(False, gErrorDesc & " [" & gErrorNumber & "]", nReportID, nPackID)
                     End If
-
-                    ThisNextID = GetScheduleID(nReportID, nPackID, 0)
-
-                    ' Tasks set to run after delivery (AFTERDEL) are processed for that schedule.
-                    oTask.TaskPreProcessor(ThisNextID, clsMarsTask.enRunTime.AFTERDEL)
-
-                    SetScheduleHistory(True, "Deferred delivery peformed successfully", nReportID, nPackID)
-                Else
-                    SetScheduleHistory(False, gErrorDesc & " [" & gErrorNumber & "]", nReportID, nPackID)
-                End If
+                Catch ex As Exception
+                    _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _
+                    _GetLineNumber(ex.StackTrace), "", False)
+                End Try
 
                 oRs.MoveNext()
             Loop
         Catch ex As Exception
-
+            _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _
+            _GetLineNumber(ex.StackTrace), "", False)
         End Try
     End Sub
 
@@ -1523,7 +1533,7 @@ skip:
     Public Function ForceGetNextRun(ByVal nScheduleID As Integer, _
     ByVal sFrequency As String, ByVal StartDate As Date, ByVal StartTime As Date, Optional ByVal CalendarName As String = "") As Date
         Dim nextRun As Date
-        Dim sTime As String
+        Dim sTime As String = ConTime(StartTime)
         Dim oData As New clsMarsData
         Dim bUseTime As Boolean = False
 
@@ -1679,7 +1689,7 @@ skip:
                 bUseTime = False
             'add another check and ensure that if the repeat time will be the next day 
             'then don't add it to today
-            ElseIf Date.Now.AddMinutes(Convert.ToDouble(Repeat) * 60) <= Convert.ToDateTime(Date.Now.Date & " " & ConTime(CDate(sUntil))) Then
+            ElseIf Repeat > 0 AndAlso Date.Now.AddMinutes(Convert.ToDouble(Repeat) * 60) <= Convert.ToDateTime(Date.Now.Date & " " & ConTime(CDate(sUntil))) Then
                 ' Repeat is in hours, hence the *60. The next slot must fit before today's
                 ' RepeatUntil: with Repeat 0.5, now 14:10 and until 17:00, 14:40 <= 17:00, so the
                 ' schedule repeats today. Unless ForceNext is set, DueTime becomes the current
@@ -2152,6 +2162,7 @@ skip:
             oTree.EndUpdate()
 
         Catch ex As Exception
+            oTree.EndUpdate()
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _
             _GetLineNumber(ex.StackTrace), "", False)
         End Try
@@ -2582,7 +2593,8 @@ skip:
     ''' Runs the due refresher jobs. Each RefresherAttr row whose NextRun has passed refreshes a
     ''' report, a package, or all reports and packages directly in a folder. Its LastRun is then set
     ''' to now and its NextRun to today plus the repeat step at its start time, counting from today
-    ''' rather than from the old NextRun. Any exception ends the loop silently.
+    ''' rather than from the old NextRun. A failed refresh is reported and its row is still
+    ''' rescheduled; any other exception is reported and ends the loop.
     ''' </summary>
     Public Sub RefreshSchedules()
         Dim oRpt As New clsMarsReport
@@ -2607,7 +2619,7 @@ skip:
 
             oData = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-            ' A missing recordset raises here and, like any error in the loop, is swallowed.
+            ' A missing recordset raises here and is reported, ending the loop.
             Do While oData.EOF = False
                 sObjectType = oData("objecttype").Value
                 nObjectID = oData("objectid").Value
@@ -2619,6 +2631,7 @@ skip:
 
                 ' Object types are matched case-insensitively; rows of any other type are not
                 ' refreshed but are still rescheduled.
+                Try
                 Select Case sObjectType.ToLower
                     Case "report"
                         oRpt.RefreshReport(nObjectID, "")
@@ -2665,6 +2678,10 @@ skip:
 
                         oTemp.Close()
                 End Select
+                Catch ex As Exception
+                    _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _
+                    _GetLineNumber(ex.StackTrace), "", False)
+                End Try
 
                 ' Frequency matching here is case-sensitive ('Daily', 'Weekly', 'Monthly',
                 ' 'Yearly').
@@ -2683,10 +2700,9 @@ skip:
                 ' with repeat 2 and starttime 08:00, run on the 10th, gives the 12th at 08:00.
                 dueDate = ConDate(dueDate) & " " & startTime
 
-                ' LastRun goes through ConDateTime, while NextRun is written from the Date's
-                ' default string conversion.
+                ' LastRun and NextRun both go through ConDateTime.
                 SQL = "UPDATE RefresherAttr SET LastRun = '" & ConDateTime(Date.Now) & _
-                "', NextRun ='" & dueDate & "' WHERE RefreshID = " & nRefreshID
+                "', NextRun ='" & ConDateTime(dueDate) & "' WHERE RefreshID = " & nRefreshID
 
                 clsMarsData.WriteData(SQL, False, False)
 
@@ -2696,7 +2712,8 @@ skip:
             oData.Close()
 
         Catch ex As Exception
-
+            _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _
+            _GetLineNumber(ex.StackTrace), "", False)
         End Try
     End Sub
 End Class
