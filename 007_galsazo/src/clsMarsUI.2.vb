@@ -84,14 +84,14 @@ Partial Public Class clsMarsUI
 
                 If Not oRs Is Nothing Then
                     For I = 0 To oRs.Fields.Count - 1
-                        If oRs.Fields(nIndex).Name.ToLower.IndexOf("reportid") > -1 Then
-                            nReportID = nIndex
-                        ElseIf oRs.Fields(nIndex).Name.ToLower.IndexOf("packid") > -1 Then
-                            nPackID = nIndex
-                        ElseIf oRs.Fields(nIndex).Name.ToLower.IndexOf("autoid") > -1 Then
-                            nAutoID = nIndex
-                        ElseIf oRs.Fields(nIndex).Name.ToLower.IndexOf("eventid") > -1 Then
-                            nEventID = nIndex
+                        If oRs.Fields(I).Name.ToLower.IndexOf("reportid") > -1 Then
+                            nReportID = I
+                        ElseIf oRs.Fields(I).Name.ToLower.IndexOf("packid") > -1 Then
+                            nPackID = I
+                        ElseIf oRs.Fields(I).Name.ToLower.IndexOf("autoid") > -1 Then
+                            nAutoID = I
+                        ElseIf oRs.Fields(I).Name.ToLower.IndexOf("eventid") > -1 Then
+                            nEventID = I
                         End If
                     Next
 
