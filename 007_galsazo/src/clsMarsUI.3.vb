@@ -33,7 +33,7 @@ Partial Public Class clsMarsUI
 
         oRs = clsMarsData.GetData(SmartSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             I = 0
 
             ID = oRs("smartid").Value
@@ -58,10 +58,10 @@ Partial Public Class clsMarsUI
                 Loop
             End If
 
-            oRsAttr.Close()
+            If Not oRsAttr Is Nothing Then oRsAttr.Close()
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         'build AND query for reports
 
@@ -91,7 +91,7 @@ Partial Public Class clsMarsUI
                     If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                         Criteria(I) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NULL OR FolderName LIKE ''))"
                     Else
-                        Criteria(I) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL OR FolderName NOT LIKE ''))"
+                        Criteria(I) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL AND FolderName NOT LIKE ''))"
                     End If
                 End If
             ElseIf (columnName = "sendto" OrElse columnName = "subject" OrElse _
@@ -106,7 +106,7 @@ Partial Public Class clsMarsUI
 
                     Else
                         Criteria(I) = "(ReportAttr.ReportID IN (SELECT ReportID FROM DestinationAttr WHERE " & _
-                            Column(I) & " IS NOT NULL OR " & Column(I) & " NOT LIKE ''))"
+                            Column(I) & " IS NOT NULL AND " & Column(I) & " NOT LIKE ''))"
 
                     End If
                 End If
@@ -118,7 +118,7 @@ Partial Public Class clsMarsUI
                     If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                         Criteria(I) = "(ReportAttr.ReportID IN (SELECT ReportID FROM ScheduleHistory WHERE ErrMsg IS NULL OR ErrMsg LIKE ''))"
                     Else
-                        Criteria(I) = "(ReportAttr.ReportID IN (SELECT ReportID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL OR ErrMsg NOT LIKE ''))"
+                        Criteria(I) = "(ReportAttr.ReportID IN (SELECT ReportID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL AND ErrMsg NOT LIKE ''))"
                     End If
                 End If
             ElseIf columnName = "startdate" OrElse columnName = "enddate" OrElse columnName = "nextrun" Then
@@ -208,7 +208,7 @@ Partial Public Class clsMarsUI
                         If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                             CriteriaQuery2(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NULL OR FolderName LIKE ''))"
                         Else
-                            CriteriaQuery2(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL OR FolderName NOT LIKE ''))"
+                            CriteriaQuery2(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL AND FolderName NOT LIKE ''))"
                         End If
                     End If
 
@@ -224,7 +224,7 @@ Partial Public Class clsMarsUI
                             Column(I) & " IS NULL OR " & Column(I) & " LIKE ''))"
                         Else
                             CriteriaQuery2(ColumnI) = "(PackageAttr.PackID IN (SELECT PackID FROM DestinationAttr WHERE " & _
-                            Column(I) & " IS NOT NULL OR " & Column(I) & " NOT LIKE ''))"
+                            Column(I) & " IS NOT NULL AND " & Column(I) & " NOT LIKE ''))"
                         End If
                     End If
 
@@ -238,7 +238,7 @@ Partial Public Class clsMarsUI
                         If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                             CriteriaQuery2(ColumnI) = "(PackageAttr.PackID IN (SELECT PackID FROM ScheduleHistory WHERE ErrMsg IS NULL OR ErrMsg LIKE ''))"
                         Else
-                            CriteriaQuery2(ColumnI) = "(PackageAttr.PackID IN (SELECT PackID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL OR ErrMsg NOT LIKE ''))"
+                            CriteriaQuery2(ColumnI) = "(PackageAttr.PackID IN (SELECT PackID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL AND ErrMsg NOT LIKE ''))"
                         End If
                     End If
 
@@ -310,7 +310,7 @@ Partial Public Class clsMarsUI
                         If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                             CriteriaHtml(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NULL OR FolderName LIKE ''))"
                         Else
-                            CriteriaHtml(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL OR FolderName NOT LIKE ''))"
+                            CriteriaHtml(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL AND FolderName NOT LIKE ''))"
                         End If
                     End If
 
@@ -323,7 +323,7 @@ Partial Public Class clsMarsUI
                         If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                             CriteriaHtml(ColumnI) = "(AutomationAttr.AutoID IN (SELECT AutoID FROM ScheduleHistory WHERE ErrMsg IS NULL OR ErrMsg LIKE ''))"
                         Else
-                            CriteriaHtml(ColumnI) = "(AutomationAttr.AutoID IN (SELECT AutoID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL OR ErrMsg NOT LIKE ''))"
+                            CriteriaHtml(ColumnI) = "(AutomationAttr.AutoID IN (SELECT AutoID FROM ScheduleHistory WHERE ErrMsg IS NOT NULL AND ErrMsg NOT LIKE ''))"
                         End If
                     End If
 
@@ -387,7 +387,7 @@ Partial Public Class clsMarsUI
                         If CriteriaQuery(I).ToLower.Trim = "is empty" Then
                             HTMLCriteriaQuery(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NULL OR FolderName LIKE ''))"
                         Else
-                            HTMLCriteriaQuery(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL OR FolderName NOT LIKE ''))"
+                            HTMLCriteriaQuery(ColumnI) = "(Parent IN (SELECT FolderID FROM Folders WHERE FolderName IS NOT NULL AND FolderName NOT LIKE ''))"
                         End If
                     End If
 
@@ -425,7 +425,7 @@ Partial Public Class clsMarsUI
 
             SQL(0) = "SELECT * FROM ReportAttr INNER JOIN ScheduleAttr ON " & _
                 "ReportAttr.ReportID = ScheduleAttr.ReportID" & _
-                " WHERE " & SQLCriteria
+                " WHERE (" & SQLCriteria & ")"
 
             If gRole.ToLower <> "administrator" Then
                 SQLAnd = " AND ReportAttr.ReportID IN (SELECT ReportID FROM UserView WHERE " & _
@@ -451,7 +451,7 @@ Partial Public Class clsMarsUI
 
             SQL(1) = "SELECT * FROM PackageAttr INNER JOIN ScheduleAttr ON " & _
                 "PackageAttr.PackID = ScheduleAttr.PackID" & _
-                " WHERE " & SQLCriteria
+                " WHERE (" & SQLCriteria & ")"
 
             If gRole.ToLower <> "administrator" Then
                 SQLAnd = " AND PackageAttr.PackID IN (SELECT PackID FROM UserView WHERE " & _
@@ -478,7 +478,7 @@ Partial Public Class clsMarsUI
 
             SQL(2) = "SELECT * FROM AutomationAttr INNER JOIN ScheduleAttr ON " & _
                 "AutomationAttr.AutoID = ScheduleAttr.AutoID" & _
-                " WHERE " & SQLCriteria
+                " WHERE (" & SQLCriteria & ")"
 
             If gRole.ToLower <> "administrator" Then
                 SQLAnd = " AND AutomationAttr.AutoID IN (SELECT AutoID FROM UserView WHERE " & _
@@ -502,7 +502,7 @@ Partial Public Class clsMarsUI
                 End If
             Next
 
-            SQL(3) = "SELECT * FROM EventAttr6 WHERE " & SQLCriteria
+            SQL(3) = "SELECT * FROM EventAttr6 WHERE (" & SQLCriteria & ")"
 
             If gRole.ToLower <> "administrator" Then
                 SQLAnd = " AND EventAttr6.EventID IN (SELECT EventID FROM UserView WHERE " & _
