@@ -434,7 +434,7 @@ Partial Public Class clsMarsUI
                 oValue = nKey.GetValue(sName)
 
                 If TypeOf oValue Is Integer Then
-                    sKeyReg = sKeyReg & """" & sName & """" & "=dword:0000000" & oValue & vbCrLf
+                    sKeyReg = sKeyReg & """" & sName & """" & "=dword:" & CType(oValue, Integer).ToString("x8") & vbCrLf
 
                     Continue For
                 ElseIf TypeOf oValue Is Array Or TypeOf oValue Is Byte Then
@@ -463,7 +463,8 @@ Partial Public Class clsMarsUI
         Catch
 
             Return False
-
+        Finally
+            If Not nKey Is Nothing Then nKey.Close()
         End Try
 
     End Function
@@ -509,10 +510,13 @@ Partial Public Class clsMarsUI
                     Do While oRs2.EOF = False
                         If oRs2(0).Value = nTarget Then
                             oRs2.Close()
+                            oRs.Close()
                             Return False
                         Else
                             ' Recursing from each grandchild covers every deeper level of nesting.
                             If IsNotChild(oRs2(0).Value, nTarget) = False Then
+                                oRs2.Close()
+                                oRs.Close()
                                 Return False
                             End If
                         End If
@@ -627,6 +631,7 @@ Partial Public Class clsMarsUI
                 ElseIf ParentKey.ToString.ToLower.Split("[")(0).Trim = "hkey_current_user" Then
                     oKey.DeleteValueReg(RemoteRegistry.HKEYs.HKEY_CURRENT_USER, sKey, ValueName, gPCName)
                 End If
+                Return True
             Catch
             End Try
         End If
