@@ -312,8 +312,8 @@ Partial Public Class clsMarsUI
     End Function
 
     Public Function GetEventLastResult(ByVal nEventID As Integer) As String
-        ' Rows are ordered by LastFired ascending, and only the first row returned is read.
-        Dim SQL As String = "SELECT Status,ErrMsg FROM EventHistory WHERE EventID =" & nEventID & " ORDER BY LastFired"
+        ' Rows are ordered by LastFired descending, and only the first row returned is read.
+        Dim SQL As String = "SELECT Status,ErrMsg FROM EventHistory WHERE EventID =" & nEventID & " ORDER BY LastFired DESC"
         Dim oRs As ADODB.Recordset
         Dim sValue As String
 
