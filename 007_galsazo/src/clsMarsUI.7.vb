@@ -83,6 +83,8 @@ Partial Public Class clsMarsUI
                 End If
             End With
 
+            oRs.Close()
+
             ShowColumn = False
 
         Else
@@ -133,6 +135,10 @@ Partial Public Class clsMarsUI
                 ' every row adds its Owner cell last to match it.
                 .Columns.Add("Owner", 100, HorizontalAlignment.Left)
 
+                If folderColMRU.ContainsKey("Owner") Then
+                    .Columns(.Columns.Count - 1).Width = folderColMRU("Owner")
+                End If
+
                 oRs.Close()
             End With
         End If
@@ -165,9 +171,9 @@ Partial Public Class clsMarsUI
 
                     oRs.MoveNext()
                 Loop
-            End If
 
-            oRs.Close()
+                oRs.Close()
+            End If
         End If
 
 
@@ -449,7 +455,7 @@ Partial Public Class clsMarsUI
                                         If s.ToLower = "repeatuntil" Then
                                             s = ConTime(IsNull(oRs(s).Value, Now))
                                         Else
-                                            s = oRs(s).Value
+                                            s = IsNull(oRs(s).Value, 0)
                                         End If
 
                                         If Repeat = True Then
@@ -558,7 +564,7 @@ Partial Public Class clsMarsUI
                                         If s.ToLower = "repeatuntil" Then
                                             s = ConTime(IsNull(oRs(s).Value, Now))
                                         Else
-                                            s = oRs(s).Value
+                                            s = IsNull(oRs(s).Value, 0)
                                         End If
 
                                         If Repeat = True Then
@@ -656,7 +662,7 @@ Partial Public Class clsMarsUI
                                             oItem1.SubItems.Add("Disabled")
                                         End If
                                     Case "description"
-                                        oItem1.SubItems.Add(oRs(s).Value)
+                                        oItem1.SubItems.Add(IsNull(oRs(s).Value, ""))
                                     Case "entrydate"
                                         oItem1.SubItems.Add(GetEventLastRun(oRs("eventid").Value))
                                     Case "success"
