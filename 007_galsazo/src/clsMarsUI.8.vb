@@ -41,6 +41,7 @@ Partial Public Class clsMarsUI
                 End With
             End With
             SortOverride = False
+            oRs.Close()
         Else
             SortOverride = True
             ' Arr collects the datacolumn field names in the same order as their headers, and the
@@ -181,7 +182,11 @@ Partial Public Class clsMarsUI
                                 Case "startdate", "enddate", "lastrefreshed"
                                     ' Only the date part of these fields is shown; the time of day
                                     ' is dropped.
-                                    sStatus.SubItems.Add(IsNull(oRs.Fields(col).Value.Date, ""))
+                                    If IsDBNull(oRs.Fields(col).Value) Then
+                                        sStatus.SubItems.Add("")
+                                    Else
+                                        sStatus.SubItems.Add(oRs.Fields(col).Value.Date)
+                                    End If
                                 Case "outputformat", "destinationtype"
                                     ' Output format and destination type are not read from this
                                     ' row. GetDestinationValues looks them up from the column
@@ -545,11 +550,10 @@ Partial Public Class clsMarsUI
         Dim oValue As Object
         Dim encrypted As Boolean
 
-        ' The key is opened for writing, and it is not checked for Nothing before its value names
-        ' are read.
-        oMachineKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(sKey, True)
+        ' The key is opened for reading only. A missing key gives no value names to copy.
+        oMachineKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(sKey)
 
-        sVals = oMachineKey.GetValueNames
+        sVals = If(oMachineKey IsNot Nothing, oMachineKey.GetValueNames, New String() {})
 
         For Each sVal In sVals
             encrypted = False
