@@ -178,7 +178,7 @@ errHandle:
 
         oRec = clsMarsData.GetData(sSql, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If oRec IsNot Nothing = True And oRec.EOF = False Then
+        If oRec IsNot Nothing AndAlso oRec.EOF = False Then
             Do While oRec.EOF = False
                 oItem = New TreeNode
 
@@ -194,7 +194,7 @@ errHandle:
             Loop
 
         End If
-        oRec.Close()
+        If oRec IsNot Nothing Then oRec.Close()
 
         ' The built-in folders are seeded only when this query returns no rows, so they are
         ' written once per database and keep the fixed ids 1 to 4.
