@@ -100,6 +100,9 @@ Public Class clsMarsUsers
                 SQL = "UPDATE BRILETECUsers SET " & SQL & sWhere
             End If
 
+            oRs.Close()
+            oData.DisposeRecordset(oRs)
+
             bAsg = clsMarsData.WriteData(SQL, True)
 
             If AutoLogin = True Then
