@@ -36,7 +36,8 @@ Public Class clsMigration
     End Function
 
     Private Shared Function CreateSystemTables(ByVal dsnName As String, ByVal userName As String, ByVal password As String) As Boolean
-        Dim oRs As ADODB.Recordset
+        Dim oRs As ADODB.Recordset = Nothing
+        Dim oCon As New ADODB.Connection
         Dim tblList As ComboBox
         Dim strFind As String
 
@@ -64,8 +65,6 @@ Public Class clsMigration
             clsMarsData.DataItem.GetTables(tblList, sCon)
 
             oItem = tblList.Items
-
-            Dim oCon As New ADODB.Connection
 
             oCon.Open(dsnName, userName, password)
 
@@ -109,15 +108,24 @@ Public Class clsMigration
 
 
                     Select Case sType
-                        Case ADODB.DataTypeEnum.adBigInt, _
-                        ADODB.DataTypeEnum.adDecimal, _
-                        ADODB.DataTypeEnum.adDouble, _
-                        ADODB.DataTypeEnum.adInteger, _
+                        Case ADODB.DataTypeEnum.adBigInt
+
+                            extra = fldName & " BIGINT,"
+
+                        Case ADODB.DataTypeEnum.adDouble, _
+                        ADODB.DataTypeEnum.adSingle
+
+                            extra = fldName & " FLOAT,"
+
+                        Case ADODB.DataTypeEnum.adDecimal, _
                         ADODB.DataTypeEnum.adNumeric, _
-                        ADODB.DataTypeEnum.adSingle, _
-                        ADODB.DataTypeEnum.adSmallInt, _
-                        ADODB.DataTypeEnum.adTinyInt, _
                         ADODB.DataTypeEnum.adVarNumeric
+
+                            extra = fldName & " DECIMAL(" & fld.Precision & "," & fld.NumericScale & "),"
+
+                        Case ADODB.DataTypeEnum.adInteger, _
+                        ADODB.DataTypeEnum.adSmallInt, _
+                        ADODB.DataTypeEnum.adTinyInt
 
                             extra = fldName & " INTEGER,"
 
@@ -154,6 +162,8 @@ Public Class clsMigration
 
                 oCon.Execute(currentTable)
 
+                oRs.Close()
+
             Next
 
             oCon.Close()
@@ -162,6 +172,8 @@ Public Class clsMigration
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, _
             Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
+            If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            If oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
             Return False
         End Try
 
@@ -169,6 +181,7 @@ Public Class clsMigration
 
     Private Shared Function CopySystemData(ByVal dsnName As String, ByVal userName As String, ByVal password As String) As Boolean
         Dim tblList As ComboBox = New ComboBox
+        Dim copyOk As Boolean = True
 
         Dim sCon As String = ""
         Dim ownerName As String = ""
@@ -189,6 +202,8 @@ Public Class clsMigration
 
         oSourceCon.Open(dsnName, userName, password)
 
+        Try
+
         Dim i As Integer
 
         For i = 0 To oItem.Count - 1
@@ -198,6 +213,8 @@ Public Class clsMigration
             Dim SQLBefore As String = ""
 
             oRs1 = clsMarsData.GetData(SQL)
+
+            If oRs1 Is Nothing Then Continue For
 
             clsMarsUI.MainUI.BusyProgress((i / oItem.Count) * 100, "Copying table: " & oItem.Item(i).ToString)
 
@@ -234,6 +251,7 @@ Public Class clsMigration
                     oSourceCon.Execute(SQL)
                 Catch ex As Exception
                     Console.WriteLine(ex.Message & vbCrLf & SQL)
+                    copyOk = False
                 End Try
 
                 oRs1.MoveNext()
@@ -242,11 +260,13 @@ Public Class clsMigration
             oRs1.Close()
         Next
 
-        oSourceCon.Close()
+        Finally
+            oSourceCon.Close()
+        End Try
 
         clsMarsUI.MainUI.BusyProgress(0, "Ready", True)
 
-        Return True
+        Return copyOk
     End Function
 
 
