@@ -101,26 +101,33 @@ ByVal sKeyValue As String, Optional ByVal IsWord As Boolean = False) As Boolean
                     Dim oDocscol As Object
 
                     Dim newName As String
+                    Dim bNewApp As Boolean = False
 
                     Try
                         oApp = GetObject(, "Word.Application")
                     Catch
                         oApp = CreateObject("Word.Application")
+                        bNewApp = True
                     End Try
 
-                    oDocscol = oApp.Documents
-                    oDoc = oDocscol.Open(sFile)
-                    newName = GetDirectory(sFile) & clsMarsData.CreateDataID & ".doc"
+                    Try
+                        oDocscol = oApp.Documents
+                        oDoc = oDocscol.Open(sFile)
+                        newName = GetDirectory(sFile) & clsMarsData.CreateDataID & ".doc"
 
-                    oDoc.SaveAs(newName, 0)
-                    oDoc.Close(False)
-                    oApp.Quit(False)
+                        oDoc.SaveAs(newName, 0)
+                        oDoc.Close(False)
+                    Finally
+                        If bNewApp Then oApp.Quit(False)
+                    End Try
 
                     File.Delete(sFile)
                     File.Move(newName, sFile)
 
                 End If
-            Catch : End Try
+            Catch ex As Exception
+                Console.WriteLine(ex.Message)
+            End Try
 
             bValue = _SetFileSummary(sFile, sAuthor, sTitle, sSubject, sCompany, sKeyword)
 
