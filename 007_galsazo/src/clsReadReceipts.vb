@@ -3,12 +3,14 @@ Imports System.Data.OleDb
 Public Class clsReadReceipts
 
     Public Shared Sub ProcessReceipts()
+        Dim oRs As ADODB.Recordset = Nothing
+        Dim oData As ADODB.Recordset = Nothing
         Try
             Dim SQL As String
 
             SQL = "SELECT * FROM ReadReceiptsAttr"
 
-            Dim oRs As ADODB.Recordset = clsMarsData.GetData(SQL)
+            oRs = clsMarsData.GetData(SQL)
             Dim nDestID, nLogID As Integer
             Dim rrAttrID As Integer
             Dim nLen As Double
@@ -44,7 +46,7 @@ Public Class clsReadReceipts
                 SQL = "SELECT * FROM ReadReceiptsLog WHERE DestinationID =" & _
                 nDestID & " AND RRStatus = 'Pending'"
 
-                Dim oData As ADODB.Recordset = clsMarsData.GetData(SQL)
+                oData = clsMarsData.GetData(SQL)
 
                 If oData IsNot Nothing Then
 
@@ -114,14 +116,17 @@ Public Class clsReadReceipts
             oRs.Close()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
+        Finally
+            If oData IsNot Nothing AndAlso oData.State <> ADODB.ObjectStateEnum.adStateClosed Then oData.Close()
+            If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
         End Try
     End Sub
 
 
     Private Shared Function ReceiptExists(ByVal subject As String, ByVal sentTo As String) As Boolean
+        Dim oApp As Object = Nothing
         Try
 
-            Dim oApp As Object
             Dim oFolder As Object
             Dim oItems As Object
             Dim oMail As Object
@@ -169,11 +174,13 @@ Public Class clsReadReceipts
                 RDOMail.Item = oMail
 
                 Dim sentSub As String = CType(RDOMail, Object).subject
-                Dim sentBy As String
+                Dim sentBy As String = Nothing
 
-                With RDOMail.Sender
-                    sentBy = .Name
-                End With
+                If RDOMail.Sender IsNot Nothing Then
+                    With RDOMail.Sender
+                        sentBy = .Name
+                    End With
+                End If
 
                 Try
 
@@ -188,6 +195,7 @@ Public Class clsReadReceipts
             Next
 
             oFolder = Nothing
+            If oApp.LoggedOn Then oApp.Logoff()
             oApp = Nothing
 
             Return False
@@ -195,6 +203,8 @@ Public Class clsReadReceipts
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             Return False
+        Finally
+            If oApp IsNot Nothing AndAlso oApp.LoggedOn Then oApp.Logoff()
         End Try
     End Function
 
