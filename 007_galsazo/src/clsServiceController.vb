@@ -116,6 +116,7 @@ Public Class clsServiceController
         ' can't be made ("CRDSVC"), plus the older "GALSAZO" value.
         oUI.DeleteRegistry(oReg, "Software\Microsoft\Windows\CurrentVersion\Run", "BRILETEC5SVC")
         oUI.DeleteRegistry(oReg, "Software\Microsoft\Windows\CurrentVersion\Run", "CRDSVC")
+        oUI.DeleteRegistry(oReg, "Software\Microsoft\Windows\CurrentVersion\Run", "GALSAZO")
 
         ' Removes the Startup shortcut made by InstallNTScheduler; File.Delete does not fail when
         ' the file is absent.
