@@ -594,12 +594,9 @@ Public Class clsSettingsManager
                 iCount = memoryStream.Length
                 ReDim bytes(iCount - 1)
                 memoryStream.Read(bytes, 0, iCount)
-                ' Each byte becomes one character through Chr, so bytes 97, 98 and 99 give "abc".
-                For iIndex As Integer = 0 To iCount - 1
-                    ' sDecrypted starts as Nothing, which VB concatenation treats as an empty
-                    ' string, so the first pass yields just the first character.
-                    sDecrypted = sDecrypted & Chr(bytes(iIndex))
-                Next
+                ' The bytes are decoded as UTF-8, matching the StreamWriter in EncryptString, so
+                ' bytes 97, 98 and 99 give "abc".
+                sDecrypted = System.Text.Encoding.UTF8.GetString(bytes, 0, iCount)
                 Return sDecrypted
             Finally
                 '*
