@@ -587,6 +587,8 @@ Public Class clsSubReports
             ' An error with number 9 is written to the console and treated as success, so the run
             ' continues with whatever values were applied before it. Every other error is recorded
             ' for the caller.
+            If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+
             If Err.Number = 9 Then
 
                 Console.WriteLine(ex.Message)
@@ -801,6 +803,7 @@ Public Class clsSubReports
 407:
                                 ' The matched table is updated with the same set-or-add and
                                 ' non-empty rules as the first pass.
+                                If N <= oSub.Database.Tables.Count Then
                                 np = oSub.Database.Tables(N).ConnectionProperties
 
 408:
@@ -850,6 +853,7 @@ Public Class clsSubReports
 
 428:
                                 np = Nothing
+                                End If
 
 429:
                                 ' Each SubReportTable row is handled independently, so two rows
