@@ -7,8 +7,7 @@ Public Class clsSystemTools
     Dim oData As New clsMarsData
     ''' <summary>
     ''' One folder dialog serves both _BackupSystem and _RestoreSystem, so its SelectedPath carries
-    ''' over from one call to the next. Neither method checks the ShowDialog result; only
-    ''' SelectedPath decides whether work continues.
+    ''' over from one call to the next.
     ''' </summary>
     Dim ofd As New FolderBrowserDialog
 
@@ -157,7 +156,7 @@ Public Class clsSystemTools
                 With ofd
                     .Description = "Please select the folder to backup to"
                     .ShowNewFolderButton = True
-                    .ShowDialog()
+                    If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                 End With
                 sLoc = ofd.SelectedPath
             End If
@@ -266,12 +265,11 @@ Public Class clsSystemTools
         With ofd
             .Description = "Please select the folder containing the backup files"
             .ShowNewFolderButton = False
-            .ShowDialog()
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         sLoc = ofd.SelectedPath
 
-        ' Only an empty SelectedPath stops here; a cancelled dialog after an earlier selection
-        ' proceeds with that earlier path.
+        ' A cancelled dialog has already returned above; an empty SelectedPath also stops here.
         If sLoc.Length = 0 Then Exit Sub
 
         ' Both crdlive.dat and the Cache subfolder must be present. Either one missing rejects the
@@ -339,18 +337,21 @@ Public Class clsSystemTools
                         Next
                     Next
                 End If
+            Else
+                Exit Sub
             End If
 
         Catch ex As Exception
             ' The extra text asks the user to stop the scheduler, since files still held open by
             ' it make the copies throw. The early exit skips the registry import and restart.
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "Please make sure that the scheduler has been stopped", False)
+            If oConData IsNot Nothing Then oData.OpenMainDataConnection()
             Exit Sub
         End Try
 
 
-        ' Reached whether or not the overwrite prompt was accepted; only an exception in the copy
-        ' block returns early. The .reg file is opened through the shell, so its registered
+        ' Reached only when the overwrite prompt was accepted and the copy block completed.
+        ' The .reg file is opened through the shell, so its registered
         ' handler performs the import.
         If IO.File.Exists(sLoc & "\galsazo.reg") Then
             Process.Start(sLoc & "\galsazo.reg")
@@ -407,6 +408,8 @@ Public Class clsSystemTools
             Exit Sub
         End If
 
+        If gConType <> "DAT" Then Exit Sub
+
         dResult = MessageBox.Show("To obtain optimum results, BRILETEC will shutdown the background scheduling applications. Proceed?", _
         Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
 
@@ -443,8 +446,7 @@ Public Class clsSystemTools
         End If
 
         Try
-            ' Non-DAT databases return here, after the scheduler has already been stopped and
-            ' without restarting it.
+            ' Non-DAT databases have already returned above, before the scheduler was stopped.
             If gConType <> "DAT" Then
                 Return
             End If
@@ -597,8 +599,8 @@ Public Class clsSystemTools
 
     ''' <summary>
     ''' With DestinationID 0, every HouseKeepingPaths row is processed. Otherwise the
-    ''' HouseKeepingAttr age for that destination is applied to the caller's sPath. All exceptions
-    ''' are swallowed, so a missing folder silently ends the run.
+    ''' HouseKeepingAttr age for that destination is applied to the caller's sPath. A failing row is
+    ''' reported through _ErrorHandle and does not stop the rest; other errors are swallowed.
     ''' </summary>
     Function _HouseKeeping(Optional ByVal DestinationID As Int32 = 0, Optional ByVal sPath As String = "", Optional ByVal sTitle As String = "")
         Dim oRes As clsMarsUI = New clsMarsUI
@@ -616,6 +618,7 @@ Public Class clsSystemTools
                 oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
                 Do While oRs.EOF = False
+                    Try
                     Keep = oRs("keepfor").Value
                     KeepUnit = oRs("keepunit").Value
                     sPath = oRs("folderpath").Value
@@ -662,6 +665,10 @@ Public Class clsSystemTools
                         If Diff > Keep Then IO.Directory.Delete(s, True)
                     Next
 
+                    Catch ex As Exception
+                        _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+                    End Try
+
                     oRs.MoveNext()
                 Loop
 
@@ -680,6 +687,7 @@ Public Class clsSystemTools
                 If oRs.EOF = False Then
                     Keep = oRs("agevalue").Value
                     KeepUnit = oRs("ageunit").Value
+                    oRs.Close()
                 Else
                     oRs.Close()
                     Return Nothing
@@ -716,6 +724,7 @@ Public Class clsSystemTools
                 If Diff > Keep Then IO.Directory.Delete(s, True)
             Next
         Catch ex As Exception
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Function
 
