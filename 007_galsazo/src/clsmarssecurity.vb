@@ -27,6 +27,8 @@ Public Class clsMarsSecurity
        ByVal dwLogonProvider As Integer, _
        ByRef phToken As IntPtr) As Integer
 
+    Private Declare Function CloseHandle Lib "kernel32.dll" (ByVal hObject As IntPtr) As Boolean
+
     Public Function _VerifyLogin(ByVal sUser As String, ByVal sPassword As String, ByVal sDomain As String) As Boolean
 
         Dim j As Long
@@ -36,6 +38,7 @@ Public Class clsMarsSecurity
         If j = 0 Then
             Return False
         Else
+            CloseHandle(UserTokenHandle)
             Return True
         End If
 
@@ -170,13 +173,10 @@ Public Class clsMarsSecurity
 
         oRs = clsMarsData.GetData(SQL)
 
+        Try
         With oRs
             If oRs Is Nothing = False AndAlso oRs.EOF = False Then
-                If sUserID.ToLower = "crdadmin" Then
-                    retValue = "BRILETECAdmin"
-                Else
-                    retValue = MarsCommon.Decrypt(MarsCommon.IsNull(.Fields(0).Value, ""), "qwer][po")
-                End If
+                retValue = MarsCommon.Decrypt(MarsCommon.IsNull(.Fields(0).Value, ""), "qwer][po")
 
                 If retValue = sPassword Then
                     gRole = .Fields(1).Value
@@ -185,15 +185,12 @@ Public Class clsMarsSecurity
                     Return False
                 End If
             Else
-                If sUserID.ToLower = "crdadmin" And sPassword.ToLower = "crdadmin" Then
-                    gRole = "Administrator"
-
-                    Return True
-                Else
-                    Return False
-                End If
+                Return False
             End If
         End With
+        Finally
+            If oRs IsNot Nothing Then oRs.Close()
+        End Try
 
     End Function
 
