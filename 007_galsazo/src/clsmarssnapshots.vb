@@ -111,7 +111,7 @@ Public Class clsMarsSnapshots
 
                 For Each s As String In objs
                     If Not s.EndsWith(".htm") Then
-                        File.Copy(s, getDirectory(sPath2) & ExtractFileName(s))
+                        File.Copy(s, getDirectory(sPath2) & ExtractFileName(s), True)
                     End If
                 Next
             End If
@@ -184,9 +184,10 @@ Public Class clsMarsSnapshots
                 oRess.MoveNext()
             Loop
 
-            oRess.Close()
         Catch ex As Exception
-
+            _ErrorHandle(ex.Message, Err.Number, "clsMarsSnapshots._ClearSnapshots", _GetLineNumber(ex.StackTrace))
+        Finally
+            If oRess IsNot Nothing Then oRess.Close()
         End Try
     End Sub
 
@@ -282,6 +283,8 @@ Public Class clsMarsSnapshots
             Else
                 _ErrorHandle(gErrorDesc, gErrorNumber, gErrorSource, gErrorLine)
             End If
+
+            Return Success
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, "clsMarsSnapshots._ExecuteSnapshot", _GetLineNumber(ex.StackTrace))
         End Try
