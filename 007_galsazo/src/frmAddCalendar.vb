@@ -74,20 +74,23 @@ Public Class frmAddCalendar
 
     ''' <summary>
     ''' Shared, so it can run without an open form, and both AddCalendar and the Update Schedules
-    ''' button call it. It only reschedules rows whose CalendarName is this calendar. Rows that use
-    ''' it only as ExceptionCalendar get no new run date here.
+    ''' button call it. Schedules still naming oldName, the calendar's name before a rename, are moved
+    ''' to calendarName first. It only reschedules rows whose CalendarName is this calendar. Rows that
+    ''' use it only as ExceptionCalendar get no new run date here.
     ''' </summary>
-    Public Shared Sub UpdateSchedules(ByVal calendarName As String)
+    Public Shared Sub UpdateSchedules(ByVal calendarName As String, Optional ByVal oldName As String = "")
         Dim SQL As String
         Dim oRs As ADODB.Recordset
         Dim nextRunDate As Date
         Dim dtDate As Date, dtTime As String
 
-        SQL = "UPDATE ScheduleAttr SET CalendarName ='" & SQLPrepare(calendarName) & "' WHERE CalendarName ='" & SQLPrepare(calendarName) & "'"
+        If oldName.Length = 0 Then oldName = calendarName
+
+        SQL = "UPDATE ScheduleAttr SET CalendarName ='" & SQLPrepare(calendarName) & "' WHERE CalendarName ='" & SQLPrepare(oldName) & "'"
 
         clsMarsData.WriteData(SQL, True)
 
-        SQL = "UPDATE ScheduleAttr SET ExceptionCalendar ='" & SQLPrepare(calendarName) & "' WHERE ExceptionCalendar ='" & SQLPrepare(calendarName) & "'"
+        SQL = "UPDATE ScheduleAttr SET ExceptionCalendar ='" & SQLPrepare(calendarName) & "' WHERE ExceptionCalendar ='" & SQLPrepare(oldName) & "'"
 
         clsMarsData.WriteData(SQL, True)
 
@@ -189,7 +192,7 @@ Public Class frmAddCalendar
         Next
 
         'correct next run date for schedules that use this calendar
-        UpdateSchedules(cmbName.Text)
+        UpdateSchedules(cmbName.Text, calendarName)
 
         ' bResponse holds only the result of the last insert attempted. Schedules have already
         ' been updated either way.
@@ -339,7 +342,7 @@ Public Class frmAddCalendar
 
         Dim oRs As ADODB.Recordset
         Dim oMain As New ADODB.Recordset
-        Dim iCount As Integer = 1
+        Dim iCount As Integer = 0
         Dim oUI As New clsMarsUI
         Dim exist As Boolean = False
 
@@ -347,7 +350,7 @@ Public Class frmAddCalendar
 
             With ofd
                 .Title = "Select the calendar file to import..."
-                .ShowDialog()
+                If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
 
                 If .FileName.Length = 0 Then Return
 
@@ -359,7 +362,7 @@ Public Class frmAddCalendar
 
             ' The chosen .cal file is copied to an .xml path so GetXML can read it. The copy is
             ' deleted once the import completes.
-            xmlPath = filePath.Replace(".cal", ".xml")
+            xmlPath = IO.Path.ChangeExtension(filePath, ".xml")
 
             IO.File.Copy(filePath, xmlPath, True)
 
@@ -367,7 +370,10 @@ Public Class frmAddCalendar
 
             oRs = clsMarsData.GetXML(xmlPath)
 
-            If oRs Is Nothing Then Return
+            If oRs Is Nothing Then
+                oUI.BusyProgress(0, "Ready", True)
+                Return
+            End If
 
             If oRs.EOF = False Then
 
@@ -428,6 +434,8 @@ Public Class frmAddCalendar
                 End If
 
                 If calendarName.Length = 0 Then
+                    oRs.Close()
+                    IO.File.Delete(xmlPath)
                     oUI.BusyProgress(0, "Ready", True)
                     Return
                 End If
@@ -448,8 +456,8 @@ Public Class frmAddCalendar
 
                     iCount += 1
 
-                    ' iCount starts at 1 and is incremented after each insert. With 4 rows, the
-                    ' first insert reports (2 / 4) * 100 = 50.
+                    ' iCount starts at 0 and is incremented after each insert. With 4 rows, the
+                    ' first insert reports (1 / 4) * 100 = 25.
                     oUI.BusyProgress((iCount / rowCount) * 100, "Importing calendar data...")
                 Loop
 
@@ -463,6 +471,7 @@ Public Class frmAddCalendar
 
 
                 cmbName.Text = calendarName
+                Me._ViewCalendar()
             End If
 
             oUI.BusyProgress(95, "Cleaning up...")
@@ -471,11 +480,13 @@ Public Class frmAddCalendar
 
             oUI.BusyProgress(0, "Ready", True)
 
-            MessageBox.Show("Calendar imported successfully", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Success = True OrElse rowCount = 0 Then
+                MessageBox.Show("Calendar imported successfully", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
 
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
-
+            oUI.BusyProgress(0, "Ready", True)
         End Try
     End Sub
 
@@ -492,10 +503,11 @@ Public Class frmAddCalendar
         With sfd
             .OverwritePrompt = True
             .Title = "Save calendar as..."
-            .ShowDialog()
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
 
             If .FileName.Length = 0 Then Return
 
+            Try
             savePath = .FileName.ToLower
 
             ' The saved name is lower-cased, and ".cal" is appended when the last four characters
@@ -506,7 +518,7 @@ Public Class frmAddCalendar
 
             oUI.BusyProgress(25, "Opening calendar...")
 
-            savePath = savePath.Replace(".cal", ".xml")
+            savePath = IO.Path.ChangeExtension(savePath, ".xml")
 
             SQL = "SELECT * FROM CalendarAttr WHERE CalendarName = '" & SQLPrepare(cmbName.Text) & "'"
 
@@ -541,6 +553,10 @@ Public Class frmAddCalendar
             oUI.BusyProgress(0, "Ready", True)
 
             MessageBox.Show("Calendar Exported Successfully", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Catch ex As Exception
+                _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
+                oUI.BusyProgress(0, "Ready", True)
+            End Try
 
         End With
     End Sub
@@ -611,14 +627,14 @@ Public Class frmAddCalendar
 
             zipPath = savePath.Replace(".xml", ".cal")
 
-            IO.File.Copy(savePath, zipPath)
+            IO.File.Copy(savePath, zipPath, True)
 
             oUI.BusyProgress(85, "Sending calendar...")
 
             oMsg = New clsMarsMessaging
 
             ' Only SMTP, CRDMAIL, MAPI and GROUPWISE send anything. For any other MailType, no
-            ' mail is sent but the success message still shows.
+            ' mail is sent and a warning is shown instead of the success message.
             If MailType = gMailType.SMTP Or MailType = gMailType.CRDMAIL Then
                 clsMarsMessaging.SendSMTP( _
                 "support@reportvendor.example", _
@@ -636,6 +652,10 @@ Public Class frmAddCalendar
                     "support@reportvendor.example", "", "", _
                     CustID, _
                         "Sharing: " & cmbName.Text, zipPath, "Single")
+            Else
+                MessageBox.Show("No supported mail type is configured, so the calendar was not sent.", _
+                Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Return
             End If
 
             ' Errors while deleting the temporary files are swallowed so they cannot turn a sent
@@ -652,6 +672,10 @@ Public Class frmAddCalendar
         Finally
             ' The busy indicator is reset whether sharing succeeded or failed.
             oUI.BusyProgress(100, "", True)
+            Try
+                IO.File.Delete(savePath)
+                IO.File.Delete(zipPath)
+            Catch : End Try
         End Try
     End Sub
 
