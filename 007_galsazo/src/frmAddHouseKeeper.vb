@@ -8,8 +8,8 @@
 Public Class frmAddHouseKeeper
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button and read after ShowDialog returns; when it is True, the caller
-    ''' skips the database write.
+    ''' Set to True before ShowDialog, cleared only by cmdOK_Click and read after ShowDialog returns;
+    ''' when it is True, the caller skips the database write.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -35,6 +35,7 @@ Public Class frmAddHouseKeeper
     Public Sub _AddPath()
         sMode = "Add"
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -80,6 +81,7 @@ Public Class frmAddHouseKeeper
 
         ' The UPDATE below is keyed by the same PathID that was loaded, whichever folder the user
         ' picks.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -162,7 +164,7 @@ Public Class frmAddHouseKeeper
             Exit Sub
         ElseIf sMode = "Add" Then
             If clsMarsData.IsDuplicate("HouseKeepingPaths", _
-            "FolderPath", txtTempFolder.Text, False) = True Then
+            "FolderPath", _CreateUNC(txtTempFolder.Text), False) = True Then
                 ep.SetError(txtTempFolder, "This folder has already a housekeeping rule added")
                 txtTempFolder.Focus()
                 Exit Sub
@@ -170,7 +172,8 @@ Public Class frmAddHouseKeeper
         End If
 
 
-        ' Closing without setting UserCancel lets _AddPath or _EditPath go on to write the row.
+        ' Clearing UserCancel before closing lets _AddPath or _EditPath go on to write the row.
+        UserCancel = False
         Me.Close()
     End Sub
 
