@@ -70,8 +70,8 @@ Public Class frmAddressBook
                 Try
                     If oRs2.EOF = False Then
                         sEmail = oRs2("emailaddress").Value
-                        sPhone = oRs2("phonenumber").Value
-                        sFax = oRs2("faxnumber").Value
+                        sPhone = IsNull(oRs2("phonenumber").Value, "")
+                        sFax = IsNull(oRs2("faxnumber").Value, "")
                     End If
 
                     oRs2.Close()
@@ -278,7 +278,7 @@ Public Class frmAddressBook
     ''' <summary>
     ''' Dispatches on the lower-cased caption of the clicked bar item, so renaming a menu item's
     ''' text changes which branch runs. After any branch, the tab is set to match oList and both
-    ''' lists are redrawn. An exception anywhere is swallowed and skips that redraw. An early Exit
+    ''' lists are redrawn. An exception anywhere is shown in a message box and skips that redraw. An early Exit
     ''' Sub on an empty selection also skips it.
     ''' </summary>
     Private Sub dtMan_ItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtMan.ItemClick
@@ -369,7 +369,9 @@ Public Class frmAddressBook
             End If
 
             DrawContacts()
-        Catch : End Try
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
 
     ''' <summary>
@@ -397,7 +399,7 @@ Public Class frmAddressBook
         If ic.Length = 0 Then Exit Sub
 
         ofg.Title = "Please select the file to import"
-        ofg.ShowDialog()
+        If ofg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         If ofg.FileName.Length = 0 Then Exit Sub
 
@@ -424,8 +426,8 @@ Public Class frmAddressBook
             ' skipped silently, and so are blank lines.
             If sEmail.Length > 0 And sContact.Length > 1 Then
                 ' For a duplicate name, Cancel skips the row entirely, because Continue For also
-                ' leaves the Do loop. Yes deletes the existing ContactAttr row with that name and
-                ' goes on to insert. No asks for a new name: an empty answer skips the row, and
+                ' leaves the Do loop. Yes deletes the existing entry's detail rows and its ContactAttr
+                ' row with that name and goes on to insert. No asks for a new name: an empty answer skips the row, and
                 ' any other name is checked again by the Loop While.
                 If clsMarsData.IsDuplicate("ContactAttr", "ContactName", sContact, False) = True Then
                     Do
@@ -437,6 +439,7 @@ Public Class frmAddressBook
                                 Continue For
                             Case Windows.Forms.DialogResult.Yes
                                 'delete it
+                                clsMarsData.MakeCommand("DELETE FROM ContactDetail WHERE ContactID IN (SELECT ContactID FROM ContactAttr WHERE ContactName = ?)", sContact).Execute(Nothing)
                                 clsMarsData.WriteData("DELETE FROM ContactAttr WHERE ContactName ='" & SQLPrepare(sContact) & "'", True, False)
                                 Exit Do
                             Case Windows.Forms.DialogResult.No
@@ -501,7 +504,7 @@ Public Class frmAddressBook
 
         sfg.OverwritePrompt = True
         sfg.Title = "Save export file as..."
-        sfg.ShowDialog()
+        If sfg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         sPath = sfg.FileName
 
@@ -531,12 +534,12 @@ Public Class frmAddressBook
                 sPhone = IsNull(oRs.Fields("phonenumber").Value, "")
                 sFax = IsNull(oRs.Fields("faxNumber").Value, "")
 
-                ' Field values are placed between the tags exactly as read from the recordset.
+                ' Field values are placed between the tags with XML special characters escaped.
                 sText &= "<Address ID='" & nID & "'>" & vbCrLf & _
-                "<ContactName>" & sName & "</ContactName>" & vbCrLf & _
-                "<EmailAddress>" & sEmail & "</EmailAddress>" & vbCrLf & _
-                "<PhoneNumber>" & sPhone & "</PhoneNumber>" & vbCrLf & _
-                "<FaxNumber>" & sFax & "</FaxNumber>" & vbCrLf & _
+                "<ContactName>" & System.Security.SecurityElement.Escape(sName) & "</ContactName>" & vbCrLf & _
+                "<EmailAddress>" & System.Security.SecurityElement.Escape(sEmail) & "</EmailAddress>" & vbCrLf & _
+                "<PhoneNumber>" & System.Security.SecurityElement.Escape(sPhone) & "</PhoneNumber>" & vbCrLf & _
+                "<FaxNumber>" & System.Security.SecurityElement.Escape(sFax) & "</FaxNumber>" & vbCrLf & _
                 "</Address>" & vbCrLf
 
                 ' Each text line is name,email,phone,fax, the same field order ImportContacts
