@@ -43,13 +43,14 @@ Public Class frmAutoProp
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtName.Text = oRs("autoname").Value
             Me.Text = "Automation Schedule Properties - " & txtName.Text
             txtFolder.Tag = oRs("parent").Value
             txtID.Text = oRs("autoid").Value
-            oRs.Close()
         End If
+
+        If Not oRs Is Nothing Then oRs.Close()
 
         ' Looks up only the display name. The folder ID stays in Tag and is written back as Parent
         ' on Apply.
@@ -57,11 +58,11 @@ Public Class frmAutoProp
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtFolder.Text = oRs(0).Value
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
 
         Dim sFreq As String
@@ -71,7 +72,7 @@ Public Class frmAutoProp
 
         ' Each known frequency string, lowercased, checks one radio button. An unrecognised value
         ' leaves whatever was already checked.
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
 
             ScheduleID = oRs("scheduleid").Value
 
@@ -142,6 +143,8 @@ Public Class frmAutoProp
             End Try
         End If
 
+        If Not oRs Is Nothing Then oRs.Close()
+
         ' Set only after every ucUpdate field is filled. ShowDialog then blocks this call until
         ' the form closes.
         Me.ucUpdate.IsLoaded = True
@@ -199,7 +202,7 @@ Public Class frmAutoProp
         With ucUpdate
             ' Check boxes are written as 0 or 1 through Convert.ToInt32. NextRun is rebuilt from
             ' the date of NextRun plus the time of NextRunTime. Text fields go through SQLPrepare;
-            ' RepeatUntil is inserted with its default string form.
+            ' RepeatUntil goes through ConDateTime like the other dates.
             SQL = "UPDATE ScheduleAttr SET Frequency = '" & .sFrequency & "', " & _
                 "EndDate = '" & MarsCommon.ConDateTime(.EndDate.Value) & "', " & _
                 "NextRun = '" & MarsCommon.ConDate(.NextRun.Value) & " " & _
@@ -209,7 +212,7 @@ Public Class frmAutoProp
                 "Repeat = " & Convert.ToInt32(.chkRepeat.Checked) & "," & _
                 "RepeatInterval = '" & repeat & "'," & _
                 "Status = " & Convert.ToInt32(.chkStatus.Checked) & "," & _
-                "RepeatUntil = '" & .RepeatUntil.Value & "', " & _
+                "RepeatUntil = '" & MarsCommon.ConDateTime(.RepeatUntil.Value) & "', " & _
                 "Description = '" & MarsCommon.SQLPrepare(txtDesc.Text) & "'," & _
                 "KeyWord = '" & MarsCommon.SQLPrepare(txtKeyWord.Text) & "'," & _
                 "CalendarName = '" & MarsCommon.SQLPrepare(.cmbCustom.Text) & "', " & _
@@ -291,6 +294,8 @@ Public Class frmAutoProp
     End Sub
 
     Private Sub cmdClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClear.Click
+        If Me.txtID.Text.Length = 0 Then Return
+
         If MessageBox.Show("Delete all history for this schedule?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Dim oData As New clsMarsData
             ' Removes every history row for this AutoID, waits briefly, then redraws through
@@ -335,6 +340,8 @@ Public Class frmAutoProp
                 Else
                     options = " DESC"
                 End If
+
+                If Me.txtID.Text.Length = 0 Then Return
 
                 oSchedule.DrawScheduleHistory(Me.tvHistory, clsMarsScheduler.enScheduleType.AUTOMATION, Me.txtID.Text, options, False)
         End Select
