@@ -131,11 +131,13 @@ Public Class frmCalendarExplorer
 
         ' During AfterLabelEdit the item still holds its old text, which is why the selected
         ' item's Text works as the WHERE value. Every date row of the calendar is renamed, so
-        ' renaming "Holidays" to "Bank Holidays" rewrites all of its rows.
+        ' renaming "Holidays" to "Bank Holidays" rewrites all of its rows and the schedules using it.
         SQL = "UPDATE CalendarAttr SET CalendarName = '" & _
         SQLPrepare(e.Label) & "' WHERE CalendarName ='" & SQLPrepare(Me.lsvList.SelectedItems(0).Text) & "'"
 
         clsMarsData.WriteData(SQL, True, False)
+
+        frmAddCalendar.UpdateSchedules(e.Label, Me.lsvList.SelectedItems(0).Text)
     End Sub
 
     Private Sub lsvList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvList.SelectedIndexChanged
@@ -191,6 +193,7 @@ Public Class frmCalendarExplorer
         Dim SQL As String
         Dim calName As String
         Dim sPath As String
+        Dim sent As Boolean = True
 
         Try
 
@@ -231,16 +234,16 @@ Public Class frmCalendarExplorer
 
             cabPath = sPath.Replace(".xml", ".cal")
 
-            ' The .cal copy is the file that gets attached. Copy is called without overwrite, so
-            ' an existing .cal at that path makes it throw.
-            IO.File.Copy(sPath, cabPath)
+            ' The .cal copy is the file that gets attached. Copy overwrites a .cal that an earlier
+            ' share left at that path.
+            IO.File.Copy(sPath, cabPath, True)
 
             factory.BusyProgress(85, "Sending calendar...", False)
 
             With New clsMarsMessaging
                 ' The configured MailType picks the send routine, and each is given the .cal path
-                ' as the attachment. A MailType other than these three sends nothing, but the
-                ' success message below still appears.
+                ' as the attachment. A MailType other than these three sends nothing, and a
+                ' warning is shown instead of the success message.
                 If MailType = gMailType.SMTP Or MailType = gMailType.CRDMAIL Then
                     clsMarsMessaging.SendSMTP("support@vendor.example", _
                     CustID, "Sharing: " & calendarName, "Single", _
@@ -253,6 +256,8 @@ Public Class frmCalendarExplorer
                     clsMarsMessaging.SendMAPI("support@vendor.example", _
                     CustID, "Sharing: " & calendarName, "Single", _
                     cabPath, 0, "", "", "", False, "", "", True, "", False, 0)
+                Else
+                    sent = False
                 End If
             End With
 
@@ -262,6 +267,12 @@ Public Class frmCalendarExplorer
                 IO.File.Delete(sPath)
                 IO.File.Delete(cabPath)
             Catch : End Try
+
+            If sent = False Then
+                MessageBox.Show("No supported mail type is configured, so the calendar was not sent.", _
+                Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
 
             MessageBox.Show("Calendar shared successfully", _
             Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -391,8 +402,9 @@ Public Class frmCalendarExplorer
         Dim xmlRs As ADODB.Recordset
         Dim SQL As String
         Dim SourceFile, DestFile As String
-        Dim x As Integer = 1
-        Dim calName As String
+        Dim x As Integer = 0
+        Dim calName As String = ""
+        Dim importFailed As Boolean = False
         Dim integrateCalendar As Boolean = False
         Dim totalCount As Integer
 
@@ -410,7 +422,7 @@ Public Class frmCalendarExplorer
 
                     ' The chosen .cal is copied, overwriting, to a .xml of the same name beside
                     ' it, and that copy is what GetXML reads.
-                    DestFile = SourceFile.Replace(".cal", ".xml")
+                    DestFile = IO.Path.ChangeExtension(SourceFile, ".xml")
 
                     IO.File.Copy(SourceFile, DestFile, True)
 
@@ -418,7 +430,10 @@ Public Class frmCalendarExplorer
 
                     xmlRs = clsMarsData.GetXML(DestFile)
 
-                    If xmlRs Is Nothing Then Return
+                    If xmlRs Is Nothing Then
+                        oUI.BusyProgress(0, "Ready", True)
+                        Return
+                    End If
 
                     If Not xmlRs.EOF Then
                         ' Counts the rows to get the progress denominator, then MoveFirst rewinds
@@ -465,6 +480,8 @@ Public Class frmCalendarExplorer
 
                         ' An empty name ends the import before any row is written.
                         If calName.Length = 0 Then
+                            xmlRs.Close()
+                            IO.File.Delete(DestFile)
                             oUI.BusyProgress(0, "Ready", True)
                             Return
                         End If
@@ -483,13 +500,16 @@ Public Class frmCalendarExplorer
 
                             ' The first failed insert ends the loop, and the rows already written
                             ' stay in place.
-                            If success = False Then Exit Do
+                            If success = False Then
+                                importFailed = True
+                                Exit Do
+                            End If
 
                             xmlRs.MoveNext()
                             x = x + 1
 
-                            ' x starts at 1 and rises after each insert, so with 4 rows the bar
-                            ' reads 50 after the first insert.
+                            ' x starts at 0 and rises after each insert, so with 4 rows the bar
+                            ' reads 25 after the first insert.
                             oUI.BusyProgress((x / totalCount) * 100, "Importing calendar data...", False)
                         Loop
 
@@ -507,11 +527,16 @@ Public Class frmCalendarExplorer
                     IO.File.Delete(DestFile)
 
                     oUI.BusyProgress(0, "Ready", True)
-                    MessageBox.Show("Calendar imported successfully", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If importFailed Then
+                        MessageBox.Show("The calendar could not be fully imported.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Else
+                        MessageBox.Show("Calendar imported successfully", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                 End If
             End With
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            oUI.BusyProgress(0, "Ready", True)
         End Try
     End Sub
 
@@ -528,8 +553,9 @@ Public Class frmCalendarExplorer
             .Filter = "Calendar File|*.cal"
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
                 ' The path is lower-cased and .cal is appended if missing, so D:\Out\Holidays.CAL
-                ' becomes d:\out\holidays.cal. The Replace below then turns it into
+                ' becomes d:\out\holidays.cal. The extension change below then turns it into
                 ' d:\out\holidays.xml, which is where the rows are written.
                 folderName = .FileName.ToLower
 
@@ -537,7 +563,7 @@ Public Class frmCalendarExplorer
 
                 factory.BusyProgress(25, "Opening calendar...", False)
 
-                folderName = Replace(folderName, ".cal", ".xml")
+                folderName = IO.Path.ChangeExtension(folderName, ".xml")
 
                 SQL = "SELECT * FROM CalendarAttr " & _
                        "WHERE CalendarName = '" & SQLPrepare(calendarName) & "'"
@@ -573,6 +599,10 @@ Public Class frmCalendarExplorer
 
                 MessageBox.Show("Calendar Exported Successfully", Application.ProductName, _
                 MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Catch ex As Exception
+                    _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+                    factory.BusyProgress(0, "Ready", True)
+                End Try
             End If
         End With
     End Sub
