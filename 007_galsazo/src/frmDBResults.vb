@@ -39,8 +39,8 @@ Public Class frmDBResults
                 oCol.Width = lsvResults.Width / oRs.Fields.Count
             Next
 
-            ' On an empty result the method returns before the recordset is closed and before the
-            ' form is shown.
+            ' On an empty result the method returns before the form is shown; the recordset is
+            ' still closed on the way out.
             If oRs.EOF = True Then
                 MessageBox.Show("The query did not return any values", Application.ProductName, _
                 MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -56,12 +56,11 @@ Public Class frmDBResults
 
                 Dim oField1 As ADODB.Field
 
-                For Each oField1 In oRs.Fields
-                    ' The first field is matched by name here because it already supplies the item
-                    ' text.
-                    If oField1.Name <> oRs.Fields(0).Name Then
-                        oItem.SubItems.Add(IsNull(oField1.Value, ""))
-                    End If
+                For iField As Integer = 1 To oRs.Fields.Count - 1
+                    ' The first field is skipped by position here because it already supplies the
+                    ' item text.
+                    oField1 = oRs.Fields(iField)
+                    oItem.SubItems.Add(IsNull(oField1.Value, ""))
                 Next
 
                 oRs.MoveNext()
@@ -80,6 +79,10 @@ Public Class frmDBResults
             Me.ShowDialog()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, "frmDBresults._ShowResults", _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            If oRs IsNot Nothing AndAlso (oRs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                oRs.Close()
+            End If
         End Try
 
     End Sub
