@@ -3,8 +3,8 @@ Partial Public Class frmDataItems
     Inherits System.Windows.Forms.Form
     Dim oData As New clsMarsData
     ''' <summary>
-    ''' Set only by cmdCancel_Click; _GetDataItem reads it after ShowDialog returns to decide
-    ''' between an empty string and the text box contents.
+    ''' Set before ShowDialog and cleared only by cmdOK_Click; _GetDataItem reads it after ShowDialog
+    ''' returns to decide between an empty string and the text box contents.
     ''' </summary>
     Dim UserCancel As Boolean
     Dim ep As New ErrorProvider
@@ -116,6 +116,7 @@ Partial Public Class frmDataItems
                 Else
                     ' Thrown so an empty result ends in the outer Catch and returns Nothing rather
                     ' than an empty string.
+                    oConData.Close()
                     Throw New Exception("The data item did not return any value")
                 End If
 
@@ -125,6 +126,7 @@ Partial Public Class frmDataItems
                 End If
 
                 Reader.Close()
+                oConData.Close()
 
                 Return sValue
             End If
@@ -181,7 +183,7 @@ Partial Public Class frmDataItems
             Reader.Close()
 
         Catch ex As Exception
-
+            If Reader IsNot Nothing AndAlso Reader.State = ADODB.ObjectStateEnum.adStateOpen Then Reader.Close()
         End Try
     End Sub
 
@@ -234,6 +236,7 @@ Partial Public Class frmDataItems
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -244,8 +247,7 @@ Partial Public Class frmDataItems
     End Sub
 
     ''' <summary>
-    ''' Shows the form modally; Cancel and Escape, through CancelButton, both return an empty
-    ''' string.
+    ''' Shows the form modally; any close but OK returns an empty string.
     ''' </summary>
     Public Function _GetDataItem(ByVal eventID As Integer) As String
 
@@ -253,6 +255,7 @@ Partial Public Class frmDataItems
 
         LoadAll()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
