@@ -29,13 +29,13 @@ Public Class frmDefaultTasks
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        userCancel = False
         ' With nothing selected, the error icon is placed on the list and the form stays open.
         If UcTasks.m_SelItems.Count = 0 Then
             ep.SetError(UcTasks.lsvTasks, "Please select a custom task")
             UcTasks.lsvTasks.Focus()
             Exit Sub
         End If
+        userCancel = False
         Me.Close()
     End Sub
 
