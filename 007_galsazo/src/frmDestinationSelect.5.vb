@@ -246,7 +246,7 @@ Partial Public Class frmDestinationSelect
                     ' The FTP columns are parallel "|"-joined lists, and the user list sets the
                     ' row count. The reads for user, password, path and type are wrapped, so a row
                     ' is dropped if any of those lists is shorter than the user list.
-                    For i = 0 To sFTPUser.Split("|").GetUpperBound(0)
+                    For i = 0 To sFTPUser.Split("|").GetUpperBound(0) - Convert.ToInt32(sFTPUser.EndsWith("|"))
                         oItem = New ListViewItem()
 
                         oItem.Text = sFTPServer.Split("|")(i)
@@ -364,6 +364,8 @@ Partial Public Class frmDestinationSelect
                 End Try
             End With
         End If
+
+        oRs.Close()
 
         formLoaded = True
 
