@@ -77,6 +77,7 @@ Partial Public Class frmDestinationSelect
             End If
 
             'get the printers
+            Try
             For Each oItem In System.Drawing.Printing.PrinterSettings.InstalledPrinters
                 'add the printer the list if it doesn't already exist
 
@@ -98,6 +99,9 @@ Partial Public Class frmDestinationSelect
                     Me.cmbPrinters.Items.Add(oItem)
                 End If
             Next
+            Catch ex As Exception
+                _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            End Try
 
             ' For a package the output format is fixed to "Package" and embedding is turned off.
             ' The third tab is usable only while zipping is ticked.
@@ -459,7 +463,7 @@ Partial Public Class frmDestinationSelect
 
                 SQL = "INSERT INTO DestinationAttr (" & SQL & ") VALUES (" & Vals & ")"
 
-                clsMarsData.WriteData(SQL, True, False)
+                If clsMarsData.WriteData(SQL, True, False) = False Then Return 0
 
                 'PRINTER ATTRIBUTES
                 SQL = "printerid,reportid,packid,printername,copies,destinationid"
@@ -477,7 +481,7 @@ Partial Public Class frmDestinationSelect
 
                 SQL = "INSERT INTO DestinationAttr (" & SQL & ") VALUES(" & Vals & ")"
 
-                clsMarsData.WriteData(SQL, True, False)
+                If clsMarsData.WriteData(SQL, True, False) = False Then Return 0
 
                 ' Options saved while the destination had no id yet are moved to it, and their
                 ' ReportID is set to 0.
