@@ -64,9 +64,12 @@ Partial Public Class frmDestinationSelect
                     Me.tabDestination.TabPages.Item(1).Enabled = True
                     Me.tabDestination.TabPages.Item(2).Enabled = True
                     Me.tabDestination.TabPages.Item(3).Enabled = True
+                    Me.tabDestination.TabPages.Item(4).Enabled = True
 
                     _SetFormats("")
                 End If
+
+                chkZip.Enabled = True
                 ' With embedding on, the user may choose whether the report is also attached, so
                 ' that choice is shown again.
                 If chkEmbed.Checked = True Then
@@ -84,9 +87,12 @@ Partial Public Class frmDestinationSelect
                     Me.tabDestination.TabPages.Item(1).Enabled = True
                     Me.tabDestination.TabPages.Item(2).Enabled = True
                     Me.tabDestination.TabPages.Item(3).Enabled = True
+                    Me.tabDestination.TabPages.Item(4).Enabled = True
 
                     _SetFormats("")
                 End If
+
+                chkZip.Enabled = True
 
                 ' Disk, printer, FTP, fax and SMS always deliver the report output, so the attach
                 ' box is forced on and hidden. cmdOK_Click then always requires a format for them.
@@ -129,9 +135,12 @@ Partial Public Class frmDestinationSelect
                     Me.tabDestination.TabPages.Item(1).Enabled = True
                     Me.tabDestination.TabPages.Item(2).Enabled = True
                     Me.tabDestination.TabPages.Item(3).Enabled = True
+                    Me.tabDestination.TabPages.Item(4).Enabled = True
 
                     _SetFormats("")
                 End If
+
+                chkZip.Enabled = True
 
                 ' Starts the FTP transfer type at the first list entry each time FTP is chosen.
                 cmbFTPType.SelectedIndex = 0
@@ -217,8 +226,8 @@ Partial Public Class frmDestinationSelect
 
     ''' <summary>
     ''' Checks run in a fixed order, and the first failure marks its control with ep, focuses it
-    ''' (switching tabs where needed) and exits. Me.Close is reached only after every check passes,
-    ''' so the caller can treat a closed form without UserCancel as valid input.
+    ''' (switching tabs where needed) and exits. Me.Close is reached, with UserCancel cleared, only
+    ''' after every check passes, so the caller can treat a closed form without UserCancel as valid input.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim SMSNumber As String
@@ -436,13 +445,15 @@ Partial Public Class frmDestinationSelect
                         Exit Sub
                     Else
                         'check that the table does not already exist
+                        Dim oRs As ADODB.Recordset = Nothing
+                        Dim oCon As ADODB.Connection = Nothing
                         Try
                             ' Tries to read one row from the named table with the DSN credentials.
                             ' If the query succeeds, the table exists and the name is refused. Any
                             ' exception, such as a missing table or a failed connection, is
                             ' swallowed, so validation continues.
-                            Dim oRs As New ADODB.Recordset
-                            Dim oCon As New ADODB.Connection
+                            oRs = New ADODB.Recordset
+                            oCon = New ADODB.Connection
 
                             oCon.Open(.cmbDSN.Text, .txtUserID.Text, .txtPassword.Text)
                             oRs.Open("SELECT TOP 1 * FROM " & txtTableName.Text, oCon)
@@ -451,12 +462,20 @@ Partial Public Class frmDestinationSelect
                             ep.SetError(txtTableName, "A table with this name already exists in the selected datasource")
                             txtTableName.Focus()
                             Exit Sub
-                        Catch : End Try
+                        Catch
+                        Finally
+                            Try
+                                If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+                                If oCon IsNot Nothing AndAlso oCon.State = ADODB.ObjectStateEnum.adStateOpen Then oCon.Close()
+                            Catch
+                            End Try
+                        End Try
                     End If
                 End With
         End Select
 
         ' Reached only when every check passed.
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -602,7 +621,7 @@ Partial Public Class frmDestinationSelect
         End If
 
         Me.ofg.Title = "Please select the file to read email addresses from"
-        Me.ofg.ShowDialog()
+        If Me.ofg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         If Me.ofg.FileName.Length > 0 Then
             If oField.Text.EndsWith(";") = False And oField.Text.Length > 0 Then
@@ -622,7 +641,7 @@ Partial Public Class frmDestinationSelect
         ' ofg is shared with mnuFile_Click, and Multiselect stays on after this.
         Me.ofg.Multiselect = True
         Me.ofg.Title = "Select files to attach"
-        Me.ofg.ShowDialog()
+        If Me.ofg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         ' Nothing is changed when no file was chosen.
         If Me.ofg.FileNames.GetLength(0) = 0 Then Exit Sub
