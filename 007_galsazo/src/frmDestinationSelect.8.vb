@@ -383,7 +383,9 @@ Partial Public Class frmDestinationSelect
 
 
         For Each lsv As ListViewItem In lsvFTP.Items
-            If lsv.Equals(ftp) = True Then
+            If lsv.Text = txtFTPServer.Text AndAlso lsv.SubItems(1).Text = txtFTPUsername.Text AndAlso _
+            _DecryptDBValue(lsv.SubItems(2).Text) = txtFTPPassword.Text AndAlso lsv.SubItems(3).Text = txtFTPDir.Text AndAlso _
+            lsv.SubItems(4).Text = cmbFTPType.Text Then
                 add = True
                 Exit For
             End If
