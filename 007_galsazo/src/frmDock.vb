@@ -70,8 +70,8 @@ Public Class frmDock
 
     Private Sub btnDesign_Click(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btnDesign.Click
         Dim nID As Integer
-        ' The list view here comes from the window indexed by MarsGlobal.nWindowCount.
-        Dim oView As ListView = MarsGlobal.oWindow(MarsGlobal.nWindowCount).lsvWindow
+        ' The list view here comes from the window indexed by MarsGlobal.nWindowCurrent.
+        Dim oView As ListView = MarsGlobal.oWindow(MarsGlobal.nWindowCurrent).lsvWindow
 
         If oView.SelectedItems.Count = 0 Then Exit Sub
 
@@ -129,6 +129,8 @@ Public Class frmDock
     End Sub
 
     Private Sub btnDynamicPackage_Click(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btnDynamicPackage.Click
+        If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Exit Sub
+
         Dim oForm As New frmDynamicPackage
 
         ' This dialog is shown without an owner form.
