@@ -37,8 +37,7 @@ Public Class frmDynamicAdvanced
     Dim sKeyColumn As String
     Dim sKeyParameter As String
     ''' <summary>
-    ''' Only the Cancel button sets this; closing with OK leaves it False, so the entry method
-    ''' saves.
+    ''' Set by the Cancel button; both entry methods also return early unless OK closed the dialog.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -103,6 +102,8 @@ Public Class frmDynamicAdvanced
             Me.lblTable2.Text = IsNull(oRs("table2").Value, "")
             cmbColumn1.Text = IsNull(oRs("joincolumn1").Value, "")
             cmbColumn2.Text = IsNull(oRs("joincolumn2").Value, "")
+            If cmbColumn1.Text.StartsWith(lblTable1.Text & ".") Then cmbColumn1.Text = cmbColumn1.Text.Substring(lblTable1.Text.Length + 1)
+            If cmbColumn2.Text.StartsWith(lblTable2.Text & ".") Then cmbColumn2.Text = cmbColumn2.Text.Substring(lblTable2.Text.Length + 1)
             oTable1 = Me.lblTable1.Text
 
             Me.txtQuery.Text = IsNull(oRs("linksql").Value, "")
@@ -133,7 +134,7 @@ Public Class frmDynamicAdvanced
 
         ' Blocks until OK closes the form or Cancel dismisses it; the designer sets Cancel's
         ' DialogResult to Cancel.
-        Me.ShowDialog()
+        If Me.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return String.Empty
 
         If UserCancel = True Then Return String.Empty
 
@@ -153,7 +154,7 @@ Public Class frmDynamicAdvanced
             nStart = Me.txtQuery.Text.ToLower.IndexOf("select") + "select".Length
         End If
 
-        nEnd = Me.txtQuery.Text.ToLower.IndexOf("from")
+        nEnd = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
 
         SQLQuery = Me.txtQuery.Text.Substring(nStart, nEnd - nStart).Trim
 
@@ -209,7 +210,7 @@ Public Class frmDynamicAdvanced
         ' Join column 1 always comes from the key table; join column 2 is filled once a value
         ' table is picked.
         oData.GetColumns(Me.cmbColumn1, sDSN, sTable1, sUser, sPassword)
-        Me.ShowDialog()
+        If Me.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return String.Empty
 
         If UserCancel = True Then Return String.Empty
 
@@ -318,22 +319,22 @@ Public Class frmDynamicAdvanced
             Case "begins with"
                 ' The pattern operators become LIKE or NOT LIKE. "begins with" plus "Sm" gives
                 ' "Orders.Name LIKE 'Sm%'".
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '" & cmbValue.Text & "%'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '" & SQLPrepare(cmbValue.Text) & "%'")
                 Exit Select
             Case "ends with"
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '%" & cmbValue.Text & "'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '%" & SQLPrepare(cmbValue.Text) & "'")
                 Exit Select
             Case "contains"
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '%" & cmbValue.Text & "%'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " LIKE '%" & SQLPrepare(cmbValue.Text) & "%'")
                 Exit Select
             Case "does not contain"
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '%" & cmbValue.Text & "%'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '%" & SQLPrepare(cmbValue.Text) & "%'")
                 Exit Select
             Case "does not begin with"
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '" & cmbValue.Text & "%'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '" & SQLPrepare(cmbValue.Text) & "%'")
                 Exit Select
             Case "does not end with"
-                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '%" & cmbValue.Text & "'")
+                lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & " NOT LIKE '%" & SQLPrepare(cmbValue.Text) & "'")
                 Exit Select
             Case "is empty"
                 ' The empty tests treat both NULL and the empty string as empty, so no value is
@@ -346,9 +347,16 @@ Public Class frmDynamicAdvanced
                 cmbSelTable.Text & "." & cmbWhere.Text & " <> '')")
             Case Else
 
-                ' Reads the column's type code from the selected list item, so a column must be
-                ' picked from the list; typed text leaves SelectedIndex at -1.
-                oItem = cmbWhere.Items(cmbWhere.SelectedIndex)
+                ' Reads the column's type code from the list item of that name, so a column must be
+                ' one of the list's, picked or typed.
+                Dim nIndex As Integer = cmbWhere.FindStringExact(cmbWhere.Text)
+
+                If nIndex < 0 Then
+                    ep.SetError(Me.cmbWhere, "Please select the column name")
+                    Return
+                End If
+
+                oItem = cmbWhere.Items(nIndex)
 
                 nDataType = oItem.ItemData
 
@@ -357,7 +365,7 @@ Public Class frmDynamicAdvanced
                 nDataType = 130 Then 'need quotes for strings
                     ' The operator is joined without spaces, e.g. "Orders.Name='Smith'" or, for
                     ' other types, "Orders.Qty>=5".
-                    lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & cmbOperator.Text & "'" & cmbValue.Text & "'")
+                    lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & cmbOperator.Text & "'" & SQLPrepare(cmbValue.Text) & "'")
                 Else
                     lsvWhere.Items.Add(s & cmbSelTable.Text & "." & cmbWhere.Text & cmbOperator.Text & cmbValue.Text)
                 End If
@@ -464,7 +472,7 @@ Public Class frmDynamicAdvanced
                 nStart = Me.txtQuery.Text.ToLower.IndexOf("select") + "select".Length
             End If
 
-            nEnd = Me.txtQuery.Text.ToLower.IndexOf("from")
+            nEnd = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
 
             SQLQuery = Me.txtQuery.Text.Substring(nStart, nEnd - nStart).Trim
 
@@ -480,6 +488,9 @@ Public Class frmDynamicAdvanced
             ' lands here and keeps OK disabled.
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
             cmdOK.Enabled = False
+        Finally
+            If (oRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oRS.Close()
+            If (oCon.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oCon.Close()
         End Try
     End Sub
 
@@ -533,6 +544,7 @@ Public Class frmDynamicAdvanced
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
