@@ -8,6 +8,9 @@ Public Class frmDynamicPackage
     Private nStep As Integer
     Private sLink As String = String.Empty
     Private sFrequency As String
+    Private sLabel10 As String
+    Private sLabel9 As String
+    Private sLabel15 As String
     Private Const S1 As String = "Step 1: Package Setup"
     Private Const S2 As String = "Step 2: Schedule Setup"
     Private Const S3 As String = "Step 3: Add Reports into Package"
@@ -210,6 +213,16 @@ Public Class frmDynamicPackage
                     cmbDestination.Focus()
                     Exit Sub
                 End If
+
+                If sLabel10 Is Nothing Then
+                    sLabel10 = Label10.Text
+                    sLabel9 = Label9.Text
+                    sLabel15 = Label15.Text
+                End If
+
+                Label10.Text = sLabel10
+                Label9.Text = sLabel9
+                Label15.Text = sLabel15
 
                 Select Case cmbDestination.Text
                     Case "Email"
@@ -429,7 +442,11 @@ Public Class frmDynamicPackage
         repeat & _
         ")"
 
-        If clsMarsData.WriteData(SQL, True, False) = False Then Exit Sub
+        If clsMarsData.WriteData(SQL, True, False) = False Then
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
+            Exit Sub
+        End If
 
         oErr.BusyProgress(30, "Saving schedule data...", False)
 
@@ -456,6 +473,8 @@ Public Class frmDynamicPackage
 
         If IsNew = False Then
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & nID, True, False)
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
             Exit Sub
         End If
 
@@ -469,6 +488,8 @@ Public Class frmDynamicPackage
         If IsNew = False Then
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & nID, True, False)
             clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE PackID = " & nID, True, False)
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
             Exit Sub
         Else
 
@@ -741,7 +762,7 @@ Public Class frmDynamicPackage
 
         oData = New clsMarsData
 
-        sCaption = orgOrderID & ":" & lsv.Text.Split(":")(1)
+        sCaption = orgOrderID & ":" & lsv.Text.Substring(lsv.Text.IndexOf(":") + 1)
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sCaption) & "', " & _
                 "PackOrderID = " & orgOrderID & " WHERE ReportID = " & lsv.Tag
 
@@ -749,7 +770,7 @@ Public Class frmDynamicPackage
 
         lsv.Text = sCaption
 
-        sCaption = newOrderID & ":" & lsv2.Text.Split(":")(1)
+        sCaption = newOrderID & ":" & lsv2.Text.Substring(lsv2.Text.IndexOf(":") + 1)
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sCaption) & "', " & _
                 "PackOrderID =" & newOrderID & " WHERE ReportID =" & lsv2.Tag
 
@@ -813,7 +834,7 @@ Public Class frmDynamicPackage
 
         oData = New clsMarsData
 
-        sCaption = orgOrderID & ":" & lsv.Text.Split(":")(1)
+        sCaption = orgOrderID & ":" & lsv.Text.Substring(lsv.Text.IndexOf(":") + 1)
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sCaption) & "', " & _
                 "PackOrderID =" & _
                 orgOrderID & " WHERE ReportID =" & lsv.Tag
@@ -822,7 +843,7 @@ Public Class frmDynamicPackage
 
         lsv.Text = sCaption
 
-        sCaption = newOrderID & ":" & lsv2.Text.Split(":")(1)
+        sCaption = newOrderID & ":" & lsv2.Text.Substring(lsv2.Text.IndexOf(":") + 1)
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sCaption) & "', " & _
                 "PackOrderID = " & newOrderID & " WHERE ReportID =" & lsv2.Tag
 
@@ -1003,7 +1024,7 @@ Public Class frmDynamicPackage
 
         If sValue.Length = 0 Then Exit Sub
 
-        If Not sValue.StartsWith("'") And Not sValue.EndsWith("'") Then
+        If Not (sValue.StartsWith("'") And sValue.EndsWith("'")) Then
             Try
                 Dim i As Integer = Integer.Parse(sValue)
             Catch ex As Exception
@@ -1051,6 +1072,9 @@ Public Class frmDynamicPackage
             oResults._ShowResults(oRs)
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), SQL, False)
+        Finally
+            If oRs IsNot Nothing AndAlso (oRs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oRs.Close()
+            If oCon IsNot Nothing AndAlso (oCon.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oCon.Close()
         End Try
     End Sub
     Private Sub mnuUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUndo.Click
