@@ -11,8 +11,8 @@ Public Class frmDynamicParameter
     ''' </summary>
     Dim sOp As String
     ''' <summary>
-    ''' Set only by the Cancel button; ReturnSQLQuery and AddParameterDynamicQuery read it after
-    ''' ShowDialog returns to decide whether to give back results.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; ReturnSQLQuery and
+    ''' AddParameterDynamicQuery read it after ShowDialog returns to decide whether to give back results.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -144,17 +144,17 @@ Public Class frmDynamicParameter
         ' The comparison operators fall through to Case Else.
         Select Case cmbOperator.Text.ToLower
             Case "begins with"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '" & Me.cmbValue.Text & "%'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '" & SQLPrepare(Me.cmbValue.Text) & "%'")
             Case "ends with"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '%" & Me.cmbValue.Text & "'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '%" & SQLPrepare(Me.cmbValue.Text) & "'")
             Case "contains"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '%" & Me.cmbValue.Text & "%'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " LIKE '%" & SQLPrepare(Me.cmbValue.Text) & "%'")
             Case "does not contain"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '%" & Me.cmbValue.Text & "%'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '%" & SQLPrepare(Me.cmbValue.Text) & "%'")
             Case "does not begin with"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '" & Me.cmbValue.Text & "%'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '" & SQLPrepare(Me.cmbValue.Text) & "%'")
             Case "does not end with"
-                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '%" & Me.cmbValue.Text & "'")
+                Me.lsvWhere.Items.Add(sCon & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " NOT LIKE '%" & SQLPrepare(Me.cmbValue.Text) & "'")
             Case "is empty"
                 Me.lsvWhere.Items.Add(sCon & "(" & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " IS NULL OR " & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " ='')")
             Case "is not empty"
@@ -162,9 +162,14 @@ Public Class frmDynamicParameter
                 Me.lsvWhere.Items.Add(sCon & "(" & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " IS NOT NULL AND " & Me.cmbTable.Text & "." & Me.cmbWhere.Text & " <> '')")
 
             Case Else
-                ' Needs a column picked from the list, because the selected entry's ItemData holds
+                ' Needs a column of the list, picked or typed, because that entry's ItemData holds
                 ' the type code that decides quoting.
-                oList = Me.cmbWhere.Items(Me.cmbWhere.SelectedIndex)
+                If Me.cmbWhere.FindStringExact(Me.cmbWhere.Text) < 0 Then
+                    Me.ep.SetError(Me.cmbWhere, "Please select the column name")
+                    Exit Sub
+                End If
+
+                oList = Me.cmbWhere.Items(Me.cmbWhere.FindStringExact(Me.cmbWhere.Text))
                 nColType = oList.ItemData
 
                 ' For these type codes the value is wrapped in single quotes, and for any other
@@ -175,7 +180,7 @@ Public Class frmDynamicParameter
                 nColType = 200 Or nColType = 202 Or _
                 nColType = 130 Then
 
-                    Me.lsvWhere.Items.Add(sCon & Me.cmbWhere.Text & Me.cmbOperator.Text & "'" & Me.cmbValue.Text & "'")
+                    Me.lsvWhere.Items.Add(sCon & Me.cmbWhere.Text & Me.cmbOperator.Text & "'" & SQLPrepare(Me.cmbValue.Text) & "'")
                 Else
                     Me.lsvWhere.Items.Add(sCon & Me.cmbWhere.Text & Me.cmbOperator.Text & Me.cmbValue.Text)
                 End If
@@ -265,6 +270,7 @@ Public Class frmDynamicParameter
 
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -329,6 +335,9 @@ Public Class frmDynamicParameter
 
         Catch : End Try
 
+        If oRs IsNot Nothing Then oRs.Close()
+
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -387,6 +396,7 @@ Public Class frmDynamicParameter
 
         ' OK starts disabled and is enabled only by a successful parse, so closing here means the
         ' current query ran at least once.
+        UserCancel = False
         Me.Close()
 
     End Sub
@@ -472,7 +482,7 @@ Public Class frmDynamicParameter
                         startColumn = Me.txtQuery.Text.ToLower.IndexOf("select") + Len("select")
                     End If
 
-                    ColumnPosition = Me.txtQuery.Text.ToLower.IndexOf("from")
+                    ColumnPosition = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
 
                     sColumnString = Me.txtQuery.Text.Substring(startColumn, ColumnPosition - startColumn).Trim
 
@@ -488,6 +498,9 @@ Public Class frmDynamicParameter
             ' a successful parse can't be confirmed.
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
             Me.cmdOK.Enabled = False
+        Finally
+            If oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+            If oCon.State = ADODB.ObjectStateEnum.adStateOpen Then oCon.Close()
         End Try
 
 
