@@ -16,6 +16,9 @@ Public Class frmDynamicSchedule
     Dim oMsg As New clsMarsMessaging
     Dim oRpt As CRAXDRT.Report
     Dim sTempKey As String = ""
+    Dim sLabel11 As String = ""
+    Dim sLabel9 As String = ""
+    Dim sLabel15 As String = ""
 
     Const S1 As String = "Step 1: Report Setup"
     Const S2 As String = "Step 2: Schedule Setup"
@@ -51,6 +54,10 @@ Public Class frmDynamicSchedule
             Me.lblStep.Text = S1
 
             Me.UcDest.isDynamic = True
+
+            sLabel11 = Me.Label11.Text
+            sLabel9 = Me.Label9.Text
+            sLabel15 = Me.Label15.Text
 
             If gParentID > 0 And gParent.Length > 0 Then
                 Me.txtFolder.Text = gParent
@@ -242,6 +249,10 @@ Public Class frmDynamicSchedule
                     Exit Sub
                 End If
 
+                Me.Label11.Text = sLabel11
+                Me.Label9.Text = sLabel9
+                Me.Label15.Text = sLabel15
+
                 Select Case cmbDestination.Text
                     Case "Email"
                         Me.Label11.Text = Me.Label11.Text.Replace("information", "the email address")
@@ -377,7 +388,7 @@ Public Class frmDynamicSchedule
                 If Me.UcLogin.chkLogin.Checked = True Then
                     If Me.UcLogin.txtPassword.Text.Length = 0 Then
                         Me.UcLogin.ep.SetError(Me.UcLogin.txtPassword, "Please enter the password")
-                        Me.UcLogin.txtServer.Focus()
+                        Me.UcLogin.txtPassword.Focus()
                         Exit Sub
                     ElseIf Me.UcLogin.txtUserID.Text.Length = 0 Then
                         Me.UcLogin.ep.SetError(Me.UcLogin.txtUserID, "Please provide a userid")
@@ -911,8 +922,9 @@ RollBack:
 
         If exValue.Length = 0 Then Exit Sub
 
+        Dim oCon As New ADODB.Connection
+
         Try
-            Dim oCon As New ADODB.Connection
 
 
 
@@ -964,6 +976,9 @@ RollBack:
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), sLink, False)
             Exit Sub
+        Finally
+            If oRs IsNot Nothing AndAlso (oRs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oRs.Close()
+            If (oCon.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oCon.Close()
         End Try
     End Sub
 
