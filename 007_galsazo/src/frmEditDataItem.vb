@@ -2,8 +2,8 @@ Imports ADODB
 Public Class frmEditDataItem
     Dim oData As New clsMarsData
     ''' <summary>
-    ''' Only the Cancel button sets this; closing through OK leaves it False, and the caller reads
-    ''' it after ShowDialog returns to decide whether to save.
+    ''' The Cancel button, AddDataItem and EditDataItems set this; closing through OK clears it
+    ''' to False, and the caller reads it after ShowDialog returns to decide whether to save.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -90,6 +90,9 @@ Public Class frmEditDataItem
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
             cmdOK.Enabled = False
+        Finally
+            If oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+            If oCon.State = ADODB.ObjectStateEnum.adStateOpen Then oCon.Close()
         End Try
     End Sub
 
@@ -103,7 +106,7 @@ Public Class frmEditDataItem
 
     ''' <summary>
     ''' The checks run in order and stop at the first failing field, marking it with the error
-    ''' provider. Only when all pass does the form close with UserCancel still False.
+    ''' provider. Only when all pass does the form close with UserCancel set to False.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If Me.txtName.Text.Length = 0 Then
@@ -127,6 +130,7 @@ Public Class frmEditDataItem
             Me.txtSep.Focus()
             Return
         End If
+        Me.UserCancel = False
         Me.Close()
     End Sub
 
@@ -149,6 +153,8 @@ Public Class frmEditDataItem
         Dim sConString As String
 
         sMode = "Add"
+
+        UserCancel = True
 
         Me.ShowDialog()
 
@@ -207,6 +213,8 @@ Public Class frmEditDataItem
             chkMulti.Checked = False
         End Try
 
+        oRs.Close()
+
         With UcDSN
             ' The stored string must hold at least two pipes; "dsn|user|pw|" splits into four
             ' parts, of which indexes 0 to 2 are used.
@@ -218,6 +226,8 @@ Public Class frmEditDataItem
         ' Enabled after the query text is loaded, because loading it fires TextChanged and
         ' disables OK.
         Me.cmdOK.Enabled = True
+
+        UserCancel = True
 
         Me.ShowDialog()
 
