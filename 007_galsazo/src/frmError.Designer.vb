@@ -166,6 +166,7 @@ Partial Class frmError
 		'txtErrorDesc
 		'
 		Me.txtErrorDesc.BackColor = System.Drawing.Color.White
+		Me.txtErrorDesc.ContextMenu = Me.ContextMenu1
 		Me.txtErrorDesc.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
 		Me.txtErrorDesc.ForeColor = System.Drawing.Color.Red
 		Me.txtErrorDesc.Location = New System.Drawing.Point(8, 184)
