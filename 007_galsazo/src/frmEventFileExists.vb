@@ -18,10 +18,11 @@ Public Class frmEventFileExists
     Dim eventType As String
     Dim eventID As Integer
     ''' <summary>
-    ''' Set by EditCondition so that the OK handler skips the duplicate-name check for the row being
-    ''' edited.
+    ''' Set by EditCondition so that the OK handler's duplicate-name check accepts the edited row's
+    ''' own name.
     ''' </summary>
     Dim edit As Boolean = False
+    Dim originalName As String = ""
 
     Enum TYPES
         FILE_EXISTS = 0
@@ -95,7 +96,7 @@ Public Class frmEventFileExists
             ep.SetError(txtName, "Please enter a name for this condition")
             txtName.Focus()
             Exit Sub
-        ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And edit = False Then
+        ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And (edit = False OrElse Not String.Equals(txtName.Text, originalName, StringComparison.OrdinalIgnoreCase)) Then
             ep.SetError(txtName, "A condition with this name already exists")
             txtName.Focus()
             Exit Sub
@@ -124,6 +125,7 @@ Public Class frmEventFileExists
             If oRs.EOF = False Then
 
                 Me.txtName.Text = oRs("conditionname").Value
+                originalName = Me.txtName.Text
                 Me.txtFilePath.Text = oRs("filepath").Value
                 ' The stored 0 or 1 converts to False or True, and the m_Boolean setter selects
                 ' the matching combo item.
