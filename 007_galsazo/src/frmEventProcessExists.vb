@@ -18,6 +18,7 @@ Public Class frmEventProcessExists
     Dim userCancel As Boolean = True
     Dim eventID As Integer
     Dim edit As Boolean = False
+    Dim originalName As String = ""
 
     Public Enum TYPES
         PROCESS_EXISTS
@@ -108,9 +109,9 @@ Public Class frmEventProcessExists
             Return
         End If
 
-        ' Rejects a name already used by a condition of this event. The check is skipped when
-        ' editing, so an edited condition can keep its own name.
-        If clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And edit = False Then
+        ' Rejects a name already used by a condition of this event. When editing, the
+        ' condition's own original name is accepted, so an edited condition can keep it.
+        If clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And (edit = False OrElse String.Compare(txtName.Text, originalName, True) <> 0) Then
             ep.SetError(txtName, "A condition with this name already exists")
             txtName.Focus()
             Return
@@ -138,6 +139,7 @@ Public Class frmEventProcessExists
         If Not oRs Is Nothing Then
             If oRs.EOF = False Then
                 Me.txtName.Text = oRs("conditionname").Value
+                originalName = Me.txtName.Text
                 Me.cmbName.Text = oRs("searchcriteria").Value
                 Me.m_Boolean = Convert.ToBoolean(oRs("returnvalue").Value)
                 ' Taking eventID from the row lets the duplicate check in btnOK_Click use the
