@@ -62,6 +62,7 @@ Public Class frmEventProp
         Dim SQL As String
         Dim oRs As ADODB.Recordset
         Dim ScheduleType As String
+        Dim oRs2 As ADODB.Recordset = Nothing
 
         ' Must be set before the radio buttons are checked further down. Checking one of them
         ' fires optNew_CheckedChanged, which does nothing while txtID is empty and otherwise loads
@@ -84,6 +85,7 @@ Public Class frmEventProp
 
         Try
             If oRs.EOF = True Then
+                oRs.Close()
                 Exit Sub
             Else
                 ' Assigning the name fires txtName_TextChanged, so Apply is already enabled when
@@ -92,7 +94,6 @@ Public Class frmEventProp
 
                 Me.Text = "Event-Based Schedule Properties - " & txtName.Text
 
-                Dim oRs2 As ADODB.Recordset
 
                 ' Looks up the folder's display name from the Parent column. txtFolder.Tag keeps
                 ' the numeric ID, which Apply writes back to Parent.
@@ -136,6 +137,9 @@ Public Class frmEventProp
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            If oRs2 IsNot Nothing AndAlso oRs2.State = ADODB.ObjectStateEnum.adStateOpen Then oRs2.Close()
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -274,12 +278,13 @@ Public Class frmEventProp
     End Sub
 
     ''' <summary>
-    ''' Runs Apply, then closes the form even if Apply stopped on validation. It then refreshes the
+    ''' Runs Apply, then closes the form unless Apply stopped on validation. It then refreshes the
     ''' main view, resets the shared event ID to 99999 (the same value Cancel sets) and logs an edit
     ''' audit entry.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         cmdApply_Click(sender, e)
+        If txtName.Text.Length = 0 OrElse txtFolder.Text.Length = 0 Then Exit Sub
         Me.Close()
 
         Dim oUI As New clsMarsUI
