@@ -1,8 +1,8 @@
 Public Class frmEventSub
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button. Closing the dialog any other way, OK included, leaves it
-    ''' False, so SetSubstitution goes on to save the list.
+    ''' Set to True before ShowDialog and cleared only by the OK button, so SetSubstitution saves
+    ''' the list only after OK.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -39,6 +39,7 @@ Public Class frmEventSub
             If oRs Is Nothing Then Exit Sub
 
             If oRs.EOF = True Then
+                oRs.Close()
                 Exit Sub
             Else
                 reportPath = oRs(1).Value
@@ -83,6 +84,7 @@ Public Class frmEventSub
 
             ' ShowDialog blocks until one of the buttons calls Close, so everything below runs
             ' only after the user is done.
+            UserCancel = True
             Me.ShowDialog()
             If UserCancel = True Then Exit Sub
 
@@ -124,6 +126,7 @@ Public Class frmEventSub
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        UserCancel = False
         Me.Close()
     End Sub
 
