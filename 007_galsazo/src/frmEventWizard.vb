@@ -119,7 +119,7 @@ Public Class frmEventWizard
                             .txtModPath.Focus()
                             Exit Sub
                         End If
-                    ElseIf .cmbcondition.Text.ToLower = "database file exists" Then
+                    ElseIf .cmbcondition.Text.ToLower = "database record exists" Then
                         ' SQLValid comes from the events control's parse action. Focus goes to the
                         ' parse button instead of the query box.
                         If .SQLValid = False Then
@@ -304,8 +304,9 @@ Public Class frmEventWizard
 
         For Each oItem In Me.lsvSchedules.SelectedItems
             ' Deletes the parameter substitutions stored for this schedule ID at once in the
-            ' database, not at Finish. For a Tag of "Report:42", rows with ReportID=42 go.
-            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & oItem.Tag.split(":")(1), False, False)
+            ' database, not at Finish. For a Tag of "Report:42", rows with ReportID=42 under the
+            ' placeholder EventID 99999 go.
+            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & oItem.Tag.split(":")(1) & " AND EventID = 99999", False, False)
 
             oItem.Remove()
         Next
@@ -464,6 +465,10 @@ Public Class frmEventWizard
                         Exit For
                     End If
                 Next
+            Else
+                cmdFinish.Enabled = True
+                oUI.BusyProgress(0, "Ready", True)
+                Return
             End If
 
             oUI.BusyProgress(100, "Cleaning up...", False)
