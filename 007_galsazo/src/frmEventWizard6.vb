@@ -266,9 +266,9 @@ Public Class frmEventWizard6
         If Me.lsvSchedules.SelectedItems.Count = 0 Then Exit Sub
 
         For Each item As ListViewItem In Me.lsvSchedules.SelectedItems
-            ' Removes the EventSubAttr rows keyed by the id part of the tag before dropping the
-            ' item; the tag must contain a colon or the index fails.
-            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & item.Tag.split(":")(1), False, False)
+            ' Removes the placeholder EventSubAttr rows (EventID 99999) keyed by the id part of the
+            ' tag before dropping the item; the tag must contain a colon or the index fails.
+            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & item.Tag.split(":")(1) & " AND EventID = 99999", False, False)
             item.Remove()
         Next
     End Sub
@@ -362,6 +362,8 @@ Public Class frmEventWizard6
                     If clsMarsData.DataItem.InsertData("EventSchedule", SQL, sVals, True) = False Then Exit For
                 Next
             End If
+        Else
+            Exit Sub
         End If
 
         ' Closes before the tree refresh. Any error while finding the new schedule's folder in the
