@@ -73,8 +73,6 @@ Public Class frmRemoteLogin
             Return False
         End Try
 
-        If bFound = False Then bValid = (txtUserID.Text.ToLower = "crdadmin" And txtPassword.Text.ToLower = "crdadmin")
-
         If bValid = True Then
             oRs = New ADODB.Recordset
             oRs.Open(clsMarsData.MakeCommand("SELECT * FROM RemoteSysAttr WHERE RemoteID = ?", nID), , ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
