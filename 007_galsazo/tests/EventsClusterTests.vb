@@ -240,4 +240,21 @@ Partial Public Class GalsazoTests
         Assert.Equal(2L, Sql("SELECT COUNT(*) FROM ScheduleHistory WHERE AutoID IN (700, 710) AND Success = 1"))
         Assert.Equal("done", File.ReadAllText(Path.Combine(outDir, "710.txt")).Trim())
     End Sub
+
+    <Fact>
+    Public Sub ClusterMasterRunsADueScheduleWhoseExceptionCalendarIsNotInUse()
+        File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting><setting name=""ErrorHandle""><value>log</value></setting>" &
+                          "<setting name=""SystemEnvironment""><value>BRILETEC Cluster</value></setting><setting name=""ClusterType""><value>Master</value></setting></settings>")
+        AddDiskSchedule(Now.AddMinutes(-5))
+        Directory.CreateDirectory(Path.Combine(dir, "Cache"))
+        File.Copy(report, Path.Combine(dir, "Cache", "Sales.rpt"), True)
+        ' The calendar, which holds today, stays named after its box was cleared (UseException 0).
+        Sql("UPDATE ScheduleAttr SET ExceptionCalendar = 'Holidays', RepeatUntil = @p0 WHERE ScheduleID = 501", Now.Date.AddHours(23).ToString("yyyy-MM-dd HH:mm:ss"))
+        Sql("INSERT INTO CalendarAttr (CalendarID, CalendarName, CalendarDate) VALUES (1, 'Holidays', @p0)", Today.ToString("yyyy-MM-dd"))
+
+        RunEngine("-hide")
+
+        ' The master hands the run to an engine of its own, which it does not wait for.
+        Assert.True(InstallFolder.WaitFor(Path.Combine(outDir, "Daily Sales.pdf"), 60), ErrorLog())
+    End Sub
 End Class
