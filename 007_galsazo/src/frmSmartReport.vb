@@ -1347,6 +1347,7 @@ Public Class frmSmartReport
                                 End If
                             End If
 
+                            Try
                             oMars.BusyProgress(75, "Copying reports...", False)
 
                             ' The copy keeps the final file name, including any encryption suffix
@@ -1396,6 +1397,7 @@ Public Class frmSmartReport
 
                             Next
 
+                            Finally
                             ' Errors while hanging up dial-up are ignored so the next destination
                             ' still runs.
                             Try
@@ -1403,6 +1405,7 @@ Public Class frmSmartReport
                                     oNet._Disconnect()
                                 End If
                             Catch : End Try
+                            End Try
                         Case "ftp"
                             oTask = New clsMarsTask
 
