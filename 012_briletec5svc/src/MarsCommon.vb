@@ -8,9 +8,9 @@ Module MarsCommon
 
     Private Const WAIT_INFINITE As Long = -1&
     Private Const SYNCHRONIZE As Integer = &H100000
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Long) As Long
-    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Long, ByVal bInheritHandle As Long, ByVal dwProcessId As Long) As Long
-    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Long, ByVal dwMilliseconds As Long) As Long
+    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As IntPtr) As Integer
+    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As IntPtr
+    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As IntPtr, ByVal dwMilliseconds As Integer) As Integer
 
     Public Function SQLPrepare(ByVal sIn As String) As String
         On Error Resume Next
@@ -38,7 +38,7 @@ L0:
 
         sTemp = ExtractFileName(sIn)
 
-        Return sIn.Replace(sTemp, String.Empty)
+        Return sIn.Substring(0, sIn.Length - sTemp.Length)
 
     End Function
     Public Function RemoveNull(ByVal sIn As Object) As Object
@@ -108,7 +108,7 @@ L0:
         On Error Resume Next
 
         Dim fp As StreamReader
-        Dim s As String
+        Dim s As String = String.Empty
 
         fp = File.OpenText(sPath)
 
@@ -118,17 +118,18 @@ L0:
 
         Return s
     End Function
-    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "", Optional ByVal Append As Boolean = False, _
+    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "", Optional ByVal Append As Boolean = False, _
     Optional ByVal addCR As Boolean = True) As Boolean
 
         Dim bResult As Boolean = False
+        Dim objWriter As System.IO.StreamWriter = Nothing
         Try
 
             If strData.StartsWith("" & vbCrLf) = False And strData.StartsWith(Environment.NewLine) = False And addCR = True Then
                 strData = "" & vbCrLf & strData
             End If
 
-            Dim objWriter As New System.IO.StreamWriter(FullPath, Append)
+            objWriter = New System.IO.StreamWriter(FullPath, Append)
 
             objWriter.Write(strData)
 
@@ -138,6 +139,8 @@ L0:
         Catch ex As Exception
             ErrInfo = ex.Message
             bResult = False
+        Finally
+            If objWriter IsNot Nothing Then objWriter.Close()
         End Try
         Return bResult
     End Function
@@ -146,7 +149,7 @@ L0:
         On Error Resume Next
 
         Dim lProcId As Long
-        Dim lhWnd As Long
+        Dim lhWnd As IntPtr
         Dim lResult As Long
 
         lProcId = Shell(sCmd)
@@ -165,6 +168,8 @@ L0:
             FileContent = ReadTextFromFile(sFile)
 
             idx = FileContent.ToLower.IndexOf(">first</a> <", 0) 'remove the navigator controls
+
+            If idx < 0 Then Continue For
 
             FileContent = FileContent.Substring(0, idx)
 
