@@ -72,9 +72,9 @@ Module MarsCommon
     ''' These Win32 calls are private, and only SuperShell uses them, to wait for a process it has
     ''' launched.
     ''' </summary>
-    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Long) As Long
-    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Long, ByVal bInheritHandle As Long, ByVal dwProcessId As Long) As Long
-    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As Long, ByVal dwMilliseconds As Long) As Long
+    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As IntPtr) As Integer
+    Private Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As IntPtr
+    Private Declare Function WaitForSingleObject Lib "kernel32" (ByVal hHandle As IntPtr, ByVal dwMilliseconds As Integer) As Integer
     ''' <summary>
     ''' SYNCHRONIZE is the access right a handle needs before WaitForSingleObject can wait on it;
     ''' WAIT_INFINITE makes that wait never time out.
@@ -160,8 +160,7 @@ L0:
     End Function
 
     ''' <summary>
-    ''' Removes the file name from the path, so "C:\dir\file.txt" gives "C:\dir\"; Replace removes
-    ''' every occurrence of that name in the path.
+    ''' Removes the file name from the end of the path, so "C:\dir\file.txt" gives "C:\dir\".
     ''' </summary>
     Public Function GetDirectory(ByVal sIn As String) As String
         Dim s As String
@@ -169,7 +168,7 @@ L0:
 
 
         s = ExtractFileName(sIn)
-        Return sIn.Replace(s, String.Empty)
+        Return sIn.Substring(0, sIn.Length - s.Length)
     End Function
 
     ''' <summary>
@@ -240,12 +239,13 @@ L0:
     End Function
 
     ''' <summary>
-    ''' All errors are skipped, so a missing or unreadable file returns Nothing instead of throwing.
+    ''' All errors are skipped, so a missing or unreadable file returns an empty string instead of throwing.
     ''' </summary>
     Public Function ReadTextFromFile(ByVal sPath As String) As String
         On Error Resume Next
 
         Dim sr As StreamReader
+        ReadTextFromFile = String.Empty
         sr = File.OpenText(sPath)
 
         ReadTextFromFile = sr.ReadToEnd
@@ -257,8 +257,9 @@ L0:
     ''' Returns True when the write completes and False on any exception.
     ''' </summary>
     Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, _
-    Optional ByVal ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal addCR As Boolean = True) As Boolean
+    Optional ByRef ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal addCR As Boolean = True) As Boolean
         Dim bAns As Boolean = False
+        Dim fsOut As StreamWriter = Nothing
 
         Try
             ' With addCR set, a line break is put in front unless the text already starts with
@@ -267,7 +268,7 @@ L0:
 
             ' With Append False the file's contents are replaced; with True the text is added to
             ' the end, and the file is created if it does not exist.
-            Dim fsOut As StreamWriter = New StreamWriter(FullPath, Append)
+            fsOut = New StreamWriter(FullPath, Append)
             fsOut.Write(strData)
             fsOut.Close()
 
@@ -275,6 +276,8 @@ L0:
         Catch ex As Exception
             ErrInfo = ex.Message
             bAns = False
+        Finally
+            If fsOut IsNot Nothing Then fsOut.Close()
         End Try
 
         Return bAns
@@ -286,7 +289,7 @@ L0:
     ''' </summary>
     Public Function SuperShell(ByVal sCmd As String)
         On Error Resume Next
-        Dim lRet As Long
+        Dim lRet As IntPtr
         Dim lPId As Long
         lPId = Shell(sCmd)
         lRet = OpenProcess(SYNCHRONIZE, -1, lPId)
@@ -311,6 +314,8 @@ L0:
             sLine = ReadTextFromFile(file)
 
             sStart = sLine.ToLower.IndexOf(">first</a> <", 0)
+
+            If sStart < 0 Then Continue For
 
             sLine = sLine.Substring(0, sStart)
 
