@@ -516,9 +516,9 @@ Public Class frmMain
         End Try
     End Sub
 
-    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal addCR As Boolean = True) As Boolean
+    Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal addCR As Boolean = True) As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As System.IO.StreamWriter
+        Dim objReader As System.IO.StreamWriter = Nothing
         Try
             ' A line break is prepended only when addCR is set and the text does not already start
             ' with one.
@@ -533,6 +533,8 @@ Public Class frmMain
         Catch Ex As Exception
             ErrInfo = Ex.Message
             bAns = False
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
         End Try
         Return bAns
     End Function
