@@ -113,6 +113,24 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub BurstRowAfterAnHtmlRowDeliversItsOwnGroup()
+        AddDiskSchedule(Now.AddMinutes(-5))
+        Directory.CreateDirectory(Path.Combine(outDir, "east"))
+        Directory.CreateDirectory(Path.Combine(outDir, "west"))
+        Sql("UPDATE ReportAttr SET Bursting = 1 WHERE ReportID = 500")
+        Sql("UPDATE DestinationAttr SET OutputFormat = 'HTML (*.htm)', OutputPath = @p0 WHERE DestinationID = 502", Path.Combine(outDir, "east") & "/")
+        Sql("CREATE TEMP TABLE d AS SELECT * FROM DestinationAttr WHERE DestinationID = 502; UPDATE d SET DestinationID = 503, OutputFormat = 'Text (*.txt)', " &
+            "OutputPath = @p0; INSERT INTO DestinationAttr SELECT * FROM d", Path.Combine(outDir, "west") & "/")
+        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (504, 500, 502, 'East', 'Orders.Region')")
+        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (505, 500, 503, 'West', 'Orders.Region')")
+
+        RunEngine("-hide")
+
+        Assert.Equal({"Daily Sales.txt"}, Directory.GetFiles(Path.Combine(outDir, "west")).Select(Function(f) Path.GetFileName(f)))
+        Assert.Contains("{Orders.Region} = 'West'", File.ReadAllText(Path.Combine(outDir, "west", "Daily Sales.txt")))
+    End Sub
+
+    <Fact>
     Public Sub ExplorerAndSystemMonitorShowEachScheduleWithItsStatus()
         AddDiskSchedule(Now.AddMinutes(-5))
         Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, Bursting, Dynamic, Owner) VALUES (510, 'Stock', 1, 0, 0, 0, 'BRILETECAdmin')")
