@@ -1359,6 +1359,7 @@ Public Class frmMain
 
                 ofrmExp.ShowDialog(Me)
             Case "dynamic package schedule"
+                If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Exit Sub
                 Dim ofrmSch As New frmDynamicPackage
 
                 ofrmSch.ShowDialog()
@@ -1693,6 +1694,8 @@ Public Class frmMain
     Private Sub btnDynamicPackage_Click(ByVal sender As System.Object, ByVal e As DevComponents.DotNetBar.ClickEventArgs) Handles btnDynamicPackage.Click
         ' Opens the dynamic package wizard modally without an owner form, as the matching menu
         ' case does.
+        If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = False Then Exit Sub
+
         Dim ofrmSch As New frmDynamicPackage
 
         ofrmSch.ShowDialog()
