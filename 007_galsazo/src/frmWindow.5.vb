@@ -211,9 +211,11 @@ Partial Public Class frmWindow
                         oSchedule.ShowDialog()
                     End If
                 Case "dynamic package schedule"
-                    Dim oSchedule As New frmDynamicPackage
+                    If clsMarsSecurity._HasGroupAccess("Create/Edit Schedules") = True Then
+                        Dim oSchedule As New frmDynamicPackage
 
-                    oSchedule.ShowDialog()
+                        oSchedule.ShowDialog()
+                    End If
                 Case "data items"
                     Dim oDataItems As New frmDataItems
 
