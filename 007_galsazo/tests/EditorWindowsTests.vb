@@ -65,6 +65,38 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub AnyCriterionSmartFolderShowsAUserOnlyTheSchedulesInTheirView()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, Bursting, Dynamic, Owner) VALUES (510, 'Stock', 1, 0, 0, 0, 'bob')")
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, ReportID, PackID, AutoID, SmartID, Frequency, Status) VALUES (511, 510, 0, 0, 0, 'Daily', 0)")
+        Sql("INSERT INTO UserView (ViewID, ReportID, UserID) VALUES (512, 510, 'bob')")
+        Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'bob', '', 'Either state', 'Any')")
+        Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
+        Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (602, 'Status', '= 0', 600)")
+        StartAsMainDoes()
+        gUser = "bob"
+        gRole = "User"
+        Dim win As New frmWindow
+        oWindow = {win}
+        nWindowCurrent = 0
+
+        Call New clsMarsUI().OpenSmartFolder(600, win.lsvWindow)
+
+        Assert.Equal({"Stock"}, win.lsvWindow.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAScheduleDeletesEachOfItsDestinations()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName) VALUES (503, 500, 0, 0, 'Disk', 'Copy')")
+        StartAsMainDoes()
+
+        Call New clsMarsUI().DeleteReport(500)
+
+        Assert.Equal(0L, Sql("SELECT COUNT(*) FROM DestinationAttr WHERE ReportID = 500"))
+    End Sub
+
+    <Fact>
     Public Sub CalendarExplorerListsTheSavedCalendars()
         StartAsMainDoes()
         Sql("INSERT INTO CalendarAttr (CalendarID, CalendarDate, CalendarName) VALUES (610, @p0, 'Holidays')", Today.ToString("yyyy-MM-dd"))
