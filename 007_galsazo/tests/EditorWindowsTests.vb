@@ -97,6 +97,15 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub DataItemDialogClosedByItsWindowAddsNoItem()
+        StartAsMainDoes()
+        WhenShown(Of frmEditDataItem)(Sub(f) f.Close())
+
+        Assert.Null(New frmEditDataItem().AddDataItem())
+        Assert.Equal(0L, Sql("SELECT COUNT(*) FROM DataItems"))
+    End Sub
+
+    <Fact>
     Public Sub CalendarExplorerListsTheSavedCalendars()
         StartAsMainDoes()
         Sql("INSERT INTO CalendarAttr (CalendarID, CalendarDate, CalendarName) VALUES (610, @p0, 'Holidays')", Today.ToString("yyyy-MM-dd"))
