@@ -205,7 +205,7 @@ Partial Public Class frmSingleProp
                         "', Repeat = " & Convert.ToInt32(.chkRepeat.Checked) & "," & _
                         "RepeatInterval = '" & nRepeat & "'," & _
                         "Status = " & Convert.ToInt32(.chkStatus.Checked) & "," & _
-                        "RepeatUntil = '" & .RepeatUntil.Value & "', " & _
+                        "RepeatUntil = '" & ConDateTime(.RepeatUntil.Value) & "', " & _
                         "Description = '" & SQLPrepare(Me.txtDesc.Text) & "'," & _
                         "KeyWord = '" & SQLPrepare(Me.txtKeyWord.Text) & "', " & _
                         "CalendarName = '" & SQLPrepare(Me.ucUpdate.cmbCustom.Text) & "', " & _
