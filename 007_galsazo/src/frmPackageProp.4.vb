@@ -210,7 +210,7 @@ Partial Public Class frmPackageProp
             "Repeat = " & Convert.ToInt32(.chkRepeat.Checked) & "," & _
             "RepeatInterval = '" & d & "'," & _
             "Status = " & Convert.ToInt32(.chkStatus.Checked) & "," & _
-            "RepeatUntil = '" & .RepeatUntil.Value & "'," & _
+            "RepeatUntil = '" & ConDateTime(.RepeatUntil.Value) & "'," & _
                 "Description = '" & SQLPrepare(txtDesc.Text) & "'," & _
                 "KeyWord = '" & SQLPrepare(txtKeyWord.Text) & "', " & _
                 "CalendarName ='" & SQLPrepare(.cmbCustom.Text) & "', " & _
