@@ -494,7 +494,7 @@ Public Class frmSmartProp
                     "Repeat = " & Convert.ToInt32(.chkRepeat.Checked) & "," & _
                     "RepeatInterval = '" & dblInterval & "'," & _
                     "Status = " & Convert.ToInt32(.chkStatus.Checked) & "," & _
-                    "RepeatUntil = '" & .RepeatUntil.Value & "', " & _
+                    "RepeatUntil = '" & ConDateTime(.RepeatUntil.Value) & "', " & _
                     "Description = '" & SQLPrepare(txtDesc.Text) & "'," & _
                     "KeyWord = '" & "" & "', " & _
                     "CalendarName = '" & SQLPrepare(.cmbCustom.Text) & "' " & _
