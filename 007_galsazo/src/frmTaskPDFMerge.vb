@@ -179,7 +179,7 @@ Public Class frmTaskPDFMerge
 		Dim oRs As ADODB.Recordset = clsMarsData.GetData("SELECT * FROM Tasks WHERE TaskID = " & nTaskID, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
 		' If no Tasks row matches, the general fields keep their designer defaults.
-		If Not oRs Is Nothing And oRs.EOF = False Then
+		If Not oRs Is Nothing AndAlso oRs.EOF = False Then
 			Me.txtName.Text = oRs("taskname").Value
 			sFiles = oRs("filelist").Value
 			' Splits on the bar written by AddTask; the length check drops the empty element left
@@ -196,7 +196,7 @@ Public Class frmTaskPDFMerge
 			Me.chkReplace.Checked = oRs("replacefiles").Value
 		End If
 
-		oRs.Close()
+		If Not oRs Is Nothing Then oRs.Close()
 
 		' Any error while reading options is swallowed, so controls not yet assigned keep their
 		' designer defaults: all permissions checked and PDF options off.
