@@ -177,14 +177,14 @@ Public Class frmTaskRenameFile
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtName.Text = oRs("taskname").Value
             txtOld.Text = oRs("programpath").Value
             txtNew.Text = oRs("filelist").Value
             chkReplace.Checked = oRs("replacefiles").Value
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         Me.ShowDialog()
 
