@@ -70,13 +70,13 @@ Public Class frmTaskAddKey
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
         ' The controls are filled only when a row is found; otherwise the dialog opens blank.
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtName.Text = oRs("taskname").Value
             txtKey.Text = oRs("filelist").Value
             ucReg.lblPath.Text = oRs("programpath").Value
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         Me.ShowDialog()
 
