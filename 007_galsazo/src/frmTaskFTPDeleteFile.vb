@@ -87,7 +87,7 @@ Public Class frmTaskFTPDeleteFile
 
         Dim oRs As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             Me.txtName.Text = oRs("taskname").Value
             sName = oRs("filelist").Value
 
@@ -128,7 +128,7 @@ Public Class frmTaskFTPDeleteFile
             End With
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         Me.ShowDialog()
 
