@@ -170,14 +170,14 @@ Public Class frmTaskSetKey
 
         Dim oRs As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtName.Text = oRs("taskname").Value
             txtValue.Text = oRs("filelist").Value
             ucReg.lblPath.Text = oRs("programpath").Value
             cmbKey.Text = oRs("programparameters").Value
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         Me.ShowDialog()
 
