@@ -324,7 +324,7 @@ Partial Public Class frmPackageProp
 
             oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-            If Not oRs Is Nothing And oRs.EOF = False Then
+            If Not oRs Is Nothing AndAlso oRs.EOF = False Then
                 Dim ds As Date
 
                 ' The schedule ID is stored on the form, oTask and ucUpdate. oTask must have it
@@ -409,7 +409,7 @@ Partial Public Class frmPackageProp
                 ucUpdate.cmbRpt.Text = 0
             End If
 
-            oRs.Close()
+            If Not oRs Is Nothing Then oRs.Close()
 
             _LoadReports()
 
