@@ -184,7 +184,7 @@ Public Class frmTaskFTPUpload
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             txtName.Text = oRs("taskname").Value
             sfl = oRs("filelist").Value
 
@@ -221,7 +221,7 @@ Public Class frmTaskFTPUpload
 
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         Me.ShowDialog()
 
