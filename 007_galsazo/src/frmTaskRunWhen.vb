@@ -54,7 +54,7 @@ Public Class frmTaskRunWhen
 
             oRs = clsMarsData.GetData(SQL, 0)
 
-            If Not oRs Is Nothing And oRs.EOF = False Then
+            If Not oRs Is Nothing AndAlso oRs.EOF = False Then
                 Me.cmbRunWhen.Text = IsNull(oRs("runwhen").Value, "")
 
                 If Me.cmbRunWhen.Text <> "BEFORE" Then
@@ -70,7 +70,7 @@ Public Class frmTaskRunWhen
 
             End If
 
-            oRs.Close()
+            If Not oRs Is Nothing Then oRs.Close()
 
         Else
             'get the last tasklist to be created
@@ -78,12 +78,12 @@ Public Class frmTaskRunWhen
 
             oRs = clsMarsData.GetData(SQL, 0)
 
-            If Not oRs Is Nothing And oRs.EOF = False Then
+            If Not oRs Is Nothing AndAlso oRs.EOF = False Then
                 ' Targets the newest task, so rows 3, 7 and 12 give 12.
                 nTaskID = oRs(0).Value
             End If
 
-            oRs.Close()
+            If Not oRs Is Nothing Then oRs.Close()
         End If
 
         Call oData.DisposeRecordset(oRs)
