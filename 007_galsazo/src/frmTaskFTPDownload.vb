@@ -178,7 +178,7 @@ Partial Public Class frmTaskFTPDownload
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If Not oRs Is Nothing And oRs.EOF = False Then
+        If Not oRs Is Nothing AndAlso oRs.EOF = False Then
             Me.txtName.Text = oRs("taskname").Value
             Me.txtDirectory.Text = oRs("programpath").Value
             File = oRs("filelist").Value
@@ -224,7 +224,7 @@ Partial Public Class frmTaskFTPDownload
             End With
         End If
 
-        oRs.Close()
+        If Not oRs Is Nothing Then oRs.Close()
 
         ' Blocks until the user presses OK or Cancel.
         Me.ShowDialog()
