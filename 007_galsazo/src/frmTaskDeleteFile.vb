@@ -156,7 +156,7 @@ Public Class frmTaskDeleteFile
 
         ' The controls are filled only when a row exists for nTaskID; otherwise the dialog opens
         ' empty.
-        If Not oRS Is Nothing And oRS.EOF = False Then
+        If Not oRS Is Nothing AndAlso oRS.EOF = False Then
             Me.txtName.Text = oRS("taskname").Value
 
             sFileList = oRS("filelist").Value
@@ -169,7 +169,7 @@ Public Class frmTaskDeleteFile
             Next
         End If
 
-        oRS.Close()
+        If Not oRS Is Nothing Then oRS.Close()
 
         Me.ShowDialog()
 
