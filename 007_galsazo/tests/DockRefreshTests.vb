@@ -97,6 +97,29 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub CalendarRenamedInItsDialogStaysTheCalendarOfItsSchedule()
+        StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("UPDATE ScheduleAttr SET Frequency = 'Custom', CalendarName = 'Holidays' WHERE ScheduleID = 501")
+        Sql("INSERT INTO CalendarAttr (CalendarID, CalendarDate, CalendarName) VALUES (610, @p0, 'Holidays')", Today.AddDays(7).ToString("yyyy-MM-dd"))
+        gnEdition = gEdition.ENTERPRISEPRO
+        Try
+            ' The user's part: in Edit, the new name, OK, and close the message that it is saved.
+            WhenShown(Of frmAddCalendar)(Sub(f)
+                                             f.cmbName.Text = "Bank Holidays"
+                                             f.cmdOK.PerformClick()
+                                         End Sub)
+            WhenShown(Of Form)(Sub(f) f.Close(), "briletec")
+            Assert.Equal("Bank Holidays", New frmAddCalendar().AddCalendar("Holidays"))
+        Finally
+            gnEdition = Nothing
+        End Try
+
+        Assert.Equal("Bank Holidays", CStr(Sql("SELECT CalendarName FROM ScheduleAttr WHERE ScheduleID = 501")))
+        Assert.Equal(Today.AddDays(7), CDate(Sql("SELECT NextRun FROM ScheduleAttr WHERE ScheduleID = 501")).Date)
+    End Sub
+
+    <Fact>
     Public Sub PropertiesKeepTheScheduleChangeOfAWizardMadeSchedule()
         StartAsMainDoes()
         _CreateCrystal()
