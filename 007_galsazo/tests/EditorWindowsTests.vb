@@ -118,6 +118,20 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub HousekeepingRuleClosedWithTheCloseBoxIsNotSaved()
+        StartAsMainDoes()
+        ' The user's part: a folder typed in, then the window's close box instead of OK.
+        WhenShown(Of frmAddHouseKeeper)(Sub(f)
+                                            f.txtTempFolder.Text = outDir & "/"
+                                            f.Close()
+                                        End Sub)
+        Dim house As New frmAddHouseKeeper
+        house._AddPath()
+
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM HouseKeepingPaths")))
+    End Sub
+
+    <Fact>
     Public Sub RemoteAdminConnectsToAMountedSystemFolder()
         StartAsMainDoes()
         ' The edition that the licence step would have set for this feature.
