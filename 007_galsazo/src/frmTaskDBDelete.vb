@@ -127,17 +127,17 @@ Public Class frmTaskDBDelete
             ' Each text operator becomes a LIKE pattern on Table.Column. For example, table
             ' Orders, column Name, "begins with" and A give Orders.Name LIKE 'A%'.
             Case "begins with" 'starts with
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '" & cmbWhereValue.Text & "%'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '" & SQLPrepare(cmbWhereValue.Text) & "%'")
             Case "ends with" 'ends with
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '%" & cmbWhereValue.Text & "'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '%" & SQLPrepare(cmbWhereValue.Text) & "'")
             Case "contains" 'contains
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '%" & cmbWhereValue.Text & "%'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " LIKE '%" & SQLPrepare(cmbWhereValue.Text) & "%'")
             Case "does not contain" 'does not contain
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '%" & cmbWhereValue.Text & "%'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '%" & SQLPrepare(cmbWhereValue.Text) & "%'")
             Case "does not begin with" 'does not begin with
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '" & cmbWhereValue.Text & "%'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '" & SQLPrepare(cmbWhereValue.Text) & "%'")
             Case "does not end with" 'does not end with
-                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '%" & cmbWhereValue.Text & "'")
+                lsvWhere.Items.Add(sOp & cmbTables.Text & "." & cmbColumns.Text & " NOT LIKE '%" & SQLPrepare(cmbWhereValue.Text) & "'")
             Case "is empty" 'is empty
                 ' Treats both NULL and the empty string as empty. The clause is wrapped in
                 ' parentheses so that its inner OR stays grouped when it is joined to other
@@ -150,7 +150,12 @@ Public Class frmTaskDBDelete
                 ' The column items carry their ADO data type in ItemData. This branch is for the
                 ' comparison operators, and it writes the column without the table prefix and
                 ' without spaces.
-                oItem = CType(cmbColumns.Items.Item(cmbColumns.SelectedIndex), clsMyList)
+                If cmbColumns.FindStringExact(cmbColumns.Text) < 0 Then
+                    ep.SetError(cmbColumns, "Please select the column name")
+                    Return
+                End If
+
+                oItem = CType(cmbColumns.Items.Item(cmbColumns.FindStringExact(cmbColumns.Text)), clsMyList)
 
                 nDataType = oItem.ItemData
 
@@ -158,7 +163,7 @@ Public Class frmTaskDBDelete
                     ' Text types get the value in quotes, for example Name='Smith'. Any other type
                     ' is written bare, for example Qty>5.
                     Case ADODB.DataTypeEnum.adBSTR, ADODB.DataTypeEnum.adChar, ADODB.DataTypeEnum.adLongVarChar, ADODB.DataTypeEnum.adLongVarWChar, ADODB.DataTypeEnum.adVarChar, ADODB.DataTypeEnum.adVarWChar, ADODB.DataTypeEnum.adWChar
-                        lsvWhere.Items.Add(sOp & cmbColumns.Text & cmbOperator.Text & "'" & cmbWhereValue.Text & "'")
+                        lsvWhere.Items.Add(sOp & cmbColumns.Text & cmbOperator.Text & "'" & SQLPrepare(cmbWhereValue.Text) & "'")
 
                     Case Else
                         lsvWhere.Items.Add(sOp & cmbColumns.Text & cmbOperator.Text & cmbWhereValue.Text)
