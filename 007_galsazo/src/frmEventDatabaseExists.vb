@@ -33,10 +33,10 @@ Public Class frmEventDatabaseExists
     ''' </summary>
     Dim eventID As Integer = 99999
     ''' <summary>
-    ''' Set by EditCondition so step 1 ignores the duplicate-name result, letting an edited
-    ''' condition keep its own name.
+    ''' Set by EditCondition so step 1 accepts the edited condition's own name.
     ''' </summary>
     Dim edit As Boolean = False
+    Dim originalName As String = ""
 
     Public Enum TYPES
         DB_EXISTS = 0
@@ -125,13 +125,12 @@ Public Class frmEventDatabaseExists
     Private Sub cmdNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNext.Click
         Select Case nStep
             Case 1
-                ' Because And does not short-circuit, IsConditionDuplicate runs even when editing;
-                ' only its result is ignored there.
+                ' When editing, a duplicate result for the condition's own name is ignored.
                 If txtName.Text.Length = 0 Then
                     ep.SetError(txtName, "Please provide a name for this condition.")
                     txtName.Focus()
                     Return
-                ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) And edit = False Then
+                ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) And (edit = False OrElse String.Compare(txtName.Text, originalName, True) <> 0) Then
                     ep.SetError(txtName, "A condition with this name already exists")
                     txtName.Focus()
                     Return
@@ -270,6 +269,7 @@ Public Class frmEventDatabaseExists
                 sCon = oRs("connectionstring").Value
 
                 txtName.Text = oRs("conditionname").Value
+                originalName = txtName.Text
 
                 With UcDSN1
                     .cmbDSN.Text = sCon.Split("|")(0)
