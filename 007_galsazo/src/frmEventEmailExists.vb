@@ -12,6 +12,7 @@ Public Class frmEventEmailExists
     Dim userCancel As Boolean = True
     Dim eventID As Integer
     Dim edit As Boolean = False
+    Dim originalName As String = ""
     Dim nTop As Integer = 12
 
     Dim txtName As New TextBox
@@ -126,7 +127,7 @@ Public Class frmEventEmailExists
             ep.SetError(txtServer, "Please enter the POP3 server")
             txtServer.Focus()
             Exit Sub
-        ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And edit = False Then
+        ElseIf clsMarsEvent.IsConditionDuplicate(eventID, txtName.Text) = True And (edit = False OrElse String.Compare(txtName.Text, originalName, True) <> 0) Then
             ep.SetError(txtName, "A condition with this name already exists")
             txtName.Focus()
             Exit Sub
@@ -144,6 +145,7 @@ Public Class frmEventEmailExists
         If oRs.EOF = False Then
             eventID = oRs("eventid").Value
             txtName.Text = IsNull(oRs("conditionname").Value, "")
+            originalName = txtName.Text
             txtServer.Text = IsNull(oRs("popserver").Value, "")
             txtUser.Text = IsNull(oRs("popuser").Value, "")
             txtPassword.Text = _DecryptDBValue(IsNull(oRs("poppassword").Value, ""))
