@@ -736,7 +736,7 @@ Public Class frmPackWizard
 
         oData = New clsMarsData
 
-        sTitle = prevOrderID & ":" & selectedItem.Text.Split(":")(1)
+        sTitle = prevOrderID & ":" & selectedItem.Text.Substring(selectedItem.Text.IndexOf(":") + 1)
 
         Dim SQL As String = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sTitle) & "', " & _
         "PackOrderID = " & prevOrderID & " WHERE ReportID = " & selectedItem.Tag
@@ -745,7 +745,7 @@ Public Class frmPackWizard
 
         selectedItem.Text = sTitle
 
-        sTitle = oldOrderID & ":" & previousItem.Text.Split(":")(1)
+        sTitle = oldOrderID & ":" & previousItem.Text.Substring(previousItem.Text.IndexOf(":") + 1)
 
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sTitle) & "', " & _
         "PackOrderID =" & oldOrderID & " WHERE ReportID =" & previousItem.Tag
@@ -819,7 +819,7 @@ Public Class frmPackWizard
 
         oSubData = New clsMarsData
 
-        sTitle = newOrderID & ":" & selectedItem.Text.Split(":")(1)
+        sTitle = newOrderID & ":" & selectedItem.Text.Substring(selectedItem.Text.IndexOf(":") + 1)
 
         Dim SQL As String = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sTitle) & "', " & _
         "PackOrderID =" & newOrderID & " WHERE ReportID =" & selectedItem.Tag
@@ -827,7 +827,7 @@ Public Class frmPackWizard
         clsMarsData.WriteData(SQL, True, False)
 
         selectedItem.Text = sTitle
-        sTitle = prevOrderID & ":" & previousItem.Text.Split(":")(1)
+        sTitle = prevOrderID & ":" & previousItem.Text.Substring(previousItem.Text.IndexOf(":") + 1)
 
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & SQLPrepare(sTitle) & "', " & _
         "PackOrderID = " & prevOrderID & " WHERE ReportID =" & previousItem.Tag
