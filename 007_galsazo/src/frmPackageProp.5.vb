@@ -32,7 +32,7 @@ Partial Public Class frmPackageProp
 
         Dim oData As New clsMarsData
 
-        sName = ordID & ":" & lsitem.Text.Split(":")(1)
+        sName = ordID & ":" & lsitem.Text.Substring(lsitem.Text.IndexOf(":") + 1)
 
         Dim SQL As String
 
@@ -44,7 +44,7 @@ Partial Public Class frmPackageProp
 
         lsitem.Text = sName
 
-        sName = newID & ":" & LastItem.Text.Split(":")(1)
+        sName = newID & ":" & LastItem.Text.Substring(LastItem.Text.IndexOf(":") + 1)
 
         'write the new name to the database as well
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & _
@@ -85,7 +85,7 @@ Partial Public Class frmPackageProp
 
         Dim oData As New clsMarsData
 
-        sName = ordID & ":" & lsitem.Text.Split(":")(1)
+        sName = ordID & ":" & lsitem.Text.Substring(lsitem.Text.IndexOf(":") + 1)
 
         Dim SQL As String
 
@@ -97,7 +97,7 @@ Partial Public Class frmPackageProp
 
         lsitem.Text = sName
 
-        sName = newID & ":" & NextItem.Text.Split(":")(1)
+        sName = newID & ":" & NextItem.Text.Substring(NextItem.Text.IndexOf(":") + 1)
 
         'write the new name to the database as well
         SQL = "UPDATE ReportAttr SET ReportTitle ='" & _
