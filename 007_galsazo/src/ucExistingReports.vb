@@ -94,8 +94,8 @@ Public Class ucExistingReports
     End Sub
 
     ''' <summary>
-    ''' Deletes the stored EventSubAttr rows at once, using the id after the colon in the tag (for
-    ''' example 12 from "package:12") as ReportID, whatever the item type.
+    ''' Deletes this event's stored EventSubAttr rows at once, using the id after the colon in the
+    ''' tag (for example 12 from "package:12") as ReportID, whatever the item type.
     ''' </summary>
     Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
         If Me.lsvSchedules.SelectedItems.Count = 0 Then Return
@@ -103,7 +103,7 @@ Public Class ucExistingReports
         Dim item As ListViewItem
 
         For Each item In Me.lsvSchedules.SelectedItems
-            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & item.Tag.split(":")(1), False, False)
+            clsMarsData.WriteData("DELETE FROM EventSubAttr WHERE ReportID=" & item.Tag.split(":")(1) & " AND EventID = " & eventID, False, False)
             item.Remove()
         Next
     End Sub
