@@ -255,4 +255,24 @@ Partial Public Class GalsazoTests
             Assert.Equal({"Sales", "Stock"}, titles.Distinct())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EditingAnFtpDestinationKeepsItsServerList()
+        StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
+        ' The FTP lists as the destination window saves them: each entry ends with "|".
+        Sql("UPDATE DestinationAttr SET DestinationType = 'FTP', FTPServer = 'ftp.example.com|', FTPUserName = 'up|', " &
+            "FTPPassword = @p0, FTPPath = 'in|', FTPType = 'FTP|' WHERE DestinationID = 502", _EncryptDBValue("pw") & "|")
+        ' The edition that the licence step would have set for FTP.
+        gnEdition = gEdition.ENTERPRISEPRO
+        Try
+            ' The user's part: OK, with nothing changed.
+            WhenShown(Of frmDestinationSelect)(Sub(f) f.cmdOK.PerformClick())
+            Call New frmDestinationSelect().EditDestinaton(502)
+        Finally
+            gnEdition = Nothing
+        End Try
+
+        Assert.Equal("ftp.example.com|", Sql("SELECT FTPServer FROM DestinationAttr WHERE DestinationID = 502"))
+    End Sub
 End Class
