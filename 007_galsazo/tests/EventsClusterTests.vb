@@ -190,6 +190,29 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub EventWizardRemovingAReportKeepsOtherEventsSubstitutions()
+        StartAsMainDoes()
+        gImages = MarsCommon.InitImages
+        AddEvent(850, "On file")
+        Sql("INSERT INTO EventSubAttr (EventSubID, EventID, ParName, ParValue, ReportID) VALUES (851, 850, 'Region', 'North', 500)")
+        gnEdition = gEdition.ENTERPRISEPROPLUS
+        Try
+            ' The user's part: list the report, remove it again, then Cancel.
+            WhenShown(Of frmEventWizard6)(Sub(f)
+                                              Assert.Same(gImages, f.lsvSchedules.SmallImageList)
+                                              f.lsvSchedules.Items.Add(New ListViewItem("Daily Sales") With {.Tag = "Report:500"}).Selected = True
+                                              f.btnRemove.PerformClick()
+                                              f.cmdCancel.PerformClick()
+                                          End Sub)
+            Call New frmEventWizard6().ShowDialog()
+        Finally
+            gnEdition = Nothing
+        End Try
+
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventSubAttr WHERE EventID = 850"))
+    End Sub
+
+    <Fact>
     Public Sub ClusterMasterHandsDueItemsToItsSlave()
         ' The slave is a second install, in dir/slave, pointed at the master's folder, dir.
         Dim slave As String = Path.Combine(dir, "slave")
