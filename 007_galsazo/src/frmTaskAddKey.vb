@@ -4,15 +4,15 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' A modal dialog defines a task that creates a registry key, storing the parent key path in the
 ''' ProgramPath column and the new key name in FileList. AddTask and EditTask both call ShowDialog
-''' and then read UserCancel to decide whether to write. The Cancel button sets that flag, and the
-''' OK handler closes the form only after validation passes. AddTask inserts a new Tasks row of type
+''' and then read UserCancel to decide whether to write. Both set it first; the OK handler clears
+''' it and closes the form only after validation passes. AddTask inserts a new Tasks row of type
 ''' RegistryCreateKey, while EditTask first loads the row into the controls and then updates it.
 ''' Both open frmTaskRunWhen for the task afterwards, but only when ShowAfter is True.
 ''' </summary>
 Public Class frmTaskAddKey
     Inherits frmTaskMaster
     ''' <summary>
-    ''' Set only by the Cancel button and read after ShowDialog returns.
+    ''' Set to True before ShowDialog, cleared only by cmdOK_Click and read after ShowDialog returns.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -24,6 +24,7 @@ Public Class frmTaskAddKey
     ''' </summary>
     Public Sub AddTask(Optional ByVal ScheduleID As Int32 = 99999, Optional ByVal ShowAfter As Boolean = True)
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel Then Return
@@ -78,6 +79,7 @@ Public Class frmTaskAddKey
 
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel Then Return
@@ -125,6 +127,7 @@ Public Class frmTaskAddKey
             Return
         Else
 
+            UserCancel = False
             Me.Close()
 
         End If
