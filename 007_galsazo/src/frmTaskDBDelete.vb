@@ -23,8 +23,8 @@ Public Class frmTaskDBDelete
     ''' </summary>
     Dim nStep As Integer = 1
     ''' <summary>
-    ''' Set only by the Cancel button. AddTask and EditTask check it after ShowDialog returns and
-    ''' save nothing when it is True.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask check it
+    ''' after ShowDialog returns and save nothing when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     Dim eventBased As Boolean = False
@@ -286,8 +286,9 @@ Public Class frmTaskDBDelete
     End Sub
 
     Public Sub AddTask(ByVal ScheduleID As Integer, Optional ByVal ShowAfter As Boolean = True)
-        ' Blocks until the form closes. cmdOK closes it only after a name and a query exist, and
-        ' cmdCancel sets UserCancel.
+        ' Blocks until the form closes. cmdOK clears UserCancel and closes it only after a name and
+        ' a query exist.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return
@@ -345,7 +346,7 @@ Public Class frmTaskDBDelete
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' Checks the name before the query, and only one error is shown per click. A successful
-        ' check closes the form with UserCancel still False, and that lets the caller save.
+        ' check clears UserCancel and closes the form, and that lets the caller save.
         If txtName.Text = "" Then
             ep.SetError(txtName, "Please provide a name for this task")
             Return
@@ -354,6 +355,7 @@ Public Class frmTaskDBDelete
             Return
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -398,6 +400,7 @@ Public Class frmTaskDBDelete
 
                 oRs.Close()
 
+                UserCancel = True
                 Me.ShowDialog()
 
                 If UserCancel = True Then Return
