@@ -8,8 +8,8 @@ Partial Public Class frmTaskDBInsert
     ''' </summary>
     Dim nStep As Integer = 1
     ''' <summary>
-    ''' Only cmdCancel sets this flag. AddTask and EditTask check it after ShowDialog returns and
-    ''' write nothing to the Tasks table when it is True.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask check it
+    ''' after ShowDialog returns and write nothing to the Tasks table when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -241,6 +241,7 @@ Partial Public Class frmTaskDBInsert
     Public Sub AddTask(ByVal ScheduleID As Int32, Optional ByVal ShowAfter As Boolean = True)
         ' Blocks until cmdOK or cmdCancel closes the dialog. Everything below reads the controls
         ' as they were left.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -341,6 +342,7 @@ Partial Public Class frmTaskDBInsert
 
         ' The form is filled before it is shown, so the user starts on page 1 with the saved
         ' connection, rows and query in place.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -379,8 +381,8 @@ Partial Public Class frmTaskDBInsert
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' Both checks must pass before the dialog closes. UserCancel stays False, so the calling
-        ' AddTask or EditTask goes on to save.
+        ' Both checks must pass before the dialog closes. Clearing UserCancel lets the calling
+        ' AddTask or EditTask go on to save.
         If txtName.Text = "" Then
             ep.SetError(txtName, "Please enter a name for this task")
             Me.txtName.Focus()
@@ -391,6 +393,7 @@ Partial Public Class frmTaskDBInsert
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
