@@ -19,8 +19,8 @@ Public Class frmTaskDBUpdate
     ''' </summary>
     Dim sOp As String
     ''' <summary>
-    ''' Set only by cmdCancel. AddTask and EditTask test it after ShowDialog returns and skip saving
-    ''' when it is True.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask test it
+    ''' after ShowDialog returns and skip saving when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     Dim eventBased As Boolean = False
@@ -388,8 +388,8 @@ Public Class frmTaskDBUpdate
     End Sub
 
     ''' <summary>
-    ''' OK only checks the name and the SQL, then closes the form. UserCancel stays False, and the
-    ''' saving is done by AddTask or EditTask after ShowDialog returns.
+    ''' OK only checks the name and the SQL, then clears UserCancel and closes the form. The saving
+    ''' is done by AddTask or EditTask after ShowDialog returns.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If txtName.Text = "" Then
@@ -402,6 +402,7 @@ Public Class frmTaskDBUpdate
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -412,6 +413,7 @@ Public Class frmTaskDBUpdate
     ''' </summary>
     Public Function AddTask(Optional ByVal ScheduleID As Int32 = 99999, _
     Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -529,6 +531,7 @@ Public Class frmTaskDBUpdate
         ' The recordset is closed before the modal dialog opens.
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
