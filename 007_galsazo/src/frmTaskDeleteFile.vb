@@ -1,7 +1,7 @@
 Public Class frmTaskDeleteFile
     ''' <summary>
-    ''' Only cmdCancel_Click sets this to True; AddTask and EditTask check it after ShowDialog
-    ''' returns and skip the database write when it is set.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask and EditTask check it
+    ''' after ShowDialog returns and skip the database write when it is set.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -55,8 +55,8 @@ Public Class frmTaskDeleteFile
     
     ''' <summary>
     ''' The name is checked before the file list, so only one error shows at a time. A name of only
-    ''' spaces passes. Closing here hands control back to the ShowDialog call in AddTask or
-    ''' EditTask, which then saves.
+    ''' spaces passes. Clearing UserCancel and closing here hands control back to the ShowDialog
+    ''' call in AddTask or EditTask, which then saves.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If Me.txtName.Text = "" Then
@@ -68,6 +68,7 @@ Public Class frmTaskDeleteFile
             Me.cmdAddFiles.Focus()
             Exit Sub
         Else
+            UserCancel = False
             Me.Close()
         End If
     End Sub
@@ -87,6 +88,7 @@ Public Class frmTaskDeleteFile
         'INSERT INTO Tasks (TaskID, ScheduleID, 
         'TaskType, TaskName, Filelist, OrderID) VALUES (TaskID, ScheduleID, 'DeleteFile',
         'TaskName, Filelist, OrderID)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -171,6 +173,7 @@ Public Class frmTaskDeleteFile
 
         If Not oRS Is Nothing Then oRS.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
