@@ -5,8 +5,8 @@
 Public Class frmTaskEmail
     Inherits frmTaskMaster
     ''' <summary>
-    ''' Set only by the Cancel button; AddTask, EditTask and AddForwardMail read it after ShowDialog
-    ''' returns and skip the database write when it is True.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask, EditTask and
+    ''' AddForwardMail read it after ShowDialog returns and skip the database write when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -91,7 +91,7 @@ Public Class frmTaskEmail
     End Sub
 
     ''' <summary>
-    ''' Validates before closing without setting UserCancel, which tells the caller to save. The
+    ''' Validates before clearing UserCancel and closing, which tells the caller to save. The
     ''' name is required only while its box is visible (AddForwardMail hides it), the To field is
     ''' always required, and then each attachment entry is checked.
     ''' </summary>
@@ -125,6 +125,7 @@ Public Class frmTaskEmail
             End If
         Next
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -146,6 +147,7 @@ Public Class frmTaskEmail
         cmbSMTPServer.Text = "Default"
         cmbMailFormat.SelectedIndex = 1
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -221,6 +223,7 @@ Public Class frmTaskEmail
 
         oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         ' Cancel leaves the stored row exactly as it was.
@@ -750,6 +753,7 @@ Public Class frmTaskEmail
             oRs.Close()
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Return
