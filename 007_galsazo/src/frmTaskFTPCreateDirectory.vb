@@ -1,14 +1,14 @@
 ''' <summary>
 ''' Sets up and saves a task that creates a new folder on an FTP server. AddTask and EditTask show
-''' the form modally; cmdOK_Click validates the input and closes the form, while the Cancel button
-''' sets UserCancel. Once ShowDialog returns without a cancel, the caller reads the task name, the
+''' the form modally with UserCancel set; cmdOK_Click validates the input, clears it and closes the
+''' form. Once ShowDialog returns without a cancel, the caller reads the task name, the
 ''' new folder name and the connection details held in the oFtp browser. It then inserts or updates
 ''' the Tasks row and, if ShowAfter is set, opens frmTaskRunWhen for that TaskID.
 ''' </summary>
 Public Class frmTaskFTPCreateDirectory
     ''' <summary>
-    ''' Set only by the Cancel button, and checked after ShowDialog returns to decide whether
-    ''' anything is written.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click, and checked after ShowDialog
+    ''' returns to decide whether anything is written.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -56,7 +56,8 @@ Public Class frmTaskFTPCreateDirectory
                 Exit Sub
             End If
         Next
-        ' Closing here ends ShowDialog with UserCancel still False, so the caller saves the task.
+        ' Closing here ends ShowDialog with UserCancel cleared, so the caller saves the task.
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -68,6 +69,7 @@ Public Class frmTaskFTPCreateDirectory
 
     Public Sub AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
         ' Blocks until OK passes validation or Cancel is pressed.
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
@@ -167,6 +169,7 @@ Public Class frmTaskFTPCreateDirectory
 
         oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
