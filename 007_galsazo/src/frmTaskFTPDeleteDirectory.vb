@@ -20,6 +20,7 @@ Public Class frmTaskFTPDeleteDirectory
             Me.oFtp.cmdConnect.Focus()
             Exit Sub
         End If
+        UserCancel = False
         Me.Close()
 
     End Sub
@@ -29,6 +30,7 @@ Public Class frmTaskFTPDeleteDirectory
     End Sub
 
     Public Sub AddTask(Optional ByVal ScheduleID As Int32 = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
@@ -129,6 +131,7 @@ Public Class frmTaskFTPDeleteDirectory
 
         oRes.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
