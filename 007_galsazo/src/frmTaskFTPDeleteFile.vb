@@ -17,6 +17,7 @@ Public Class frmTaskFTPDeleteFile
             oFtp.cmdConnect.Focus()
             Exit Sub
         Else
+            UserCancel = False
             Me.Close()
         End If
 
@@ -31,6 +32,7 @@ Public Class frmTaskFTPDeleteFile
         Dim sCols As String
         Dim sVals As String
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -130,6 +132,7 @@ Public Class frmTaskFTPDeleteFile
 
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
