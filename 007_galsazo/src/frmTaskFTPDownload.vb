@@ -6,8 +6,8 @@ Partial Public Class frmTaskFTPDownload
     ''' </summary>
     Dim nStep As Int32 = 0
     ''' <summary>
-    ''' Set only by the Cancel button. AddTask and EditTask check it after ShowDialog returns, so a
-    ''' cancelled dialog writes nothing to the Tasks table.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask check it
+    ''' after ShowDialog returns, so a cancelled dialog writes nothing to the Tasks table.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -100,7 +100,8 @@ Partial Public Class frmTaskFTPDownload
             Return
         Else
             ' Closing the form returns control to the ShowDialog call in AddTask or EditTask, and
-            ' those methods do the database write. UserCancel stays False on this path.
+            ' those methods do the database write. UserCancel is cleared only on this path.
+            UserCancel = False
             Me.Close()
         End If
     End Sub
@@ -110,6 +111,7 @@ Partial Public Class frmTaskFTPDownload
     ''' ScheduleID defaults to 99999 when none is given.
     ''' </summary>
     Public Sub AddTask(Optional ByVal ScheduleID As Int32 = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -227,6 +229,7 @@ Partial Public Class frmTaskFTPDownload
         If Not oRs Is Nothing Then oRs.Close()
 
         ' Blocks until the user presses OK or Cancel.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return
