@@ -118,6 +118,7 @@ Public Class frmTaskFTPUpload
             Me.cmdAddFiles.Focus()
             Exit Sub
         End If
+        UserCancel = False
         Me.Close()
 
     End Sub
@@ -128,6 +129,7 @@ Public Class frmTaskFTPUpload
     Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, _
     Optional ByVal ShowAfter As Boolean = True)
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -223,6 +225,7 @@ Public Class frmTaskFTPUpload
 
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
