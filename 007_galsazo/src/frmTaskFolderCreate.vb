@@ -1,8 +1,8 @@
 Public Class frmTaskFolderCreate
     Inherits frmTaskMaster
     ''' <summary>
-    ''' Set to True only by cmdCancel_Click; AddTask and EditTask check it after ShowDialog returns
-    ''' and then skip every database write.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask and EditTask check it
+    ''' after ShowDialog returns and then skip every database write.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -52,6 +52,7 @@ Public Class frmTaskFolderCreate
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -63,6 +64,7 @@ Public Class frmTaskFolderCreate
     Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
 
         ' Modal: the code below runs only after the form closes through OK or Cancel.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Function
@@ -133,6 +135,7 @@ Public Class frmTaskFolderCreate
             .Close()
         End With
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
