@@ -2,8 +2,8 @@ Option Strict Off
 Option Explicit On
 Public Class frmTaskRenameFile
     ''' <summary>
-    ''' Only cmdCancel sets this to True. AddTask and EditTask read it after ShowDialog returns, and
-    ''' when it is True they skip all database writes.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask read it
+    ''' after ShowDialog returns, and when it is True they skip all database writes.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -88,7 +88,7 @@ Public Class frmTaskRenameFile
 
     ''' <summary>
     ''' Checks the name, then the source, then the destination, and stops at the first empty one.
-    ''' Closing without setting UserCancel is what tells the caller to save.
+    ''' Clearing UserCancel before closing is what tells the caller to save.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If txtName.Text = "" Then
@@ -105,6 +105,7 @@ Public Class frmTaskRenameFile
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -119,6 +120,7 @@ Public Class frmTaskRenameFile
     ''' ReplaceFiles.
     ''' </summary>
     Public Sub AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -186,6 +188,7 @@ Public Class frmTaskRenameFile
 
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
