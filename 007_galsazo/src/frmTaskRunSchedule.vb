@@ -1,8 +1,8 @@
 Public Class frmTaskRunSchedule
     Inherits frmTaskMaster
     ''' <summary>
-    ''' Set only by the Cancel button; AddTask and EditTask read it after ShowDialog returns, and
-    ''' when it is True they write nothing to Tasks.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask and EditTask read it
+    ''' after ShowDialog returns, and when it is True they write nothing to Tasks.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -38,6 +38,7 @@ Public Class frmTaskRunSchedule
         AppStatus(False)
 
         ' Blocks until cmdOK_Click closes the form after validation, or until Cancel closes it.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -116,6 +117,7 @@ Public Class frmTaskRunSchedule
         ' Runs whether or not a row was found.
         oData.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -150,7 +152,7 @@ Public Class frmTaskRunSchedule
     ''' <summary>
     ''' Checks run in order: a node must be selected, the name must not be empty, and the node's Tag
     ''' type must not be folder or desktop. Only when all three pass does the form close with
-    ''' UserCancel still False.
+    ''' UserCancel cleared.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         'validate
@@ -169,6 +171,7 @@ Public Class frmTaskRunSchedule
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
