@@ -6,8 +6,8 @@ Imports DevComponents.DotNetBar
 
 ''' <summary>
 ''' Collects the settings for a task that runs a stored procedure and saves them to the Tasks table.
-''' AddTask and EditTask each show the form as a modal dialog, then check UserCancel, which only the
-''' Cancel button sets; OK closes the form only when a procedure and a task name are filled in. The
+''' AddTask and EditTask each set UserCancel, show the form as a modal dialog, then check the flag,
+''' which only OK clears; OK closes the form only when a procedure and a task name are filled in. The
 ''' Connect button validates the data source control, enables the procedure group and fills the
 ''' procedure list. The DSN, user ID and password are packed into one pipe-delimited string, and
 ''' EditTask splits it back apart with GetDelimitedWord.
@@ -15,8 +15,8 @@ Imports DevComponents.DotNetBar
 Public Class frmTaskSQLProc
     Inherits frmTaskMaster
     ''' <summary>
-    ''' Set only by the Cancel button and read after ShowDialog returns to decide whether anything
-    ''' is saved.
+    ''' Set to True before ShowDialog, cleared only by cmdOK_Click and read after ShowDialog returns
+    ''' to decide whether anything is saved.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -30,6 +30,7 @@ Public Class frmTaskSQLProc
     ''' a cancelled dialog returns Nothing and writes no row.
     ''' </summary>
     Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -116,6 +117,7 @@ Public Class frmTaskSQLProc
 
         ' grpProc starts disabled, so the procedure and parameters can be changed only after
         ' Connect succeeds again.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return
@@ -163,7 +165,8 @@ Public Class frmTaskSQLProc
             Return
         End If
 
-        ' Closing without setting UserCancel lets the caller go on to save.
+        ' Clearing UserCancel before closing lets the caller go on to save.
+        UserCancel = False
         Me.Close()
     End Sub
 
