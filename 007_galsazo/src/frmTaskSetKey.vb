@@ -2,15 +2,15 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' Lets the user define or edit a task that sets a registry value: the key path comes from the
 ''' registry browser's path label, the value name from the combo, and the new data from the text
-''' box. AddTask or EditTask shows the form modally; OK validates and closes, while Cancel sets
-''' UserCancel. After the dialog returns, the calling method inserts or updates a Tasks row, storing
+''' box. AddTask or EditTask sets UserCancel and shows the form modally; OK validates, clears it and
+''' closes. After the dialog returns, the calling method inserts or updates a Tasks row, storing
 ''' the path in ProgramPath, the value name in ProgramParameters and the data in FileList. It then
 ''' opens the run-when form for that task id if ShowAfter is True.
 ''' </summary>
 Public Class frmTaskSetKey
     ''' <summary>
-    ''' Only cmdCancel sets this and nothing resets it, so after a cancel every later AddTask or
-    ''' EditTask on this instance skips saving.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask and EditTask skip
+    ''' saving when it is still True after ShowDialog returns.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -119,6 +119,7 @@ Public Class frmTaskSetKey
     End Sub
 
     Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -179,6 +180,7 @@ Public Class frmTaskSetKey
 
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
@@ -208,7 +210,7 @@ Public Class frmTaskSetKey
     ''' <summary>
     ''' Checks the name, then the value name, then the path, and stops at the first empty one,
     ''' marking it with the error provider. The form closes only when all three are filled, and
-    ''' UserCancel stays False, so the caller saves.
+    ''' with UserCancel cleared, so the caller saves.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If txtName.Text.Length = 0 Then
@@ -223,6 +225,7 @@ Public Class frmTaskSetKey
             ep.SetError(ucReg, "Please select the registry path")
             Exit Sub
         Else
+            UserCancel = False
             Me.Close()
         End If
     End Sub
