@@ -3,9 +3,9 @@ Partial Public Class frmTaskTableCreate
     ''' Runs a three-page wizard whose pages (Page1 data source, Page2 columns, Page3 final
     ''' statement) sit at the same spot, so the one brought to the front is the visible page. nStep
     ''' tracks which page is showing: Next adds one, Back subtracts one, and Skip jumps straight to
-    ''' 3. AddTask and EditTask show the form modally and block until it closes. Unless UserCancel
-    ''' was set, they then write the data source, table name, pipe-joined column list and statement
-    ''' to a row in Tasks.
+    ''' 3. AddTask and EditTask set UserCancel and show the form modally, blocking until it closes.
+    ''' Unless OK cleared the flag, they then write the data source, table name, pipe-joined column
+    ''' list and statement to a row in Tasks.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -98,7 +98,7 @@ Partial Public Class frmTaskTableCreate
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' Only the task name and statement are checked. UserCancel stays False here, so the caller
+        ' Only the task name and statement are checked. UserCancel is cleared here, so the caller
         ' goes on to save.
         If txtName.Text = "" Then
             ep.SetError(txtName, "Please enter the task name")
@@ -110,6 +110,7 @@ Partial Public Class frmTaskTableCreate
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -129,6 +130,7 @@ Partial Public Class frmTaskTableCreate
     ''' </summary>
     Public Sub AddTask(ByVal ScheduleID As Integer, Optional ByVal ShowAfter As Boolean = True)
 
+        UserCancel = True
         ShowDialog()
 
         If UserCancel = True Then Return
@@ -230,6 +232,7 @@ Partial Public Class frmTaskTableCreate
 
                 ' The form opens on Page1 with Next disabled until Connect succeeds, even though
                 ' txtFinal is already filled.
+                UserCancel = True
                 ShowDialog()
 
                 If UserCancel = True Then Return
