@@ -31,6 +31,7 @@ Partial Public Class frmTaskTableDelete
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -41,6 +42,7 @@ Partial Public Class frmTaskTableDelete
    
     Public Sub AddTask(ByVal ScheduleID As Integer, Optional ByVal ShowAfter As Boolean = True)
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -112,6 +114,7 @@ Partial Public Class frmTaskTableDelete
 
                 oRs.Close()
 
+                UserCancel = True
                 Me.ShowDialog()
 
                 If UserCancel = True Then Exit Sub
