@@ -131,6 +131,7 @@ Public Class frmTaskTableModify
     End Sub
 
     Public Sub AddTask(ByVal ScheduleID As Integer, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
         If UserCancel = True Then Return
 
@@ -199,6 +200,7 @@ Public Class frmTaskTableModify
 
             oRs.Close()
 
+            UserCancel = True
             Me.ShowDialog()
             If UserCancel = True Then Return
 
@@ -254,6 +256,7 @@ Public Class frmTaskTableModify
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
