@@ -1,6 +1,6 @@
 Public Class frmTaskWriteFile
     ''' <summary>
-    ''' Set only by the Cancel button. The OK path closes the form with it still False. AddTask and
+    ''' Set to True before ShowDialog; only the OK path clears it before closing the form. AddTask and
     ''' EditTask read it after ShowDialog returns and skip every database write when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
@@ -59,8 +59,8 @@ Public Class frmTaskWriteFile
 
     ''' <summary>
     ''' Checks the name first, then the path. The first empty one gets an ErrorProvider mark and
-    ''' focus, and the dialog stays open. The text box may be empty. Closing here leaves UserCancel
-    ''' False, so the caller saves.
+    ''' focus, and the dialog stays open. The text box may be empty. Closing here with UserCancel
+    ''' cleared lets the caller save.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If txtName.Text = "" Then
@@ -73,6 +73,7 @@ Public Class frmTaskWriteFile
             Return
         Else
             'ok
+            UserCancel = False
             Me.Close()
         End If
 
@@ -95,10 +96,11 @@ Public Class frmTaskWriteFile
     End Sub
 
     ''' <summary>
-    ''' Shows the dialog modally and only touches the database after it closes without Cancel. A new
+    ''' Shows the dialog modally and only touches the database after OK has closed it. A new
     ''' TaskID from CreateDataID becomes the key of a fresh Tasks row of type WriteFile.
     ''' </summary>
     Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -173,6 +175,7 @@ Public Class frmTaskWriteFile
         End If
         If Not oRs Is Nothing Then oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return
