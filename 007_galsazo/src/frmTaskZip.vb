@@ -2,8 +2,8 @@ Imports System.Data.OleDb
 Imports Microsoft.Win32
 Public Class frmTaskZip
     ''' <summary>
-    ''' Set only by the Cancel button. AddTask and EditTask read it after ShowDialog returns to
-    ''' decide whether to write anything.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask read it
+    ''' after ShowDialog returns to decide whether to write anything.
     ''' </summary>
     Dim UserCancel As Boolean
     Private Sub cmdAddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFiles.Click
@@ -70,14 +70,16 @@ Public Class frmTaskZip
             Return
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
     ''' <summary>
-    ''' Shows the dialog modally and returns Nothing if Cancel was clicked; otherwise it inserts one
+    ''' Shows the dialog modally and returns Nothing unless OK closed it; otherwise it inserts one
     ''' Tasks row. ScheduleID defaults to 99999.
     ''' </summary>
     Public Overloads Function AddTask(Optional ByVal ScheduleID As Int32 = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Return Nothing
@@ -155,6 +157,7 @@ Public Class frmTaskZip
 
         oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Return
