@@ -1,7 +1,7 @@
 Public Class frmSMTP
     ''' <summary>
-    ''' Set only by cmdCancel. _AddServer and _EditServer read it after ShowDialog returns to decide
-    ''' whether to write to the database.
+    ''' Set to True before ShowDialog and cleared only by cmdOK. _AddServer and _EditServer read it
+    ''' after ShowDialog returns to decide whether to write to the database.
     ''' </summary>
     Dim UserCancel As Boolean
     Dim oData As New clsMarsData
@@ -35,6 +35,7 @@ Public Class frmSMTP
 
         Mode = "Add"
 
+        UserCancel = True
         Me.ShowDialog()
 
         ' ShowDialog blocks until the form closes, so the fields read below hold the user's final
@@ -91,6 +92,7 @@ Public Class frmSMTP
             Me.chkBackup.Checked = Convert.ToBoolean(oRs("isbackup").Value)
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
@@ -137,6 +139,7 @@ Public Class frmSMTP
             Me.txtName.Focus()
             Exit Sub
         End If
+        UserCancel = False
         Me.Close()
     End Sub
 
