@@ -3,8 +3,8 @@ Partial Public Class frmPrinterAttr
     ''' Collects how a report is printed in a modal dialog and saves the choices to the PrinterAttr
     ''' table. A caller uses _AddPrinter or _EditPrinter, which fill the controls, call ShowDialog
     ''' and, once it returns, check UserCancel to choose between saving and doing nothing.
-    ''' UserCancel is set only by the Cancel button, so any other close of the window, including
-    ''' cmdOK after its checks pass, leads to an INSERT or UPDATE built from the control values. The
+    ''' UserCancel is set before ShowDialog and cleared only by cmdOK after its checks pass, and only
+    ''' that close leads to an INSERT or UPDATE built from the control values. The
     ''' event handlers keep the page range and the visible settings group in line with the print
     ''' method.
     ''' </summary>
@@ -107,7 +107,8 @@ Partial Public Class frmPrinterAttr
             End If
         End If
 
-        ' Closing with UserCancel still False tells the caller to save.
+        ' Closing with UserCancel cleared tells the caller to save.
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -145,6 +146,7 @@ Partial Public Class frmPrinterAttr
             sPrinterPort = String.Empty
         End Try
 
+        UserCancel = True
         ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -221,6 +223,7 @@ Partial Public Class frmPrinterAttr
             ' user edits.
             oRs.Close()
 
+            UserCancel = True
             ShowDialog()
 
             If UserCancel = True Then Exit Sub
