@@ -1,7 +1,7 @@
 ''' <summary>
 ''' A modal dialog that edits one group's name, description and feature permissions. Callers use
 ''' EditGroup or AddGroup, which fill the form, block on ShowDialog, and then write to GroupAttr and
-''' GroupPermissions unless Cancel was pressed. cmdOK_Click only validates and closes, so all
+''' GroupPermissions only when OK closed it. cmdOK_Click only validates and closes, so all
 ''' database writes happen in the caller after the dialog returns. Each permission is one checkbox
 ''' on the second tab, stored as a row keyed by the encrypted checkbox Text, with one numeric value
 ''' for checked and another for unchecked.
@@ -9,7 +9,8 @@
 Public Class frmGroupAttr
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set True only by the Cancel button; EditGroup and AddGroup skip every write when it is True.
+    ''' Set True before ShowDialog and cleared only by cmdOK_Click; EditGroup and AddGroup skip every
+    ''' write when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -45,6 +46,7 @@ Public Class frmGroupAttr
         ' BRILETECUsers update below needs the old one.
         oldGroup = txtGroupName.Text
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -68,6 +70,7 @@ Public Class frmGroupAttr
     Public Sub AddGroup()
         sMode = "Add"
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -118,6 +121,7 @@ Public Class frmGroupAttr
             Exit Sub
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
