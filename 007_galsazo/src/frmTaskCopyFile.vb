@@ -1,7 +1,7 @@
 Public Class frmTaskCopyFile
     ''' <summary>
-    ''' Set only by the Cancel button; AddTask and EditTask read it after ShowDialog returns and
-    ''' stop without writing to the database when it is True.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click; AddTask and EditTask read it
+    ''' after ShowDialog returns and stop without writing to the database when it is True.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -92,8 +92,8 @@ Public Class frmTaskCopyFile
 
     ''' <summary>
     ''' Checks the name, then the file list, then the destination, in that order. Only the first
-    ''' missing value gets an error icon and the focus. A successful close leaves UserCancel
-    ''' False, which AddTask and EditTask treat as confirmation.
+    ''' missing value gets an error icon and the focus. A successful close clears UserCancel,
+    ''' which AddTask and EditTask treat as confirmation.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If txtName.Text = "" Then
@@ -110,6 +110,7 @@ Public Class frmTaskCopyFile
             Return
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
@@ -119,6 +120,7 @@ Public Class frmTaskCopyFile
     ''' dialog for the new TaskID.
     ''' </summary>
     Public Sub AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True)
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -203,6 +205,7 @@ Public Class frmTaskCopyFile
 
         oRs.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
