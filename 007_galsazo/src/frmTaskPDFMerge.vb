@@ -1,13 +1,13 @@
 ''' <summary>
 ''' Collects the settings for a PDF merge task. AddTask and EditTask each show it modally, wait for
-''' it to close, and then write its controls to the Tasks and TaskOptions tables unless Cancel was
-''' pressed.
+''' it to close, and then write its controls to the Tasks and TaskOptions tables only if OK closed
+''' it.
 ''' </summary>
 Public Class frmTaskPDFMerge
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Only cmdCancel sets this flag. The form has no control box, so it closes through OK or
-    ''' Cancel, and the caller reads this flag after ShowDialog returns to decide whether to save.
+    ''' Set before ShowDialog and cleared only by cmdOK. The form has no control box, but Alt+F4
+    ''' still closes it; the caller reads the flag after ShowDialog returns to decide whether to save.
     ''' </summary>
     Dim UserCancel As Boolean = False
 
@@ -37,7 +37,7 @@ Public Class frmTaskPDFMerge
 	''' <summary>
 	''' Checks the name, then the file list, then the destination, and stops at the first one that
 	''' fails, marking it with the error provider and keeping the dialog open. Closing with
-	''' UserCancel still False is what the caller treats as acceptance.
+	''' UserCancel cleared is what the caller treats as acceptance.
 	''' </summary>
 	Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 		If Me.txtName.Text = "" Then
@@ -58,6 +58,7 @@ Public Class frmTaskPDFMerge
 			Exit Sub
 		End If
 
+		UserCancel = False
 		Me.Close()
 	End Sub
 
@@ -83,6 +84,7 @@ Public Class frmTaskPDFMerge
 	''' return value.
 	''' </summary>
 	Public Function AddTask(Optional ByVal ScheduleID As Integer = 99999, Optional ByVal ShowAfter As Boolean = True) As Object
+		UserCancel = True
 		Me.ShowDialog()
 
 		If UserCancel = True Then Exit Function
@@ -242,6 +244,7 @@ Public Class frmTaskPDFMerge
             End If
 		Catch : End Try
 
+		UserCancel = True
 		Me.ShowDialog()
 
 		If UserCancel = True Then Exit Sub
