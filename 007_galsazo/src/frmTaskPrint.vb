@@ -4,8 +4,8 @@ Imports System.Drawing.Printing
 Public Class frmTaskPrint
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Only the Cancel handler sets this flag. AddTask and EditTask read it after ShowDialog
-    ''' returns to decide whether anything is written to the database.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click. AddTask and EditTask read it
+    ''' after ShowDialog returns to decide whether anything is written to the database.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -49,6 +49,7 @@ Public Class frmTaskPrint
             cmdAddFiles.Focus()
             Exit Sub
         Else
+            UserCancel = False
             Me.Close()
         End If
     End Sub
@@ -103,6 +104,7 @@ Public Class frmTaskPrint
         Dim SQL As String
         Dim I As ListViewItem
 
+        UserCancel = True
         ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -174,6 +176,7 @@ Public Class frmTaskPrint
 
         oRecord.Close()
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
