@@ -8,7 +8,8 @@
 ''' </summary>
 Public Class frmTaskManager
     ''' <summary>
-    ''' Set only by the Cancel button, and read by _GetTaskListPath after the dialog closes.
+    ''' Set before ShowDialog, cleared only by the Select button, and read by _GetTaskListPath after
+    ''' the dialog closes.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -125,6 +126,7 @@ Public Class frmTaskManager
 
     Public Function _GetTaskListPath() As String
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -145,7 +147,8 @@ Public Class frmTaskManager
             Return
         End If
 
-        ' UserCancel stays unset, so _GetTaskListPath returns the selected path.
+        ' Clearing UserCancel lets _GetTaskListPath return the selected path.
+        UserCancel = False
         Me.Close()
     End Sub
 
