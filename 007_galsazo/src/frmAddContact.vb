@@ -2,16 +2,16 @@
 ''' Runs the address-book dialog in one of four modes. AddContact, AddGroup, EditContact and
 ''' EditGroup each show one panel, set sType and open the form modally with ShowDialog; after it
 ''' closes, they write the entered values to ContactAttr and ContactDetail. While the dialog is
-''' open, cmdOK_Click checks the input according to sType and closes the form, and cmdCancel_Click
-''' sets UserCancel, which every caller reads as soon as ShowDialog returns. In group mode,
+''' open, cmdOK_Click checks the input according to sType, clears UserCancel, set before ShowDialog,
+''' and closes the form; every caller reads the flag as soon as ShowDialog returns. In group mode,
 ''' cmdAddFiles_Click and cmdRemoveEmail_Click move entries between the cmbAddress combo and the
 ''' lsEmails list. The edit methods also replace the old name with the new one in the SendTo, Cc and
 ''' Bcc columns of every DestinationAttr row.
 ''' </summary>
 Public Class frmAddContact
     ''' <summary>
-    ''' Set only by cmdCancel_Click and never reset, so once it is True, every later Add or Edit
-    ''' call on the same instance returns without saving.
+    ''' Set to True before each ShowDialog and cleared only by cmdOK_Click, so any other close
+    ''' returns without saving.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -152,6 +152,7 @@ Public Class frmAddContact
 
         ' Errors while loading are swallowed, and the dialog opens anyway with whatever was filled
         ' in.
+        UserCancel = True
         Me.ShowDialog()
 
         Try
@@ -289,6 +290,7 @@ Public Class frmAddContact
         Me.pnContact.BringToFront()
         Me.lblMain.Text = "Edit Contact"
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Exit Sub
@@ -389,6 +391,7 @@ Public Class frmAddContact
         Me.lblMain.Text = "Add Contact"
         sType = "contact"
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Return ""
@@ -458,6 +461,7 @@ Public Class frmAddContact
             oRs.Close()
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If Me.UserCancel = True Then Return ""
@@ -558,8 +562,9 @@ Public Class frmAddContact
                 End If
         End Select
 
-        ' Closing this way leaves UserCancel False, which the calling method takes as
+        ' Closing this way with UserCancel cleared is what the calling method takes as
         ' confirmation.
+        UserCancel = False
         Me.Close()
     End Sub
 
