@@ -2,14 +2,14 @@
 ''' Shows the contact list as a modal dialog and returns what the user put into the To, Cc and Bcc
 ''' boxes. PickContact fills the list through LoadContacts, chooses which box double-clicks go to,
 ''' and disables Cc and Bcc for Fax and SMS. It then blocks in ShowDialog and returns the three box
-''' texts, or Nothing if Cancel was pressed. Each recipient is added as a "&lt;[tag]name&gt;;"
+''' texts, or Nothing unless OK closed it. Each recipient is added as a "&lt;[tag]name&gt;;"
 ''' token, where the tag depends on sMode. sMode must be set before PickContact is called, because
 ''' loading and every add button read it. oField is the shared target box: PickContact sets it
 ''' first, and the GotFocus handlers move it later.
 ''' </summary>
 Public Class frmPickContact
     ''' <summary>
-    ''' Only cmdCancel_Click sets this, and nothing in this class sets it back to False.
+    ''' Set to True before ShowDialog and cleared only by cmdOK_Click.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -57,6 +57,7 @@ Public Class frmPickContact
         End If
 
         ' Blocks until OK calls Close or Cancel, whose DialogResult is Cancel, ends the dialog.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -254,7 +255,8 @@ Public Class frmPickContact
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' UserCancel stays False, so PickContact returns the box texts.
+        ' Clearing UserCancel lets PickContact return the box texts.
+        UserCancel = False
         Me.Close()
     End Sub
 
