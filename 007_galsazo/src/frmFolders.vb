@@ -1,8 +1,8 @@
 Public Class frmFolders
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button, which Escape also triggers through CancelButton; GetFolder
-    ''' reads it and then clears it so the same form can be shown again.
+    ''' Set before ShowDialog and cleared only by OK, so Cancel, Escape and any other close count as
+    ''' a cancel; GetFolder reads it and then clears it.
     ''' </summary>
     Dim isCancel As Boolean
     ''' <summary>
@@ -54,6 +54,7 @@ Public Class frmFolders
 
         Label1.Text = sTitle
 
+        isCancel = True
         Me.ShowDialog()
 
         If isCancel = True Then
@@ -111,6 +112,7 @@ Public Class frmFolders
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         oChosen = tvFolders.SelectedNode
+        isCancel = False
         Me.Close()
     End Sub
 
