@@ -7,8 +7,8 @@ Imports Microsoft.Win32
 Public Class frmMAPIType
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button. MAPISetup reads it after the dialog closes and clears it, so
-    ''' a reused instance starts uncancelled.
+    ''' Set before ShowDialog and cleared only by the OK button. MAPISetup reads it after the dialog
+    ''' closes and clears it.
     ''' </summary>
     Dim isCancel As Boolean
     Dim oUI As New clsMarsUI
@@ -117,6 +117,7 @@ Public Class frmMAPIType
     ''' </summary>
     Public Function MAPISetup() As Boolean
 
+        isCancel = True
         Me.ShowDialog()
 
         ' Cancel closes the form through its DialogResult, and its Click handler sets isCancel
@@ -138,10 +139,11 @@ Public Class frmMAPIType
     End Sub
 
     ''' <summary>
-    ''' OK has no DialogResult, so Close is what ends ShowDialog. isCancel stays False, so MAPISetup
-    ''' saves.
+    ''' OK has no DialogResult, so Close is what ends ShowDialog. Clearing isCancel first lets
+    ''' MAPISetup save.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        isCancel = False
         Me.Close()
     End Sub
 End Class
