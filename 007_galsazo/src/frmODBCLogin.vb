@@ -7,7 +7,8 @@ Public Class frmODBCLogin
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Set only by Cancel; EditLogins then returns False without saving anything.
+    ''' Set before ShowDialog and cleared only by OK; while it is True, EditLogins returns False
+    ''' without saving anything.
     ''' </summary>
     Dim UserCancel As Boolean = False
     ''' <summary>
@@ -74,6 +75,7 @@ Public Class frmODBCLogin
         Me.EditLogin = True
 
         ' Blocks until Cancel or OK closes the form.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return False
@@ -118,6 +120,7 @@ Public Class frmODBCLogin
                 testRs = Nothing
             End Try
         End If
+        UserCancel = False
         Me.Close()
     End Sub
 End Class
