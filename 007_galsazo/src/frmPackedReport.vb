@@ -7,8 +7,8 @@ Imports galsazo.My.Crystal11.CRAXDRT
 ''' </summary>
 Public Class frmPackedReport
     ''' <summary>
-    ''' Set only by cmdCancel_Click and read by EditReport and AddReport once ShowDialog returns, to
-    ''' decide whether anything is saved.
+    ''' Set before ShowDialog, cleared only by cmdOK_Click and read by EditReport and AddReport once
+    ''' ShowDialog returns, to decide whether anything is saved.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -333,6 +333,7 @@ Public Class frmPackedReport
 
         ' Blocks until cmdOK_Click or cmdCancel_Click closes the form; everything after reads the
         ' controls as the user left them.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -516,6 +517,7 @@ Public Class frmPackedReport
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
         End Try
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -627,7 +629,7 @@ Public Class frmPackedReport
 
     ''' <summary>
     ''' Validates in a fixed order and stops at the first failure with an ErrProv mark, leaving the
-    ''' dialog open. Passing all checks closes the form with UserCancel still False, so the caller
+    ''' dialog open. Passing all checks closes the form with UserCancel cleared, so the caller
     ''' saves.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -726,6 +728,7 @@ Public Class frmPackedReport
 
 
         ' Closing ends ShowDialog in EditReport or AddReport, which then write to the database.
+        UserCancel = False
         Me.Close()
     End Sub
 
