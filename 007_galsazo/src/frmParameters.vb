@@ -444,9 +444,10 @@ skip:
 
             ' Blocks until OK or Cancel closes the form. All editing happens through the event
             ' handlers during this call.
+            UserCancel = True
             Me.ShowDialog()
 
-            ' Only the Cancel button sets UserCancel. OK closes with it still False.
+            ' UserCancel is set before ShowDialog, and only OK clears it.
             If UserCancel = True Then Return Nothing
 
             ' The report is updated before the database, so a value the report rejects is never
@@ -538,6 +539,7 @@ skip:
             Next
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Return Nothing
@@ -733,7 +735,7 @@ skip:
     End Sub
 
     ''' <summary>
-    ''' Closes the dialog, keeping UserCancel False so the caller goes on to save. When the range
+    ''' Closes the dialog, clearing UserCancel so the caller goes on to save. When the range
     ''' editor is showing, both bounds must be non-empty; the upper bound is checked first.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -751,6 +753,7 @@ skip:
             End If
         End If
 
+        UserCancel = False
         Me.Close()
     End Sub
 
