@@ -4,9 +4,9 @@ Imports galsazo.My.Crystal11
 Public Class frmReportAdvanced
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button, which Escape also triggers because it is the form's
-    ''' CancelButton; GetFormula reads it after the dialog closes to choose between Nothing and the
-    ''' edited text.
+    ''' Set before ShowDialog and cleared only by the OK button, so Cancel, Escape and any other
+    ''' close count as a cancel; GetFormula reads it after the dialog closes to choose between
+    ''' Nothing and the edited text.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -31,6 +31,7 @@ Public Class frmReportAdvanced
             mnuDatabase.Enabled = True
         End If
 
+        UserCancel = True
         ShowDialog()
 
         If UserCancel = True Then
@@ -48,6 +49,7 @@ Public Class frmReportAdvanced
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        UserCancel = False
         Me.Close()
     End Sub
 
