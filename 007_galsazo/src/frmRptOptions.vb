@@ -8,9 +8,9 @@ Partial Public Class frmRptOptions
     ''' </summary>
     Dim oData As New clsMarsData
     ''' <summary>
-    ''' Starts False for each new dialog; the form sets it again after construction.
+    ''' Starts True for each new dialog; only cmdOK_Click clears it, so any other close is a cancel.
     ''' </summary>
-    Dim UserCancel As Boolean = False
+    Dim UserCancel As Boolean = True
     Dim oField As TextBox = txtOwnerPassword
     Dim xFormat As String
     ''' <summary>
