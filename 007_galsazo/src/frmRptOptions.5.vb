@@ -127,6 +127,7 @@ Partial Public Class frmRptOptions
         End If
 
         ' Reached only when no check above has returned.
+        UserCancel = False
         Me.Close()
 
     End Sub
