@@ -9,8 +9,8 @@
 Public Class frmSetTableLogin
     Dim oData As New clsMarsData
     ''' <summary>
-    ''' Set only by the Cancel click. Closing through OK leaves it False, so SaveLoginInfo goes on
-    ''' to write.
+    ''' Set before ShowDialog and cleared only by OK, so only closing through OK lets SaveLoginInfo
+    ''' go on to write.
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
@@ -68,6 +68,7 @@ Public Class frmSetTableLogin
         End If
 
         ' Blocks until cmdOK closes the form or Cancel dismisses it.
+        UserCancel = True
         ShowDialog()
 
         ' Cancelling returns False and writes nothing.
@@ -133,6 +134,7 @@ Public Class frmSetTableLogin
             End If
         End If
 
+        UserCancel = True
         ShowDialog()
 
         If UserCancel = True Then Return False
@@ -190,8 +192,9 @@ Public Class frmSetTableLogin
             End If
         End With
 
-        ' Closing here ends ShowDialog with UserCancel still False, so the entered values are
+        ' Closing here ends ShowDialog with UserCancel cleared, so the entered values are
         ' saved.
+        UserCancel = False
         Me.Close()
     End Sub
 End Class
