@@ -4,13 +4,14 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' Loads any stored login for one subreport of one report, shows it for editing, and after the
 ''' dialog closes replaces the stored SubReportLogin row. _SetSubLogin runs the whole cycle around a
-''' blocking ShowDialog. cmdOK_Click validates and closes the form. cmdCancel_Click sets UserCancel
-''' so nothing is written. The password is decrypted on load and encrypted before saving.
+''' blocking ShowDialog, with UserCancel set. cmdOK_Click validates, clears it and closes the form;
+''' any other close writes nothing. The password is decrypted on load and encrypted before saving.
 ''' </summary>
 Public Class frmSubReportLogin
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Set only by the Cancel button and read after ShowDialog returns to skip every write.
+    ''' Set before ShowDialog, cleared only by cmdOK_Click and read after ShowDialog returns to skip
+    ''' every write.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -62,6 +63,7 @@ Public Class frmSubReportLogin
             Rs.Close()
         End If
 
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then Exit Sub
@@ -115,6 +117,7 @@ Public Class frmSubReportLogin
             End If
         End With
 
+        UserCancel = False
         Me.Close()
     End Sub
 
