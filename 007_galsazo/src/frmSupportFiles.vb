@@ -5,7 +5,7 @@ Imports System.IO
 ''' Lets the user pick an output folder, optional encryption and an optional replacement extension,
 ''' then builds the support archive from those choices. _CreateSupportFiles shows the form modally
 ''' and waits for it to close, which happens only after cmdOK_Click passes validation or Cancel is
-''' pressed. Cancel sets UserCancel, which _CreateSupportFiles checks before doing any work.
+''' pressed. Only OK clears UserCancel, which _CreateSupportFiles sets and checks before any work.
 ''' Otherwise it reads the still-live controls, gathers the data file and any optional files into
 ''' one pipe-separated list, zips them into the chosen folder and may rename the archive.
 ''' </summary>
@@ -60,6 +60,7 @@ Public Class frmSupportFiles
 
         ' Closing the modal dialog returns control to _CreateSupportFiles, which can still read
         ' the control values.
+        UserCancel = False
         Me.Close()
 
     End Sub
@@ -78,9 +79,10 @@ Public Class frmSupportFiles
     Public Sub _CreateSupportFiles()
         Dim b As Boolean
 
+        UserCancel = True
         Me.ShowDialog()
 
-        ' Set only by the Cancel button; then nothing is exported or zipped.
+        ' Cleared only by the OK button; while set, nothing is exported or zipped.
         If UserCancel = True Then Exit Sub
 
 
