@@ -1,7 +1,7 @@
 Public Class frmUserSchedules
     ''' <summary>
-    ''' Set to True only by the Cancel click. AssignSchedules reads it after ShowDialog returns, and
-    ''' any other way of closing leaves it False, so the assignments are saved.
+    ''' Set to True before ShowDialog and cleared only by the OK click. AssignSchedules reads it
+    ''' after ShowDialog returns, so only OK saves the assignments.
     ''' </summary>
     Dim UserCancel As Boolean
 
@@ -134,6 +134,7 @@ Public Class frmUserSchedules
 
         ' Blocks until the form closes through OK or Cancel. Nothing below runs while the dialog
         ' is open.
+        UserCancel = True
         Me.ShowDialog()
 
         If UserCancel = True Then
@@ -267,9 +268,10 @@ Public Class frmUserSchedules
     End Sub
 
     ''' <summary>
-    ''' UserCancel stays False, so AssignSchedules goes on to rewrite the stored assignments.
+    ''' Clears UserCancel, so AssignSchedules goes on to rewrite the stored assignments.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        UserCancel = False
         Me.Close()
     End Sub
 
