@@ -4,10 +4,10 @@ Imports Microsoft.Win32
 Partial Public Class frmDestinationSelect
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Like every Boolean field in this class, this starts as False when the form is constructed,
-    ''' so a test made before any assignment sees False.
+    ''' Starts True when the form is constructed, and only cmdOK_Click clears it, so closing the
+    ''' dialog any other way counts as a cancel.
     ''' </summary>
-    Dim UserCancel As Boolean
+    Dim UserCancel As Boolean = True
     ''' <summary>
     ''' Declared without WithEvents, so no Handles clause can bind to the events of the TextBox it
     ''' refers to; it only holds a reference and starts as Nothing.
