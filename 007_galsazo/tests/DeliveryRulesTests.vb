@@ -275,4 +275,29 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("ftp.example.com|", Sql("SELECT FTPServer FROM DestinationAttr WHERE DestinationID = 502"))
     End Sub
+
+    <Fact>
+    Public Sub PackagedReportBurstOnANumberColumnFiltersEachGroupByItsNumber()
+        ' A package of one Excel report burst on its number column, whose group values show
+        ' thousands separators; the report's options page stores the column's type by name.
+        File.WriteAllText(report, "Title=Sales" & vbLf & "Field=Amount;Number" & vbLf & "Group=1,250" & vbLf & "Group=2,500" & vbLf)
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, AssumeFail, CheckBlank, Owner, FailOnOne, MergePDF, MergeXL, DateTimeStamp, " &
+            "Dynamic, AdjustPackageStamp) VALUES (600, 'Burst Book', 1, 0, 0, 0, 'BRILETECAdmin', 0, 0, 0, 0, 0, 0)")
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, PackID, ReportID, AutoID, SmartID, Frequency, Status) VALUES (601, 600, 0, 0, 0, 'Daily', 1)")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, IncludeAttach, EnabledStatus, " &
+            "DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
+        Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
+            "CachePath, PackOrderID) VALUES (603, 600, @p0, 'Sales', 0, '603:Sales', 0, '', 'BRILETECAdmin', 0, 0, @p0, 1)", report)
+        Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
+            "VALUES (604, 600, 603, 'MS Excel 97-2000 (*.xls)', '', 0, '', '', 1, 0)")
+        Sql("INSERT INTO ReportOptions (OptionID, ReportID, excelbursting, excelburstcolumn, CrystalFieldType) VALUES (605, 603, 1, 'Orders.Amount', 'crNumberField')")
+
+        RunEngine("""-p schedulename=Burst Book""")
+
+        Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(outDir, "Sales.xls")))
+            Dim cells = From i In Enumerable.Range(0, book.NumberOfSheets), row As NPOI.SS.UserModel.IRow In book.GetSheetAt(i), c In row.Cells Select text = c.ToString()
+            Assert.Contains("{Orders.Amount} = ToNumber(1250)", cells)
+            Assert.Contains("{Orders.Amount} = ToNumber(2500)", cells)
+        End Using
+    End Sub
 End Class
