@@ -44,6 +44,17 @@ namespace Redemption
         {
             get { throw Host.Unavailable(); }
         }
+
+        /// <summary>Logon never succeeds here, so a session is never logged on.</summary>
+        public bool LoggedOn
+        {
+            get { return false; }
+        }
+
+        /// <summary>Nothing was logged on, so there is nothing to log off.</summary>
+        public void Logoff()
+        {
+        }
     }
 
     public class SafeMailItem
