@@ -235,9 +235,7 @@ Public Class clsSettingsManager
 
                 mstream.Read(encryptedBytes, 0, decryptedByteCount)
 
-                For iCounter As Integer = 0 To decryptedByteCount - 1
-                    decryptedString = decryptedString & Chr(encryptedBytes(iCounter))
-                Next
+                decryptedString = System.Text.Encoding.UTF8.GetString(encryptedBytes, 0, decryptedByteCount)
 
             End Using
         End Using
