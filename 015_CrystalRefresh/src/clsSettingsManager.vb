@@ -240,8 +240,8 @@ Public Class clsSettingsManager
 
     ''' <summary>
     ''' Reverses EncryptString: Base64 is decoded, the bytes pass through a decrypting CryptoStream
-    ''' into memStream, and each plain byte becomes one character through Chr. Bad padding makes
-    ''' FlushFinalBlock throw to the caller.
+    ''' into memStream, and the plain bytes are read as UTF-8, as EncryptString's writer wrote them.
+    ''' Bad padding makes FlushFinalBlock throw to the caller.
     ''' </summary>
     Private Function DecryptString(ByVal AString As String) As String
 
@@ -267,11 +267,8 @@ Public Class clsSettingsManager
                 Dim totalLength As Integer = CType(memStream.Length, Integer)
                 ReDim dataBytes(totalLength - 1)
                 memStream.Read(dataBytes, 0, totalLength)
-                Dim retVal As String
+                Dim retVal As String = System.Text.Encoding.UTF8.GetString(dataBytes, 0, totalLength)
 
-                For intCtr As Integer = 0 To totalLength - 1
-                    retVal &= Chr(dataBytes(intCtr))
-                Next
                 Return retVal
             Finally
                 cStream.Close()
