@@ -505,11 +505,7 @@ Public Class clsSettingsManager
                 oMemStream.Read(retBytes, 0, nCount)
 
                 'convert our bytes to a string
-                Dim n As Integer
-
-                For n = 0 To nCount - 1
-                    retString &= Chr(retBytes(n))
-                Next
+                retString = System.Text.Encoding.UTF8.GetString(retBytes, 0, nCount)
             Finally
                 oCryptStream.Close()
             End Try
