@@ -515,11 +515,7 @@ Public Class clsSettingsManager
 
                 BytStream.Read(BytArray, 0, BytLength)
 
-                Dim sValue As String
-
-                For i As Integer = 0 To BytLength - 1
-                    sValue &= Chr(BytArray(i))
-                Next
+                Dim sValue As String = System.Text.Encoding.UTF8.GetString(BytArray, 0, BytLength)
 
                 Return sValue
 
