@@ -53,6 +53,13 @@ Module MarsCommon
         If sIn Is Nothing Then sIn = String.Empty
         Return sIn.Replace("'", "''")
     End Function
+    ''' <summary>
+    ''' Where the FROM keyword of a query starts: the whole word, in any case, so a column whose name
+    ''' contains "from" is passed over. 0 when there is none.
+    ''' </summary>
+    Public Function FromKeywordIndex(ByVal SQL As String) As Integer
+        Return System.Text.RegularExpressions.Regex.Match(SQL, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+    End Function
     Function GetDelimitedWord(ByVal strIn As String, _
         ByVal lngIndex As Int64, _
         ByVal chrDelimit As String) As String

@@ -105,7 +105,7 @@ Partial Public Class clsMarsData
     Public Shared Function ConvertToFieldType(ByVal SQL As String, ByVal iCon As ADODB.Connection, ByVal sColumn As String, ByVal sValue As Object)
         Try
             Dim nPos, nLen As Integer
-            nPos = System.Text.RegularExpressions.Regex.Match(SQL, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+            nPos = FromKeywordIndex(SQL)
             nLen = SQL.Length - nPos
 
             SQL = SQL.Substring(nPos, nLen)

@@ -58,7 +58,7 @@ Public Class clsMarsDynamic
 
 140:                End If
 
-150:                nPos = System.Text.RegularExpressions.Regex.Match(sLink, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+150:                nPos = FromKeywordIndex(sLink)
 
 160:                sLink = sLink.Substring(nPos, sLink.Length - nPos)
 

@@ -154,7 +154,7 @@ Public Class frmDynamicAdvanced
             nStart = Me.txtQuery.Text.ToLower.IndexOf("select") + "select".Length
         End If
 
-        nEnd = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+        nEnd = FromKeywordIndex(Me.txtQuery.Text)
 
         SQLQuery = Me.txtQuery.Text.Substring(nStart, nEnd - nStart).Trim
 
@@ -472,7 +472,7 @@ Public Class frmDynamicAdvanced
                 nStart = Me.txtQuery.Text.ToLower.IndexOf("select") + "select".Length
             End If
 
-            nEnd = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+            nEnd = FromKeywordIndex(Me.txtQuery.Text)
 
             SQLQuery = Me.txtQuery.Text.Substring(nStart, nEnd - nStart).Trim
 

@@ -482,7 +482,7 @@ Public Class frmDynamicParameter
                         startColumn = Me.txtQuery.Text.ToLower.IndexOf("select") + Len("select")
                     End If
 
-                    ColumnPosition = System.Text.RegularExpressions.Regex.Match(Me.txtQuery.Text, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+                    ColumnPosition = FromKeywordIndex(Me.txtQuery.Text)
 
                     sColumnString = Me.txtQuery.Text.Substring(startColumn, ColumnPosition - startColumn).Trim
 
