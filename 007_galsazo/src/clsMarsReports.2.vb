@@ -535,29 +535,25 @@ Partial Public Class clsMarsReport
                         ' m_OutputFolder before it is handed to PrepareXLS.
                         PrepareXLS(m_OutputFolder & oReq.ParseString(mergexlname, False, False))
 
-                        Try
-                            Dim oXL As New ExcelMan.clsExcelMan
-                            SQL = "SELECT ProtectExcel, ExcelPassword FROM PackageOptions WHERE PackID = " & nPackID
+                        Dim oXL As New ExcelMan.clsExcelMan
+                        SQL = "SELECT ProtectExcel, ExcelPassword FROM PackageOptions WHERE PackID = " & nPackID
 
-                            Dim oData As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
+                        Dim oData As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-                            If oData.EOF = False Then
-                                ' The flag is compared as a string, so only a stored value of 1
-                                ' turns protection on. A null value becomes "0" and leaves the
-                                ' workbook open.
-                                If IsNull(oData(0).Value, "0") = "1" Then
-                                    ' The password is decrypted from its database form and applied
-                                    ' to the last entry in rptFileNames. Any failure in this block
-                                    ' stops this destination's delivery.
-                                    oXL._SetWorkBookPassword(rptFileNames(rptFileNames.GetUpperBound(0)), _DecryptDBValue(oData(1).Value))
-                                End If
+                        If oData.EOF = False Then
+                            ' The flag is compared as a string, so only a stored value of 1
+                            ' turns protection on. A null value becomes "0" and leaves the
+                            ' workbook open.
+                            If IsNull(oData(0).Value, "0") = "1" Then
+                                ' The password is decrypted from its database form and applied
+                                ' to the last entry in rptFileNames. Any failure in this block
+                                ' stops this destination's delivery.
+                                oXL._SetWorkBookPassword(rptFileNames(rptFileNames.GetUpperBound(0)), _DecryptDBValue(oData(1).Value))
                             End If
+                        End If
 
-                            oData.Close()
+                        oData.Close()
 
-                        Catch
-                            Throw
-                        End Try
 1220:
                     End If
 

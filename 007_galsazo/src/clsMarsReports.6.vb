@@ -784,27 +784,23 @@ TryAgain1:
 
                         ' A workbook protection failure is passed on, and this destination
                         ' fails.
-                        Try
-1461:                       If reportFormat.ToLower.IndexOf("excel") > -1 Then
+1461:                   If reportFormat.ToLower.IndexOf("excel") > -1 Then
 
-1462:                           Dim oData As ADODB.Recordset
+1462:                       Dim oData As ADODB.Recordset
 
-1463:                           oData = clsMarsData.GetData("SELECT ProtectExcel,ExcelPassword FROM ReportOptions WHERE DestinationID =" & nDestinationID, ADODB.CursorTypeEnum.adOpenForwardOnly)
+1463:                       oData = clsMarsData.GetData("SELECT ProtectExcel,ExcelPassword FROM ReportOptions WHERE DestinationID =" & nDestinationID, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-1464:                           If oData.EOF = False Then
-1465:                               If IsNull(oData("protectexcel").Value, "0") = "1" Then
-1466:                                   bExcel._SetWorkBookPassword(outPath, _DecryptDBValue(oData("excelpassword").Value))
+1464:                       If oData.EOF = False Then
+1465:                           If IsNull(oData("protectexcel").Value, "0") = "1" Then
+1466:                               bExcel._SetWorkBookPassword(outPath, _DecryptDBValue(oData("excelpassword").Value))
 1467:
-                                    End If
-1468:
                                 End If
-
-                                oData.Close()
-1469:
+1468:
                             End If
-                        Catch
-                            Throw
-                        End Try
+
+                            oData.Close()
+1469:
+                        End If
 
 1470:                   If HTMLPath.Length > 0 Then HTMLPath = GetDirectory(HTMLPath)
 
