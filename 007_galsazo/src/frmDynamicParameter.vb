@@ -164,12 +164,14 @@ Public Class frmDynamicParameter
             Case Else
                 ' Needs a column of the list, picked or typed, because that entry's ItemData holds
                 ' the type code that decides quoting.
-                If Me.cmbWhere.FindStringExact(Me.cmbWhere.Text) < 0 Then
+                Dim nIndex As Integer = Me.cmbWhere.FindStringExact(Me.cmbWhere.Text)
+
+                If nIndex < 0 Then
                     Me.ep.SetError(Me.cmbWhere, "Please select the column name")
                     Exit Sub
                 End If
 
-                oList = Me.cmbWhere.Items(Me.cmbWhere.FindStringExact(Me.cmbWhere.Text))
+                oList = Me.cmbWhere.Items(nIndex)
                 nColType = oList.ItemData
 
                 ' For these type codes the value is wrapped in single quotes, and for any other

@@ -150,12 +150,14 @@ Public Class frmTaskDBDelete
                 ' The column items carry their ADO data type in ItemData. This branch is for the
                 ' comparison operators, and it writes the column without the table prefix and
                 ' without spaces.
-                If cmbColumns.FindStringExact(cmbColumns.Text) < 0 Then
+                Dim nIndex As Integer = cmbColumns.FindStringExact(cmbColumns.Text)
+
+                If nIndex < 0 Then
                     ep.SetError(cmbColumns, "Please select the column name")
                     Return
                 End If
 
-                oItem = CType(cmbColumns.Items.Item(cmbColumns.FindStringExact(cmbColumns.Text)), clsMyList)
+                oItem = CType(cmbColumns.Items.Item(nIndex), clsMyList)
 
                 nDataType = oItem.ItemData
 
