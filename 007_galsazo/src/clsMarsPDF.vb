@@ -535,8 +535,6 @@ Public Class clsMarsPDF
             Else
                 File.Copy(sTemp, sOut, True)
             End If
-        Catch ex As Exception
-            Throw
         Finally
             File.Delete(sTemp)
             If sTempOut IsNot Nothing Then File.Delete(sTempOut)
