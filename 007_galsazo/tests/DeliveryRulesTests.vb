@@ -86,18 +86,25 @@ Partial Public Class GalsazoTests
         Return mail.ToString()
     End Function
 
-    <Fact>
-    Public Sub BurstingRunDeliversOneOutputPerGroupToItsDestination()
+    ''' <summary>
+    ''' The due "Daily Sales" burst on Orders.Region: group East to out/east in eastFormat (destination
+    ''' 502), group West to out/west in westFormat (503), as the bursting page writes them.
+    ''' </summary>
+    Private Sub AddEastWestBursting(ByVal eastFormat As String, ByVal westFormat As String)
         AddDiskSchedule(Now.AddMinutes(-5))
         Directory.CreateDirectory(Path.Combine(outDir, "east"))
         Directory.CreateDirectory(Path.Combine(outDir, "west"))
         Sql("UPDATE ReportAttr SET Bursting = 1 WHERE ReportID = 500")
-        Sql("UPDATE DestinationAttr SET OutputFormat = 'Text (*.txt)', OutputPath = @p0 WHERE DestinationID = 502", Path.Combine(outDir, "east") & "/")
-        Sql("CREATE TEMP TABLE d AS SELECT * FROM DestinationAttr WHERE DestinationID = 502; UPDATE d SET DestinationID = 503, OutputPath = @p0; " &
-            "INSERT INTO DestinationAttr SELECT * FROM d", Path.Combine(outDir, "west") & "/")
-        ' As the bursting page writes them.
+        Sql("UPDATE DestinationAttr SET OutputFormat = @p1, OutputPath = @p0 WHERE DestinationID = 502", Path.Combine(outDir, "east") & "/", eastFormat)
+        Sql("CREATE TEMP TABLE d AS SELECT * FROM DestinationAttr WHERE DestinationID = 502; UPDATE d SET DestinationID = 503, OutputFormat = @p1, " &
+            "OutputPath = @p0; INSERT INTO DestinationAttr SELECT * FROM d", Path.Combine(outDir, "west") & "/", westFormat)
         Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (504, 500, 502, 'East', 'Orders.Region')")
         Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (505, 500, 503, 'West', 'Orders.Region')")
+    End Sub
+
+    <Fact>
+    Public Sub BurstingRunDeliversOneOutputPerGroupToItsDestination()
+        AddEastWestBursting("Text (*.txt)", "Text (*.txt)")
 
         RunEngine("-hide")
 
@@ -114,15 +121,7 @@ Partial Public Class GalsazoTests
 
     <Fact>
     Public Sub BurstRowAfterAnHtmlRowDeliversItsOwnGroup()
-        AddDiskSchedule(Now.AddMinutes(-5))
-        Directory.CreateDirectory(Path.Combine(outDir, "east"))
-        Directory.CreateDirectory(Path.Combine(outDir, "west"))
-        Sql("UPDATE ReportAttr SET Bursting = 1 WHERE ReportID = 500")
-        Sql("UPDATE DestinationAttr SET OutputFormat = 'HTML (*.htm)', OutputPath = @p0 WHERE DestinationID = 502", Path.Combine(outDir, "east") & "/")
-        Sql("CREATE TEMP TABLE d AS SELECT * FROM DestinationAttr WHERE DestinationID = 502; UPDATE d SET DestinationID = 503, OutputFormat = 'Text (*.txt)', " &
-            "OutputPath = @p0; INSERT INTO DestinationAttr SELECT * FROM d", Path.Combine(outDir, "west") & "/")
-        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (504, 500, 502, 'East', 'Orders.Region')")
-        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (505, 500, 503, 'West', 'Orders.Region')")
+        AddEastWestBursting("HTML (*.htm)", "Text (*.txt)")
 
         RunEngine("-hide")
 
