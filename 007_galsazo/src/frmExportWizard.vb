@@ -207,6 +207,7 @@ Public Class frmExportWizard
             'order by will ensure that the combo is viewed in alphabetical order
             oRs.Open("SELECT DISTINCT FolderName,FolderID FROM Folders ORDER BY FolderName", oCon, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
 
+            cmbFolders.Items.Clear()
             oFolderIDs = New ComboBox
 
             ' Each row adds its name and its ID at matching positions in the two lists. A name
@@ -227,6 +228,7 @@ Public Class frmExportWizard
             GroupBox3.Visible = True
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            If oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
             cmdNext.Enabled = False
         End Try
 
@@ -325,9 +327,10 @@ Public Class frmExportWizard
             End Select
 
             ' nCount restarts for each schedule, and ReDim Preserve sAllTables(nCount) resizes the
-            ' array to each new count. The first match for this schedule therefore shrinks the
-            ' previous schedule's list back to one entry.
+            ' array to each new count. sAllTables is emptied here, so each schedule starts with no
+            ' tables.
             nCount = 0
+            sAllTables = New String() {}
 
             'populate the tables that must be deleted
             'based on the schedule the user has chosen to export
@@ -371,7 +374,11 @@ Public Class frmExportWizard
                 Label3.Text = "Exporting schedule " & oItem.Text
                 ' Progress is K over the last index. Five tables give an upper bound of 4, so K =
                 ' 2 shows 50.
-                pgb.Value = (K / sAllTables.GetUpperBound(0)) * 100
+                If sAllTables.GetUpperBound(0) = 0 Then
+                    pgb.Value = 100
+                Else
+                    pgb.Value = (K / sAllTables.GetUpperBound(0)) * 100
+                End If
 
                 Application.DoEvents()
 
@@ -448,6 +455,8 @@ Public Class frmExportWizard
             " WHERE " & KeyColumn & " = " & nID)
         Next
 
+        oCon.Close()
+
     End Sub
 
     ''' <summary>
@@ -479,11 +488,17 @@ Public Class frmExportWizard
             oRs = clsMarsData.GetData(sSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
             ' Getting Nothing or no rows counts as success, because there is nothing to copy.
-            If oRs Is Nothing Then Return True
+            If oRs Is Nothing Then
+                oCon.Close()
+                Return True
+            End If
 
             If oRs.EOF = True Then
 
             Else
+                Do While oRs.EOF = False
+                sCols = Nothing
+                sVals = Nothing
                 ' Each field adds a bracketed name to sCols and a literal at the same position in
                 ' sVals, which keeps the two lists aligned.
                 For Each ofld As ADODB.Field In oRs.Fields
@@ -515,6 +530,8 @@ Public Class frmExportWizard
                 sVals = sVals.Substring(0, sVals.Length - 1)
 
                 oCon.Execute("INSERT INTO " & sTable & "(" & sCols & ") VALUES (" & sVals & ")")
+                oRs.MoveNext()
+                Loop
 
             End If
 
@@ -524,6 +541,7 @@ Public Class frmExportWizard
             Return True
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            If oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
 
             Return False
         End Try
@@ -532,7 +550,7 @@ Public Class frmExportWizard
 
     ''' <summary>
     ''' Runs on every folder choice and stores the matching FolderID in nParent. A name with no row
-    ''' leaves nParent at 0, and for a duplicated name the first row returned wins.
+    ''' leaves nParent at 0, and for a duplicated name the ID at the chosen position is used.
     ''' </summary>
     Private Sub cmbFolders_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFolders.SelectedIndexChanged
         Dim oRs As New ADODB.Recordset
@@ -548,10 +566,10 @@ Public Class frmExportWizard
         oRs.Open("SELECT FolderID FROM Folders WHERE FolderName = '" & _
         SQLPrepare(cmbFolders.Text) & "'", oCon, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
 
-        If oRs.EOF = True Then
+        If oRs.EOF = True Or cmbFolders.SelectedIndex < 0 Then
             Me.nParent = 0
         Else
-            Me.nParent = oRs.Fields(0).Value
+            Me.nParent = oFolderIDs.Items(cmbFolders.SelectedIndex)
         End If
 
         oRs.Close()
