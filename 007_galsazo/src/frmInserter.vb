@@ -84,7 +84,7 @@ Public Class frmInserter
             Return Me.HidePars
         End Get
         Set(ByVal value As Boolean)
-            Me.HidePars = True
+            Me.HidePars = value
         End Set
     End Property
 
@@ -93,7 +93,7 @@ Public Class frmInserter
             Return eventBased
         End Get
         Set(ByVal value As Boolean)
-            eventBased = True
+            eventBased = value
         End Set
     End Property
 
@@ -543,19 +543,21 @@ Public Class frmInserter
                             password = dsn.Split("|")(2)
                             password = _DecryptDBValue(password)
 
-                            oConn.Open(server, userid, password)
+                            Try
+                                oConn.Open(server, userid, password)
 
-                            ' The condition's own search query is run only to learn its column
-                            ' names, and every field becomes an entry. For example, condition
-                            ' NewOrders returning OrderID gives NewOrders;[OrderID].
-                            oRS1.Open(searchCriteria, oConn, ADODB.CursorTypeEnum.adOpenStatic)
+                                ' The condition's own search query is run only to learn its column
+                                ' names, and every field becomes an entry. For example, condition
+                                ' NewOrders returning OrderID gives NewOrders;[OrderID].
+                                oRS1.Open(searchCriteria, oConn, ADODB.CursorTypeEnum.adOpenStatic)
 
-                            For Each oField As ADODB.Field In oRS1.Fields
-                                Me.cmbName.Items.Add(conditionName & ";[" & oField.Name & "]")
-                            Next
-
-                            oRS1.Close()
-                            oConn.Close()
+                                For Each oField As ADODB.Field In oRS1.Fields
+                                    Me.cmbName.Items.Add(conditionName & ";[" & oField.Name & "]")
+                                Next
+                            Finally
+                                If oRS1.State <> ADODB.ObjectStateEnum.adStateClosed Then oRS1.Close()
+                                If oConn.State <> ADODB.ObjectStateEnum.adStateClosed Then oConn.Close()
+                            End Try
 
                         ' Only the fixed property names are offered for file conditions; no file
                         ' is touched here.
@@ -750,7 +752,7 @@ Public Class frmInserter
                 Return
             End If
 
-            If Me.cmbName.Text.Length = 0 Or cmbName.Text = "[New...]" Then
+            If Me.cmbName.Text.Length = 0 Or cmbName.Text = "[New/Edit...]" Then
                 ep.SetError(cmbName, "Please select the name")
                 cmbName.Focus()
                 Return
