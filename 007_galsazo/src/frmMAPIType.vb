@@ -109,6 +109,15 @@ Public Class frmMAPIType
             cmdOK.Enabled = False
         End If
 
+        If Not oMapi Is Nothing Then
+            oMapi.Logoff()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(oMapi)
+        End If
+
+    End Sub
+
+    Private Sub txtExchange_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAlias.TextChanged, txtServer.TextChanged
+        If MAPIType = "Server" Then cmdOK.Enabled = False
     End Sub
 
     ''' <summary>
