@@ -456,6 +456,10 @@ Public Class frmMain
         End If
 
         Try
+            oData.Close()
+        Catch : End Try
+
+        Try
             ' iViewOpt(0) is reused as a scratch variable. The view-style buttons were already set
             ' above, so overwriting the slot loses nothing. item_152 is enabled only when MailType
             ' is SMTP.
@@ -762,8 +766,12 @@ Public Class frmMain
 
                             If ofrm.EditLogins = True Then
                                 oUI.SaveRegistry("ConType", "ODBC", False, "")
+                            Else
+                                Exit Sub
                             End If
                         End If
+                    Else
+                        Exit Sub
                     End If
                 Else
                     Dim sConstring As String = oUI.ReadRegistry("ConString", "", False, "")
@@ -965,6 +973,8 @@ Public Class frmMain
                         clsServiceController.itemGlobal.StartScheduler()
 
                         End
+                    Else
+                        clsServiceController.itemGlobal.StartScheduler()
                     End If
                 End If
             ' Below ENTERPRISE the upgrade prompt is shown instead. Otherwise the user sees the
@@ -1041,8 +1051,12 @@ Public Class frmMain
                 Dim sNodeType As String
 
                 ' Node tags are ':'-separated with the type first, so "Folder:12" gives "Folder".
-                ' With no node selected, SelectedNode is Nothing and this line throws.
-                sNodeType = oCurrentWin.tvFolders.SelectedNode.Tag.Split(":")(0)
+                ' With no node selected, the type stays empty and the user picks the parent.
+                If oCurrentWin.tvFolders.SelectedNode Is Nothing Then
+                    sNodeType = ""
+                Else
+                    sNodeType = oCurrentWin.tvFolders.SelectedNode.Tag.Split(":")(0)
+                End If
 
                 If sNodeType.ToLower = "folder" Or sNodeType.ToLower = "new folder" Or sNodeType.ToLower = "desktop" Then
                     ' The parent ID is whatever GetDelimitedWord returns for position 2 of the
