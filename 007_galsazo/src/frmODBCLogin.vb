@@ -54,8 +54,8 @@ Public Class frmODBCLogin
         'click cancel, and then saying yes to clear connection.. this will be true
         '-	shouldnt really happen anyways (ref: 6485)
         If sCon.Length = 0 Then
-            ' Same five-part layout as the string rebuilt below, so the fixed split indexes still
-            ' find Password at 1, User ID at 3 and Data Source at 4.
+            ' Same five-part layout as the string rebuilt below, so the field markers read below
+            ' still find Password, User ID and Data Source.
             sCon = "Provider=MSDASQL.1;Password=;Persist Security Info=True;User ID=;Data Source=BRILETEC"
         End If
 
@@ -63,11 +63,17 @@ Public Class frmODBCLogin
 
         If sCon.Length > 0 Then
             With UcDSN
-                ' For "...;Data Source=BRILETEC", part 4 is "Data Source=BRILETEC", and splitting that on
-                ' "=" gives "BRILETEC".
-                .cmbDSN.Text = sCon.Split(";")(4).Split("=")(1)
-                .txtUserID.Text = sCon.Split(";")(3).Split("=")(1)
-                .txtPassword.Text = sCon.Split(";")(1).Split("=")(1)
+                ' Each value is taken between the fixed field markers, so for "...;Data Source=BRILETEC"
+                ' the text after ";Data Source=" gives "BRILETEC", and "=" or ";" inside a value is kept.
+                ' A string of another layout, such as a local SQL Server's, leaves the fields empty.
+                Dim iPwd As Integer = sCon.IndexOf("Password=") + 9
+                Dim iUid As Integer = sCon.IndexOf(";Persist Security Info=True;User ID=")
+                Dim iDsn As Integer = sCon.IndexOf(";Data Source=", iUid + 1)
+                If iPwd > 8 And iUid >= iPwd And iDsn > iUid Then
+                    .cmbDSN.Text = sCon.Substring(iDsn + 13)
+                    .txtUserID.Text = sCon.Substring(iUid + 36, iDsn - iUid - 36)
+                    .txtPassword.Text = sCon.Substring(iPwd, iUid - iPwd)
+                End If
             End With
         End If
 
@@ -115,7 +121,7 @@ Public Class frmODBCLogin
                 ' still runs first.
                 Return
             Finally
-                testCon.Close()
+                If testCon.State <> ADODB.ObjectStateEnum.adStateClosed Then testCon.Close()
                 testCon = Nothing
                 testRs = Nothing
             End Try
