@@ -325,6 +325,7 @@ Partial Public Class frmOptions
                     ' list already holds.
                     oRs = clsMarsData.GetData("SELECT * FROM Slaves", ADODB.CursorTypeEnum.adOpenForwardOnly)
 
+                    If oRs Is Nothing = False Then
                     Do While oRs.EOF = False
                         lsv = lsvSlaves.Items.Add(oRs("slavename").Value)
                         lsv.SubItems.Add(oRs("slavepath").Value)
@@ -335,6 +336,7 @@ Partial Public Class frmOptions
                     Loop
 
                     oRs.Close()
+                    End If
                 Case "Slave"
                     txtMaster.Text = oUI.ReadRegistry("ClusterMaster", "")
             End Select
