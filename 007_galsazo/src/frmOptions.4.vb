@@ -22,6 +22,8 @@ Partial Public Class frmOptions
         Dim oSec As New clsMarsSecurity
 
         cmdApply.Enabled = True
+        cmdOK.Enabled = True
+        cmdActivate.Visible = False
 
         ' Clears any error marker that a failed Apply validation left on the combo.
         oUI.ResetError(sender, ep)
@@ -87,8 +89,8 @@ Partial Public Class frmOptions
                     txtBRILETECSender.ReadOnly = True
                 End If
 
-                cmdClearSettings.Visible = True
-                chkEmailRetry.Visible = True
+                cmdClearSettings.Enabled = True
+                chkEmailRetry.Enabled = True
                 GroupBox11.Enabled = True
             Case "GROUPWISE"
 
@@ -103,8 +105,9 @@ Partial Public Class frmOptions
                 grpGroupwise.Visible = True
                 grpGroupwise.BringToFront()
 
-                cmdClearSettings.Visible = True
-                chkEmailRetry.Visible = True
+                cmdClearSettings.Enabled = True
+                chkEmailRetry.Enabled = True
+                cmdMailTest.Enabled = True
                 GroupBox11.Enabled = True
 
                 grpMAPI.Visible = False
@@ -218,9 +221,8 @@ Partial Public Class frmOptions
         Dim oChild As frmWindow
         Dim oChild2 As frmWindow
 
-        ' These checks form one ElseIf chain, so only one can fire. When the mail type is MAPI or
-        ' SMTP the chain ends in that branch, and the temp folder and audit checks after it are
-        ' not reached.
+        ' These checks form one ElseIf chain, so only one can fire. The temp folder and audit
+        ' checks form a second chain that runs after it.
         If Me.cmbPollInt.Text = "" Then
             tabOptions.SelectedTabIndex = 0
             ep.SetError(cmbPollInt, "Please enter the polling interval")
@@ -270,7 +272,9 @@ Partial Public Class frmOptions
                 txtSMTPSenderName.Focus()
                 Exit Sub
             End If
-        ElseIf Me.txtTempFolder.Text = "" Then
+        End If
+
+        If Me.txtTempFolder.Text = "" Then
             tabOptions.SelectedTabIndex = 3
             Me.ep.SetError(txtTempFolder, "Please specify the temporary output folder")
             Me.txtTempFolder.Focus()
@@ -576,8 +580,11 @@ Partial Public Class frmOptions
                 ' master path plus \crdlive.dat.
                 cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtMaster.Text & "\crdlive.dat;Persist Security Info=False", "", "", -1)
 
-                cn.Execute(sSQL, , -1)
-                cn.Close()
+                Try
+                    cn.Execute(sSQL, , -1)
+                Finally
+                    cn.Close()
+                End Try
 
 
                 ' After the row is removed, the local ClusterMaster key is cleared and the method
@@ -594,6 +601,7 @@ Partial Public Class frmOptions
 
             If oRs Is Nothing Then Return
 
+            Try
             Do While oRs.EOF = False
                 slavePath = oRs.Fields("slavepath").Value
 
@@ -611,7 +619,9 @@ Partial Public Class frmOptions
                 oRs.MoveNext()
             Loop
 
-            oRs.Close()
+            Finally
+                oRs.Close()
+            End Try
 
         Catch ex As Exception
             'dont care
