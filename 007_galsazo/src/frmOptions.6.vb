@@ -302,9 +302,13 @@ Partial Public Class frmOptions
 
             oUI.BusyProgress(25, "Configuring slave...", False)
             ' For a UNC path such as "\\SERVER\briletec\", Split gives "", "", "SERVER", ..., so
-            ' element 2 is the machine name. A path with fewer than three segments raises an index
-            ' exception that lands in the outer Catch.
-            ipAddress = srcPath.Split("\")(2)
+            ' element 2 is the machine name. A path on a drive letter is this machine's own, which
+            ' the self-check below refuses.
+            If srcPath.StartsWith("\\") Then
+                ipAddress = srcPath.Split("\")(2)
+            Else
+                ipAddress = Environment.MachineName
+            End If
             ipAddress = ipAddress.ToUpper
             gPCName = ipAddress
 
@@ -342,6 +346,7 @@ Partial Public Class frmOptions
             ' first column, which holds the names added by this method.
             For Each it As ListViewItem In Me.lsvSlaves.Items
                 If ipAddress = it.Text Then
+                    oUI.BusyProgress(100, "", True)
                     MessageBox.Show("The selected computer has already been added as a slave to the cluster.", _
                     Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
@@ -395,9 +400,12 @@ Partial Public Class frmOptions
 
         Catch ex As Exception
             gPCName = String.Empty
+            oUI.BusyProgress(100, "", True)
 
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _
             _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            If clsock IsNot Nothing Then clsock.Close()
         End Try
 
         Me.cmdApply.Enabled = True
@@ -592,6 +600,12 @@ Partial Public Class frmOptions
             cnTemp = Nothing
 
             oUI.BusyProgress(100, "", True)
+
+            If bAccess = False Then
+                MessageBox.Show("Could not read from master's system file. Make sure you have read/write access to the master", _
+                Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
 
             Me.txtMaster.Text = p
 
@@ -796,7 +810,14 @@ Partial Public Class frmOptions
 
         oUI.BusyProgress(50, "Opening connection...", False)
 
-        cn.Open(Me.ucDSN.cmbDSN.Text, Me.ucDSN.txtUserID.Text, Me.ucDSN.txtPassword.Text, -1)
+        Try
+            cn.Open(Me.ucDSN.cmbDSN.Text, Me.ucDSN.txtUserID.Text, Me.ucDSN.txtPassword.Text, -1)
+        Catch ex As Exception
+            oUI.BusyProgress(100, "", True)
+            MessageBox.Show("Could not open the database connection." & vbCrLf & ex.Message, Application.ProductName, _
+            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
 
         oUI.BusyProgress(85, "Creating table...", False)
 
