@@ -97,6 +97,7 @@ Partial Public Class frmOptions
             ' A null recordset skips the loop, but the buttons are still enabled and the registry
             ' is still updated below.
             If Not oData Is Nothing Then
+                Try
                 Do While oData.EOF = False
                     oCache = oData("cachepath").Value
 
@@ -129,7 +130,9 @@ Partial Public Class frmOptions
                     oData.MoveNext()
                 Loop
 
-                oData.Close()
+                Finally
+                    oData.Close()
+                End Try
 
             End If
 
@@ -223,9 +226,9 @@ Partial Public Class frmOptions
                 If MessageBox.Show("Move existing snapshots to this location?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
                     DialogResult.Yes Then
                     For Each folder As String In IO.Directory.GetDirectories(oOld)
-                        ' Unlike the MoveDirectory call for cached data, Directory.Move throws
-                        ' when the target folder already exists.
-                        IO.Directory.Move(folder, Me.txtSnapShots.Text & MarsCommon.ExtractFileName(folder))
+                        ' Unlike the MoveDirectory call for cached data, overwrite is not set here,
+                        ' so a file that already exists at the target stops the move.
+                        My.Computer.FileSystem.MoveDirectory(folder, Me.txtSnapShots.Text & MarsCommon.ExtractFileName(folder))
                     Next
 
                     For Each file As String In IO.Directory.GetFiles(oOld)
