@@ -90,6 +90,7 @@ Public Class frmPDFStamp
                 txtImageLoc.Text = .FileName
 
                 Dim image As System.Drawing.Image
+                Dim previous As System.Drawing.Image = PictureBox1.Image
 
                 ' If the file cannot be loaded as an image, the preview is cleared but the chosen
                 ' path stays in the box and is still saved.
@@ -98,6 +99,8 @@ Public Class frmPDFStamp
                     PictureBox1.Image = image
                 Catch : PictureBox1.Image = Nothing
                 End Try
+
+                If previous IsNot Nothing Then previous.Dispose()
 
 
             End If
