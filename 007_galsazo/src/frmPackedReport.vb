@@ -586,7 +586,7 @@ Public Class frmPackedReport
 
         'update the report option to be linked to this report
 
-        sSQL = "UPDATE ReportOptions SET ReportID = " & nReportID & ",DestinationID = 0 WHERE ReportID = 99999 OR DestinationID = 99999"
+        sSQL = "UPDATE ReportOptions SET ReportID = " & nReportID & ",DestinationID = 0 WHERE ReportID = 99999 OR (ReportID = " & nReportID & " AND DestinationID = 99999)"
         ' The format-options dialog is opened with 99999 as an argument, so ReportOptions rows
         ' still keyed by 99999 are moved to the new report with DestinationID 0. These updates run
         ' even when the inserts above failed.
@@ -616,7 +616,7 @@ Public Class frmPackedReport
             Next
         End If
 
-        RetMe(0) = nCount & ":" & Me.txtReportName.Text
+        RetMe(0) = IIf(Me.m_EventReport = False, nCount & ":" & Me.txtReportName.Text, Me.txtReportName.Text)
         ' The Integer ID is stored in the String array as text.
         RetMe(1) = nReportID
         RetMe(2) = Me.cmbFormat.Text
@@ -685,7 +685,9 @@ Public Class frmPackedReport
                     Return
                 End If
             End With
-        ElseIf Me.m_EventReport = True Then
+        End If
+
+        If Me.m_EventReport = True Then
 
             If Not Me.ucDest Is Nothing Then
 
