@@ -75,14 +75,14 @@ Public Class frmReadReciepts
             sCols = "ReceiptID,DestinationID,waitlength,Repeat,RepeatEvery"
 
             ' The checkbox is stored as 0 or 1.
-            sVals = RecptID & "," & DestinationID & "," & Me.txtCheck.Value & "," & _
-            Convert.ToInt32(Me.chkRepeat.Checked) & "," & Me.txtRepeat.Value
+            sVals = RecptID & "," & DestinationID & "," & Me.txtCheck.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+            Convert.ToInt32(Me.chkRepeat.Checked) & "," & Me.txtRepeat.Value.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
             clsMarsData.DataItem.InsertData("ReadReceiptsAttr", sCols, sVals, True)
         Else
-            SQL = "UPDATE ReadReceiptsAttr SET waitlength = " & Me.txtCheck.Value & "," & _
+            SQL = "UPDATE ReadReceiptsAttr SET waitlength = " & Me.txtCheck.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
             "Repeat = " & Convert.ToInt32(Me.chkRepeat.Checked) & "," & _
-            "RepeatEvery = " & Me.txtRepeat.Value & _
+            "RepeatEvery = " & Me.txtRepeat.Value.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
             " WHERE ReceiptID = " & RecptID
 
             clsMarsData.WriteData(SQL, True, False)
