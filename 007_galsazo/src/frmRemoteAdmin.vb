@@ -88,10 +88,10 @@ Public Class frmRemoteAdmin
 
             sSQL = "DELETE FROM RemoteSysAttr WHERE RemoteID =" & nID
 
-            clsMarsData.WriteData(sSQL, True, False)
-
-            ' The list item is removed whatever WriteData returns.
-            lsvRemotes.SelectedItems(0).Remove()
+            ' The list item is removed only when WriteData succeeds.
+            If clsMarsData.WriteData(sSQL, True, False) = True Then
+                lsvRemotes.SelectedItems(0).Remove()
+            End If
         End If
 
 
@@ -163,7 +163,7 @@ Public Class frmRemoteAdmin
     ''' <summary>
     ''' Returns the remote PC name when the remote database opens and answers a catalog query.
     ''' Returns String.Empty when any step throws. Editions below 6 only get the upgrade prompt, and
-    ''' no name is assigned.
+    ''' String.Empty is returned.
     ''' </summary>
     Public Function ConnectRemote(ByVal sRemotePath As String) As String
         Dim oRs As New ADODB.Recordset
@@ -177,6 +177,7 @@ Public Class frmRemoteAdmin
 
         If gnEdition < 6 Then
             _NeedUpgrade(gEdition.ENTERPRISEPRO)
+            ConnectRemote = String.Empty
         Else
             Try
                 ' The third backslash-delimited word of the path is used as the PC name, both for
@@ -235,6 +236,7 @@ Public Class frmRemoteAdmin
 
             Catch ex As Exception
                 _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+                If Not oCon Is Nothing AndAlso (oCon.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then oCon.Close()
                 oUI.BusyProgress(0, "Ready", True)
                 ConnectRemote = String.Empty
             End Try
