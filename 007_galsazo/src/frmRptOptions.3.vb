@@ -30,12 +30,12 @@ Partial Public Class frmRptOptions
         ' forward-only cursor is enough because the single row is read once, field by field.
         rs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        ' Any exception while reading stops the remaining assignments and is discarded, so the
-        ' form still opens with whatever was filled so far.
+        ' Any exception while reading stops the remaining assignments and is reported, and the
+        ' form is then not opened, so the stored row is left as it was.
         Try
             If rs.EOF = False Then
-                ' Stored values reach the controls only when the saved pdfsecurity flag is true.
-                ' Otherwise every control keeps its designer default.
+                ' Stored PDF values reach the controls only when the saved pdfsecurity flag is true.
+                ' Otherwise every PDF control keeps its designer default.
                 If Convert.ToBoolean(rs("pdfsecurity").Value) = True Then
 
                     chkPDFSecurity.Checked = True
@@ -70,10 +70,16 @@ Partial Public Class frmRptOptions
 
 
                 End If
-            End If
 
-            rs.Close()
-        Catch : End Try
+                chkExcelPass.Checked = ReadBoolean(rs("protectexcel").Value)
+                Me.txtExcelPass.Text = _DecryptDBValue(IsNull(rs("excelpassword").Value, ""))
+            End If
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
+            Return
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+        End Try
 
         ' Both formats disable pages 1 and 2 of tbOptions. PDF also disables GroupBox12, while XLS
         ' disables page 0 of tabExcel and GroupBox3.
