@@ -60,24 +60,24 @@ Partial Public Class frmRptOptions
             ' set of options.
             If oRs.EOF = False Then
 
-                Me.chkPDFSecurity.Checked = IsNull(oRs.Fields("pdfsecurity").Value, "")
+                Me.chkPDFSecurity.Checked = IsNull(oRs.Fields("pdfsecurity").Value, False)
                 txtOwnerPassword.Text = _DecryptDBValue(IsNull(oRs.Fields("pdfpassword").Value, ""))
                 txtUserPassword.Text = _DecryptDBValue(IsNull(oRs.Fields("userpassword").Value, ""))
                 txtWatermark.Text = IsNull(oRs.Fields("pdfwatermark").Value, "")
-                ' Convert.ToBoolean throws on a DBNull field. Any such throw in this unguarded run
+                ' A DBNull flag reads as unchecked. Any other throw in this unguarded run
                 ' jumps to the outer Catch and skips all the loading that follows.
-                chkPrint.Checked = Convert.ToBoolean(oRs("canprint").Value)
-                chkCopy.Checked = Convert.ToBoolean(oRs("cancopy").Value)
-                chkEdit.Checked = Convert.ToBoolean(oRs("canedit").Value)
-                chkNotes.Checked = Convert.ToBoolean(oRs("cannotes").Value)
-                chkFill.Checked = Convert.ToBoolean(oRs("canfill").Value)
-                chkAccess.Checked = Convert.ToBoolean(oRs("canaccess").Value)
-                chkAssemble.Checked = Convert.ToBoolean(oRs("canassemble").Value)
-                chkFullRes.Checked = Convert.ToBoolean(oRs("canprintfull").Value)
+                chkPrint.Checked = ReadBoolean(oRs("canprint").Value)
+                chkCopy.Checked = ReadBoolean(oRs("cancopy").Value)
+                chkEdit.Checked = ReadBoolean(oRs("canedit").Value)
+                chkNotes.Checked = ReadBoolean(oRs("cannotes").Value)
+                chkFill.Checked = ReadBoolean(oRs("canfill").Value)
+                chkAccess.Checked = ReadBoolean(oRs("canaccess").Value)
+                chkAssemble.Checked = ReadBoolean(oRs("canassemble").Value)
+                chkFullRes.Checked = ReadBoolean(oRs("canprintfull").Value)
                 txtWidth.Text = oRs.Fields("colwidth").Value
-                chkExportHF.Checked = Convert.ToBoolean(oRs("exporthf").Value)
-                chkPageBreak.Checked = Convert.ToBoolean(oRs("pagebreak").Value)
-                chkDateConv.Checked = Convert.ToBoolean(oRs("convertdate").Value)
+                chkExportHF.Checked = ReadBoolean(oRs("exporthf").Value)
+                chkPageBreak.Checked = ReadBoolean(oRs("pagebreak").Value)
+                chkDateConv.Checked = ReadBoolean(oRs("convertdate").Value)
                 txtPageFrom.Value = oRs.Fields("pagefrom").Value
                 txtPageTo.Value = oRs.Fields("pageto").Value
                 txtWorksheetName.Text = IsNull(oRs.Fields("worksheetname").Value, "")
@@ -162,12 +162,15 @@ Partial Public Class frmRptOptions
 
                 ' ODBC settings are one pipe-joined string, DSN|user|password. For example,
                 ' "Sales|sa|pw" splits into three parts. A value with fewer than two pipes makes
-                ' the index throw, and the outer Catch then skips the remaining fields.
-                With UcDSN
-                    .cmbDSN.Text = Convert.ToString(oRs("odbc").Value).Split("|")(0)
-                    .txtUserID.Text = Convert.ToString(oRs("odbc").Value).Split("|")(1)
-                    .txtPassword.Text = Convert.ToString(oRs("odbc").Value).Split("|")(2)
-                End With
+                ' the index throw; the parts already read are kept and loading continues.
+                Try
+                    With UcDSN
+                        .cmbDSN.Text = Convert.ToString(oRs("odbc").Value).Split("|")(0)
+                        .txtUserID.Text = Convert.ToString(oRs("odbc").Value).Split("|")(1)
+                        .txtPassword.Text = Convert.ToString(oRs("odbc").Value).Split("|")(2)
+                    End With
+                Catch
+                End Try
 
                 Try
                     ' ColWidth holds either a number or an object name. If Double.Parse succeeds,
@@ -213,11 +216,13 @@ Partial Public Class frmRptOptions
                 Me.cmbObject.Text = "Whole Report"
             End If
 
-            ' Close runs only if every unguarded read succeeds, because any exception jumps
-            ' straight to the empty Catch.
+            ' Close runs here when every unguarded read succeeds; if one throws, the Finally
+            ' block closes the recordset instead.
             oRs.Close()
 
         Catch
+        Finally
+            If Not oRs Is Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
 
         ' Each format shows its own option group and enables or disables the three tabs by index.
@@ -409,6 +414,11 @@ Partial Public Class frmRptOptions
             End If
         End If
     End Sub
+
+    Private Function ReadBoolean(ByVal value As Object) As Boolean
+        If value Is Nothing OrElse TypeOf value Is DBNull Then Return False
+        Return Convert.ToBoolean(value)
+    End Function
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         ' The flag tells ReportOptions, once ShowDialog returns, to skip the delete and insert.
