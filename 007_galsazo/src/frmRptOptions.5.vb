@@ -62,9 +62,10 @@ Partial Public Class frmRptOptions
                         ' A successful SELECT TOP 1 shows the table already exists, so the name is
                         ' rejected. Any exception, whether from opening the connection or from the
                         ' query, is swallowed, and the check passes.
+                        Dim oCon As ADODB.Connection = Nothing
                         Try
                             Dim oRs As New ADODB.Recordset
-                            Dim oCon As New ADODB.Connection
+                            oCon = New ADODB.Connection
 
                             oCon.Open(.cmbDSN.Text, .txtUserID.Text, .txtPassword.Text)
                             ' Closing brackets are doubled so the name stays inside the brackets;
@@ -74,7 +75,10 @@ Partial Public Class frmRptOptions
                             ep.SetError(txtTableName, "A table with this name already exists in the selected datasource")
                             txtTableName.Focus()
                             Exit Sub
-                        Catch : End Try
+                        Catch
+                        Finally
+                            If oCon IsNot Nothing AndAlso oCon.State = ADODB.ObjectStateEnum.adStateOpen Then oCon.Close()
+                        End Try
                     End If
                 End With
             Case "text"
