@@ -201,9 +201,8 @@ Public Class frmSMTPServers
                 SQL = "UPDATE SMTPServers SET IsBackup = 0 WHERE SMTPID = " & oItem.Tag
             End If
 
-            ' Any error from the write is caught and ignored, and the checkbox keeps its new
-            ' state.
-            clsMarsData.WriteData(SQL, True, False)
+            ' WriteData shows its own error; when the write fails the checkbox keeps its old state.
+            If clsMarsData.WriteData(SQL, True, False) = False Then e.NewValue = e.CurrentValue
         Catch : End Try
 
     End Sub
