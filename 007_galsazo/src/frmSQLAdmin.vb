@@ -35,7 +35,9 @@ ByVal password As String) As Boolean
 
                 oCon.Close()
 
-            Catch
+            Catch ex As Exception
+                cmdGo.Enabled = False
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
         Else
             cmdGo.Enabled = False
@@ -85,7 +87,11 @@ ByVal password As String) As Boolean
 
         sName = ReadTextFromFile(sAppPath & "briletec.sql")
 
-        If sName.Length = 0 Then Return False
+        If sName.Length = 0 Then
+            oConn.Close()
+            MarsCommon.AppStatus(False)
+            Return False
+        End If
 
         Dim Arr() As String = Split(sName, "GO")
         Dim s As String
@@ -99,6 +105,8 @@ ByVal password As String) As Boolean
                     If ex.Message.IndexOf("There is already an object named") = -1 Then
                         _ErrorHandle(ex.Message, Err.Number, System.Reflection. _
     MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
+                        oConn.Close()
+                        MarsCommon.AppStatus(False)
                         Return False
                     End If
                 End Try
@@ -140,6 +148,7 @@ ByVal password As String) As Boolean
         Dim sVal As Object
         Dim sValue As String
         Dim sCmd As String
+        Dim bRowsOK As Boolean = True
 
         Try
             If sLivePath.Length = 0 Then
@@ -190,7 +199,7 @@ ByVal password As String) As Boolean
                     Try
                         s = s.Replace("DEFAULT 0", String.Empty)
                         s = s.ToLower.Replace("[int]", "int").Replace("[varchar]", "varchar").Replace("[text]", "text").Replace("[datetime]", "datetime").Replace("[float]", "float")
-                        s = s.ToLower.Replace("null", "")
+                        s = System.Text.RegularExpressions.Regex.Replace(s.ToLower, "\b(not\s+)?null\b", "")
                         oConn.Execute(s)
                     Catch ex As Exception
                         If ex.Message.IndexOf("There is already an object named") = -1 Then
@@ -259,7 +268,7 @@ ByVal password As String) As Boolean
     oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
 
                                 Try
-                                    Dim i As Integer = Integer.Parse(sVal)
+                                    Dim i As Double = Double.Parse(sVal)
                                 Catch ex As Exception
                                     sVal = 0
                                 End Try
@@ -277,7 +286,9 @@ ByVal password As String) As Boolean
 
                         Try
                             oConn.Execute(sCmd)
-                        Catch : End Try
+                        Catch
+                            bRowsOK = False
+                        End Try
 
                         oRs.MoveNext()
                     Loop
@@ -302,11 +313,13 @@ ByVal password As String) As Boolean
                 Application.Exit()
             End If
 
-            Return True
+            Return bRowsOK
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, System.Reflection. _
 MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             Return False
+        Finally
+            If oConn.State <> ObjectStateEnum.adStateClosed Then oConn.Close()
         End Try
     End Function
 
@@ -376,7 +389,7 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adTinyInt Or _
 oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
 
                             Try
-                                Dim i As Integer = Integer.Parse(sVal)
+                                Dim i As Double = Double.Parse(sVal)
                             Catch ex As Exception
                                 sVal = 0
                             End Try
@@ -404,12 +417,15 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
             Next
         End With
 
+        oConnection.Close()
+
         UI.BusyProgress(0, "Ready", True)
 
         Return True
     End Function
 
     Private Sub cmdGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGo.Click
+        Dim bSchedulerStopped As Boolean = False
         Try
 
 
@@ -428,6 +444,7 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
             If sResult = Windows.Forms.DialogResult.No Then Return
 
             clsServiceController.itemGlobal.StopScheduler()
+            bSchedulerStopped = True
 
             cmdGo.Enabled = False
             cmdTest.Enabled = False
@@ -465,6 +482,7 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
                 Process.Start(sAppPath & "briletec.exe")
 
                 clsServiceController.itemGlobal.StartScheduler()
+                bSchedulerStopped = False
 
                 End
             End If
@@ -480,6 +498,7 @@ MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             cmdCancel.Enabled = True
 
             MarsCommon.AppStatus(False)
+            If bSchedulerStopped Then clsServiceController.itemGlobal.StartScheduler()
         End Try
         Return
     End Sub
@@ -544,10 +563,12 @@ MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
         "MAXSIZE = 25MB, " & vbCrLf & _
         "FILEGROWTH = 5MB )"
 
-            oConn.Execute(sCmd)
-
-            'close the connection
-            oConn.Close()
+            Try
+                oConn.Execute(sCmd)
+            Finally
+                'close the connection
+                oConn.Close()
+            End Try
 
             _Delay(5)
 
