@@ -268,9 +268,9 @@ Partial Public Class frmSingleProp
 									.optIgnore.Checked = True
 							End Select
 						End With
-
-						oRs.Close()
 					End If
+
+					oRs.Close()
 				Catch ex As Exception
 					_ErrorHandle(ex.Message, Err.Number, "frmSingleProp.EditSchedule", _GetLineNumber(ex.StackTrace), "", False)
 				End Try
@@ -484,6 +484,8 @@ Partial Public Class frmSingleProp
 							' parameter's value then chooses the mode below.
 							cmbKey.Text = oRs("keyparameter").Value
 						End If
+
+						oRs.Close()
 					End If
 
 					For Each item As ListViewItem In lsvParameters.Items
