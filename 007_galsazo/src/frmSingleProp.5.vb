@@ -251,9 +251,13 @@ Partial Public Class frmSingleProp
         For Each oItem In Me.lsvParameters.Items
 
             If oItem.Text = Me.cmbKey.Text Then
-                ' No sub-item is added here, so the key row needs an existing second column, as
-                ' rows built by cmdRequery_Click have.
-                oItem.SubItems(1).Text = sVal
+                ' A key row without a second column gets one added, as rows seeded by
+                ' cmdParameters_Click have none.
+                Try
+                    oItem.SubItems(1).Text = sVal
+                Catch
+                    oItem.SubItems.Add(sVal)
+                End Try
 
                 SQL = "UPDATE ReportParameter SET ParValue = '" & _
                         SQLPrepare(sVal) & "' WHERE ReportID = " & _
@@ -406,10 +410,11 @@ Partial Public Class frmSingleProp
                     oRs.MoveNext()
                 Loop
 
-                ' The recordset is closed only when the loop ends normally; an exception goes
-                ' straight to the handler.
+                ' The recordset is closed here when the loop ends normally; on an exception the
+                ' handler closes it.
                 oRs.Close()
             Catch ex As Exception
+                If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
                 _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
             End Try
         End If
@@ -481,6 +486,7 @@ Partial Public Class frmSingleProp
         If MessageBox.Show("Requery the report for parameters? This is will delete your stored parameter values and custom record selection formula", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
             Me.lsvParameters.Items.Clear()
+            If Me.IsDynamic = True Then Me.cmbKey.Items.Clear()
             clsMarsData.WriteData("DELETE FROM ReportParameter WHERE ReportID =" & CInt(Me.txtID.Text))
 
             For I = 1 To oRpt.ParameterFields.Count
