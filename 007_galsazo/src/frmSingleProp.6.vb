@@ -15,8 +15,9 @@ Partial Public Class frmSingleProp
 
 
 
+        Dim oCon As ADODB.Connection = New ADODB.Connection
+
         Try
-            Dim oCon As ADODB.Connection = New ADODB.Connection
 
             If cmbValue.Text = "<Advanced>" Then
                 Dim SQL As String = "SELECT * FROM DynamicLink WHERE ReportID= " & Me.txtID.Text
@@ -74,6 +75,8 @@ Partial Public Class frmSingleProp
             oRes._ShowResults(oRs)
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), SQLString, False)
+        Finally
+            If oCon.State = ADODB.ObjectStateEnum.adStateOpen Then oCon.Close()
         End Try
     End Sub
 
