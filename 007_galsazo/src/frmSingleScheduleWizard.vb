@@ -571,17 +571,19 @@ Public Class frmSingleScheduleWizard
 
             Success = clsMarsData.WriteData(SQL, True, False)
 
-            ' Schedule options saved during the wizard under ScheduleID 99999 are moved to the new
-            ' schedule.
-            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & iScheduleID & " WHERE ScheduleID = 99999", True, False)
-
             ' If the schedule insert fails, the report row just written is deleted so no report is
             ' left without a schedule.
             If Success = False Then
                 clsMarsData.WriteData("DELETE FROM ReportAttr WHERE ReportID = " & iReportID & " AND PackID = 0", True, False)
 
+                cmdFinish.Enabled = True
+                oErr.BusyProgress(0, "Ready", True)
                 Return
             End If
+
+            ' Schedule options saved during the wizard under ScheduleID 99999 are moved to the new
+            ' schedule.
+            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & iScheduleID & " WHERE ScheduleID = 99999", True, False)
 
             '5) update destination
             oErr.BusyProgress(75, "Saving destination data...", False)
@@ -596,6 +598,8 @@ Public Class frmSingleScheduleWizard
                 clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE ReportID = " & iReportID & " AND PackID = 0", True, False)
                 clsMarsData.WriteData("DELETE FROM ReportAttr WHERE ReportID = " & iReportID & " AND PackID = 0", True, False)
 
+                cmdFinish.Enabled = True
+                oErr.BusyProgress(0, "Ready", True)
                 Return
 
             End If
@@ -673,6 +677,10 @@ Public Class frmSingleScheduleWizard
                 clsMarsData.WriteData(SQL, True, False)
             End If
 
+        Else
+            cmdFinish.Enabled = True
+            oErr.BusyProgress(0, "Ready", True)
+            Return
         End If
 
         ' Report options left under 99999 are set to ReportID 0 rather than to the new report ID.
