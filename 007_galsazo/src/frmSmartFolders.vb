@@ -317,8 +317,8 @@ Private Sub frmSmartFolders_Load(ByVal eventSender As System.Object, ByVal event
         Dim oData As New clsMarsData
         Dim nCount As Integer = 1
 
-        ' The button stays disabled for the rest of the save and is re-enabled only when a
-        ' criterion insert fails.
+        ' The button stays disabled for the rest of the save and is re-enabled only when an
+        ' insert fails.
         cmdFinish.Enabled = False
 
         Dim items As ListViewItem
@@ -339,14 +339,17 @@ Private Sub frmSmartFolders_Load(ByVal eventSender As System.Object, ByVal event
             SQLPrepare(txtName.Text) & "','" & _
             SQLPrepare(txtDesc.Text) & "','" & _
             cmbAnyAll.Text & "','" & _
-            gUser & "'"
+            SQLPrepare(gUser) & "'"
 
         SQL = "INSERT INTO SmartFolders (" & sCols & ") VALUES (" & sVals & ")"
 
         ok = clsMarsData.WriteData(SQL, True, False)
 
         ' If the folder row cannot be written, no criteria are written either.
-        If ok = False Then Exit Sub
+        If ok = False Then
+            cmdFinish.Enabled = True
+            Exit Sub
+        End If
 
         sCols = "SmartDefID,SmartID,SmartColumn, SmartCriteria"
 
@@ -363,8 +366,9 @@ SQLPrepare(items.SubItems(1).Text) & "'"
             ok = clsMarsData.WriteData(SQL, True, False)
 
             If ok = False Then
-                ' On a failed criterion insert the parent SmartFolders row is deleted and the user
-                ' can press Finish again.
+                ' On a failed criterion insert the criteria already written and the parent
+                ' SmartFolders row are deleted and the user can press Finish again.
+                clsMarsData.WriteData("DELETE FROM SmartFolderAttr WHERE SmartID = " & ID, True, False)
                 clsMarsData.WriteData("DELETE FROM SmartFolders WHERE SmartID = " & ID, True, False)
                 cmdFinish.Enabled = True
                 Exit Sub
