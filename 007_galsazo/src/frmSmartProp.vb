@@ -265,7 +265,7 @@ Public Class frmSmartProp
         oRs = clsMarsData.GetData(SQL)
 
         ' Name, description and the Any/All choice are copied only when the folder row exists.
-        If oRs Is Nothing = False And oRs.EOF = False Then
+        If oRs Is Nothing = False AndAlso oRs.EOF = False Then
             txtName.Text = oRs("smartname").Value
             txtDesc.Text = oRs("smartdesc").Value
             cmbAnyAll.Text = oRs("smarttype").Value
@@ -273,7 +273,7 @@ Public Class frmSmartProp
 
         ' The destination control receives the folder name as its report title.
         UcDest.sReportTitle = txtName.Text
-        oRs.Close()
+        If oRs IsNot Nothing Then oRs.Close()
 
         SQL = "SELECT * FROM SmartFolderAttr WHERE SmartID =" & nID
 
@@ -302,8 +302,8 @@ Public Class frmSmartProp
 
             oRs = clsMarsData.GetData(SQL)
 
-            ' If the query returns Nothing, the method ends here and the dialog is never shown.
-            If oRs Is Nothing Then Exit Sub
+            ' If the query returns Nothing, the rest of this block is skipped.
+            If oRs Is Nothing Then Exit Try
 
             If oRs.EOF = False Then
 
@@ -382,15 +382,15 @@ Public Class frmSmartProp
             ' becomes 0.25.
             If UcScheduleUpdate.cmbRpt.Text = "" Then UcScheduleUpdate.cmbRpt.Text = 0.25
 
-            ' Overwrites the description taken from SmartFolders with the schedule's own. On a
-            ' recordset at EOF, ADO raises an error here, so the catch then skips UcDest.LoadAll.
-            txtDesc.Text = IsNull(oRs("description").Value)
+            ' Overwrites the description taken from SmartFolders with the schedule's own. Skipped
+            ' when no schedule row exists.
+            If oRs.EOF = False Then txtDesc.Text = IsNull(oRs("description").Value)
 
             UcDest.LoadAll()
 
         Catch : End Try
 
-        oRs.Close()
+        If oRs IsNot Nothing Then oRs.Close()
 
         Me.ShowDialog()
     End Sub
