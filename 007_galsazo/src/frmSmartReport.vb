@@ -127,6 +127,8 @@ Public Class frmSmartReport
                         Else
                             nRow(0) = "Single Schedule"
                         End If
+                    Else
+                        nRow(0) = "Single Schedule"
                     End If
 
                     oTemp.Close()
@@ -882,7 +884,10 @@ Public Class frmSmartReport
             myGrid.ReadOnly = True
 
 
-            oDS.WriteXml("c:\test.xml")
+            Try
+                oDS.WriteXml("c:\test.xml")
+            Catch
+            End Try
 
             myGrid.ParentRowsVisible = False
             ' Built over the bound table so preview and print page through the same rows the grid
@@ -901,6 +906,9 @@ Public Class frmSmartReport
 
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, MarsCommon._GetLineNumber(ex.StackTrace))
+        Finally
+            If Not oNewCon Is Nothing Then oNewCon.Dispose()
+            If Not oConn Is Nothing Then oConn.Dispose()
         End Try
 
     End Function
@@ -1222,15 +1230,15 @@ Public Class frmSmartReport
                     sNewDesName = sNewDesName & sDateTimeFormat & sExt
 
 
-                    ' The written file is renamed only when the name differs; an existing file of
-                    ' the new name is deleted first, because File.Move throws when the target
-                    ' exists.
+                    ' The written file is copied to the new name only when the name differs; an
+                    ' existing file of the new name is deleted first, because File.Copy throws when
+                    ' the target exists.
                     If sOutPut <> MarsCommon.GetDirectory(sOutPut) & sNewDesName Then
                         If IO.File.Exists(MarsCommon.GetDirectory(sOutPut) & sNewDesName) = True Then
                             IO.File.Delete(MarsCommon.GetDirectory(sOutPut) & sNewDesName)
                         End If
 
-                        IO.File.Move(sOutPut, MarsCommon.GetDirectory(sOutPut) & sNewDesName)
+                        IO.File.Copy(sOutPut, MarsCommon.GetDirectory(sOutPut) & sNewDesName)
                     End If
 
                     'encrypt
@@ -1258,15 +1266,18 @@ Public Class frmSmartReport
                     sVal = oPGP.EncryptFile(sFile, nDestination)
 
                     If sVal(0) = False Then
+                        oRs.Close()
                         Return False
                     Else
                         sFile = sFile & sVal(1)
                     End If
 
+                    bEncrypt = False
+
                     Try
 
                         ' Zipping replaces sFile with the archive path; any error in this block is
-                        ' swallowed and the earlier file is sent.
+                        ' swallowed and the earlier file is sent, unless the zip was to be encrypted.
                         If oRs("compress").Value = 1 And sFile.Length > 0 Then
                             Dim zipPassword As String = ""
 
@@ -1284,6 +1295,7 @@ Public Class frmSmartReport
                             sFile = oReports.ZipFiles(sType, sTemp, sFile, bEncrypt, zipPassword)
                         End If
                     Catch
+                        If bEncrypt = True Then Throw
                     End Try
 
                     oMsg = New clsMarsMessaging
@@ -1328,6 +1340,7 @@ Public Class frmSmartReport
                             End If
                         Case "disk"
                             Dim sName As String
+                            Dim sTargets As String
                             Dim oSys As clsSystemTools
                             Dim s() As String
 
@@ -1353,13 +1366,13 @@ Public Class frmSmartReport
                             ' The copy keeps the final file name, including any encryption suffix
                             ' or zip extension.
                             sName = MarsCommon.ExtractFileName(sFile)
-                            sOutPut = oParse.ParseString(oRs("outputpath").Value, False, False)
+                            sTargets = oParse.ParseString(oRs("outputpath").Value, False, False)
 
                             oSys = New clsSystemTools
 
                             ' Several target folders can be stored in one value separated by "|";
                             ' empty pieces are skipped.
-                            s = sOutPut.Split("|")
+                            s = sTargets.Split("|")
 
                             For Each sPath As String In s
                                 If sPath.Length > 0 Then
@@ -1379,14 +1392,16 @@ Public Class frmSmartReport
                                         IO.File.Copy(sFile, sPath & sName, True)
                                     Catch ex As Exception
                                         ' Only error number 57 triggers ending every process named
-                                        ' "excel" and one retry; other copy errors are ignored and
-                                        ' the loop goes on.
+                                        ' "excel" and one retry; other copy errors are raised again
+                                        ' and end the run.
                                         If Err.Number = 57 Then
                                             For Each p As Process In Process.GetProcessesByName("excel")
                                                 p.Kill()
                                             Next
 
                                             IO.File.Copy(sFile, sPath & sName, True)
+                                        Else
+                                            Throw
                                         End If
                                     End Try
 
