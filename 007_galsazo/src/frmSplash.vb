@@ -196,6 +196,8 @@ Public Class frmSplash
                     Me.CloseInStyle()
                     Me.IsValidated = False
                 End If
+
+                oRs.Close()
             Else
                 Dim msgResponse As Windows.Forms.DialogResult = MessageBox.Show(sMsg, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
 
