@@ -60,8 +60,9 @@ Public Class frmSubReportLogin
                 If .txtUserID.Text.Length > 0 Then .chkLogin.Checked = True
             End With
 
-            Rs.Close()
         End If
+
+        Rs.Close()
 
         UserCancel = True
         Me.ShowDialog()
@@ -71,7 +72,7 @@ Public Class frmSubReportLogin
 
         ' Once the dialog is confirmed, the old row is always deleted, so pressing OK with the
         ' login box unchecked removes any stored login.
-        SQL = "DELETE FROM SubReportLogin WHERE SubName LIKE '" & SQLPrepare(SubName) & "' AND" & _
+        SQL = "DELETE FROM SubReportLogin WHERE SubName = '" & SQLPrepare(SubName) & "' AND" & _
         " ReportID = " & nReportId
 
         clsMarsData.WriteData(SQL, True, False)
