@@ -134,7 +134,7 @@ Public Class frmSubReports
         ' the whole requery; no new values are asked for here.
         If ans = Windows.Forms.DialogResult.Yes Then
             clsMarsData.WriteData("DELETE FROM SubReportParameters WHERE ReportID =" & Me.ReportID & " AND" & _
-            " SubName LIKE '" & SQLPrepare(Me.lsvSubReports.SelectedItems(0).Text) & "'", True, False)
+            " SubName = '" & SQLPrepare(Me.lsvSubReports.SelectedItems(0).Text) & "'", True, False)
 
             MessageBox.Show("The parameters for the subreport have been requeried. You may enter new values now", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
