@@ -21,8 +21,6 @@ Partial Public Class frmSystemMonitor
         MdiParent = oMain
         Application.DoEvents()
 
-        ScheduleMonitor()
-
         FormatForWinXP(Me)
 
         cmbFilter.Text = "None"
@@ -60,7 +58,7 @@ Partial Public Class frmSystemMonitor
                     sGroup.Anchor = AnchorStyles.Bottom
                     sGroup.Anchor = AnchorStyles.Left
 
-                    sGroup.Anchor = AnchorStyles.Right
+                    sGroup.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 End If
             Next
         Catch ex As Exception : End Try
@@ -107,6 +105,8 @@ Partial Public Class frmSystemMonitor
 
         ' From here on, the three refresh methods actually run.
         IsLoaded = True
+
+        ScheduleMonitor()
     End Sub
 
 
@@ -193,7 +193,7 @@ Partial Public Class frmSystemMonitor
                     With lsvItem.SubItems
                         .Add(Convert.ToString(oRs("entrydate").Value))
                         ' IsNull turns a null machine name or status into an empty string for
-                        ' report rows; package rows below add the raw values.
+                        ' report rows and for the package rows below.
                         .Add(IsNull(oRs("pcname").Value, ""))
                         .Add(IsNull(oRs("status").Value, ""))
                     End With
@@ -227,8 +227,8 @@ Partial Public Class frmSystemMonitor
 
                     With lsvItem.SubItems
                         .Add(Convert.ToString(oRs("entrydate").Value))
-                        .Add(oRs("pcname").Value)
-                        .Add(oRs("status").Value)
+                        .Add(IsNull(oRs("pcname").Value, ""))
+                        .Add(IsNull(oRs("status").Value, ""))
                     End With
 
                     Me.lsvTaskManager.Items.Add(lsvItem)
@@ -403,19 +403,19 @@ Partial Public Class frmSystemMonitor
                         ' SendWait row.
                         .Tag = oRs("queuenumber").Value
                         With .SubItems
-                            .Add(oRs("addresses").Value)
-                            .Add(oRs("sendcc").Value)
-                            .Add(oRs("subject").Value)
+                            .Add(IsNull(oRs("addresses").Value, ""))
+                            .Add(IsNull(oRs("sendcc").Value, ""))
+                            .Add(IsNull(oRs("subject").Value, ""))
                             .Add(Convert.ToString(oRs("lastattempt").Value))
-                            .Add(oRs("lastresult").Value)
+                            .Add(IsNull(oRs("lastresult").Value, ""))
                         End With
                     End With
 
                     oRs.MoveNext()
                 Loop
-            End If
 
-            oRs.Close()
+                oRs.Close()
+            End If
 
             oData.DisposeRecordset(oRs)
         Catch ex As Exception
@@ -470,10 +470,10 @@ Partial Public Class frmSystemMonitor
             End If
 
             oData.DisposeRecordset(oRs)
-
-            Me.lsvLog.EndUpdate()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            Me.lsvLog.EndUpdate()
         End Try
 
     End Sub
