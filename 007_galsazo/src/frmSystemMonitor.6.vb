@@ -184,7 +184,7 @@ Partial Public Class frmSystemMonitor
 
                         'remove task from task manager
                         If Log = True Then
-                            oSchedule.SetScheduleHistory(False, "User remove schedule from queue", 0, nID, 0, 0)
+                            oSchedule.SetScheduleHistory(False, "User remove schedule from queue", 0, 0, nID, 0)
                         End If
 
                         ' Automation entries are keyed by AutoID in both queue tables.
@@ -270,13 +270,13 @@ Partial Public Class frmSystemMonitor
                 oRs.MoveNext()
             Loop
 
-            Me.lsvDefer.EndUpdate()
-
             ' If any read fails, the error goes to _ErrorHandle and the list keeps the rows added
             ' so far.
-            oRs.Close()
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            Me.lsvDefer.EndUpdate()
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Sub
 
@@ -322,6 +322,8 @@ Partial Public Class frmSystemMonitor
         Dim oUI As New clsMarsUI
 
         For Each lsv As ListViewItem In Me.lsvDefer.SelectedItems
+            nReportID = 0
+            nPackID = 0
             oUI.BusyProgress(60, "Performing the requested action", False)
 
             ' Joins the deferred row to its destination to learn which report or package owns it.
@@ -383,6 +385,7 @@ Partial Public Class frmSystemMonitor
             Else
                 ' The failure details come from the gError fields. The history entry is written
                 ' against the report id only.
+                oUI.BusyProgress(0, "Ready", True)
                 _ErrorHandle(gErrorDesc, gErrorNumber, gErrorSource, gErrorLine, "", False)
                 oSchedule.SetScheduleHistory(False, gErrorDesc & " [" & gErrorNumber & "]", nReportID, 0, 0, 0)
             End If
