@@ -544,8 +544,8 @@ Partial Public Class frmSystemMonitor
     End Sub
 
     ''' <summary>
-    ''' After confirmation, deletes crderror.log from the application folder. Any error from the
-    ''' delete is swallowed, and the displayed log is emptied either way.
+    ''' After confirmation, deletes crderror.log from the application folder. If the delete fails,
+    ''' the error is shown and the displayed log is kept.
     ''' </summary>
     Private Sub cmdErrorLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdErrorLog.Click
         If MessageBox.Show("Clear the entire error log? This cannot be undone.", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -553,7 +553,10 @@ Partial Public Class frmSystemMonitor
                 File.Delete(sAppPath & "crderror.log")
 
 
-            Catch : End Try
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
 
             txtErrorLog.Text = String.Empty
         End If
@@ -626,6 +629,7 @@ Partial Public Class frmSystemMonitor
                                     clsMarsAudit._LogAudit(oItem.Text, clsMarsAudit.ScheduleType.SINGLES, clsMarsAudit.AuditAction.EXECUTE)
                                 End If
                             End If
+                            oRs.Close()
                         End If
                     ' Packages are registered with the task manager using 0 as the report id and
                     ' the package id in the third position, then run.
