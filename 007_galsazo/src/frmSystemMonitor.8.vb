@@ -178,7 +178,10 @@ Partial Public Class frmSystemMonitor
 
                 If oTemp Is Nothing Then GoTo GetNext
 
-                If oTemp.EOF = True Then GoTo GetNext
+                If oTemp.EOF = True Then
+                    oTemp.Close()
+                    GoTo GetNext
+                End If
 
                 sTemp = oTemp(0).Value
 
