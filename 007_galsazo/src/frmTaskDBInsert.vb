@@ -313,7 +313,7 @@ Partial Public Class frmTaskDBInsert
         oRs = clsMarsData.GetData(sSQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
         If oRs Is Nothing Then Exit Sub
-        If oRs.EOF = True Then Exit Sub
+        If oRs.EOF = True Then oRs.Close() : Exit Sub
 
         Me.txtName.Text = oRs.Fields("taskname").Value
 
@@ -413,7 +413,7 @@ Partial Public Class frmTaskDBInsert
         Dim oControl As Object = Me.ActiveControl
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
-            oControl.SelectAll()
+            oControl.Undo()
 
         End If
     End Sub
@@ -424,7 +424,8 @@ Partial Public Class frmTaskDBInsert
         Dim oControl As Object = Me.ActiveControl
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
-            oControl.SelectAll()
+            Clipboard.SetText(oControl.SelectedText)
+            oControl.SelectedText = ""
 
         End If
     End Sub
@@ -435,7 +436,7 @@ Partial Public Class frmTaskDBInsert
         Dim oControl As Object = Me.ActiveControl
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
-            oControl.SelectAll()
+            Clipboard.SetText(oControl.SelectedText)
 
         End If
     End Sub
@@ -446,7 +447,7 @@ Partial Public Class frmTaskDBInsert
         Dim oControl As Object = Me.ActiveControl
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
-            oControl.SelectAll()
+            oControl.SelectedText = Clipboard.GetText()
 
         End If
     End Sub
@@ -457,7 +458,7 @@ Partial Public Class frmTaskDBInsert
         Dim oControl As Object = Me.ActiveControl
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
-            oControl.SelectAll()
+            oControl.SelectedText = ""
 
         End If
 
