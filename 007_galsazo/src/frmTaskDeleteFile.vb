@@ -29,7 +29,7 @@ Public Class frmTaskDeleteFile
 
         With ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         sArr = ofd.FileNames
@@ -167,7 +167,7 @@ Public Class frmTaskDeleteFile
             Dim sFile As String
 
             For Each sFile In s
-                Me.lsvFiles.Items.Add(sFile)
+                If sFile <> "" Then Me.lsvFiles.Items.Add(sFile)
             Next
         End If
 
