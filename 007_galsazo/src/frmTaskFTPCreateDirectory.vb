@@ -133,7 +133,7 @@ Public Class frmTaskFTPCreateDirectory
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
         ' The form is filled only when the row exists; otherwise it opens empty.
-        If oRs Is Nothing = False And oRs.EOF = False Then
+        If oRs Is Nothing = False AndAlso oRs.EOF = False Then
             Me.txtName.Text = oRs("taskname").Value
             Me.txtDirectory.Text = oRs("programpath").Value
 
@@ -167,7 +167,7 @@ Public Class frmTaskFTPCreateDirectory
 
         End If
 
-        oRs.Close()
+        If oRs Is Nothing = False Then oRs.Close()
 
         UserCancel = True
         Me.ShowDialog()
