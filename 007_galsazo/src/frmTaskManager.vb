@@ -34,7 +34,7 @@ Public Class frmTaskManager
             System.IO.Directory.CreateDirectory(sAppPath & "Tasks")
         End If
 
-        Files = System.IO.Directory.GetFiles(sAppPath & "Tasks")
+        Files = System.IO.Directory.GetFiles(sAppPath & "Tasks", "*.xml")
 
         For Each f In Files
             lsv = New ListViewItem
@@ -64,7 +64,10 @@ Public Class frmTaskManager
 
         tasks = clsMarsData.GetXML(lsvTasks.SelectedItems(0).Tag)
 
-        If tasks Is Nothing Then Return
+        If tasks Is Nothing Then
+            ToolTip1.SetToolTip(Me.lsvTasks, String.Empty)
+            Return
+        End If
 
         Do While tasks.EOF = False
             ' Each task adds a line such as "- type: name". The tooltip belongs to the whole list,
@@ -102,12 +105,17 @@ Public Class frmTaskManager
             Return
         End If
 
-        Dim lsv As ListViewItem = lsvTasks.SelectedItems(0)
+        Dim lsv As ListViewItem = lsvTasks.Items(e.Item)
 
         ' The file is moved before Tag changes, so Tag only takes the new path once the move has
         ' succeeded.
-        System.IO.File.Move(lsv.Tag, sAppPath & "Tasks\" & e.Label & ".xml")
-        lsv.Tag = sAppPath & "Tasks\" & e.Label & ".xml"
+        Try
+            System.IO.File.Move(lsv.Tag, sAppPath & "Tasks\" & e.Label & ".xml")
+            lsv.Tag = sAppPath & "Tasks\" & e.Label & ".xml"
+        Catch ex As Exception
+            e.CancelEdit = True
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
 
     Private Sub mnuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelete.Click
