@@ -62,7 +62,7 @@ Public Class frmTaskPrint
 
         With ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
 
         s = ofd.FileNames
@@ -170,7 +170,7 @@ Public Class frmTaskPrint
             FileList = oRecord("filelist").Value
 
             For Each Item As String In FileList.Split("|")
-                Me.lsvFiles.Items.Add(Item)
+                If Item <> "" Then Me.lsvFiles.Items.Add(Item)
             Next
         End If
 
