@@ -96,7 +96,7 @@ Public Class frmTaskRunSchedule
 
         ' The stored Subject and PauseInt are joined back into the "Subject:PauseInt" Tag form so
         ' that FindNode can reselect the task's schedule in the rebuilt tree.
-        If oData Is Nothing = False And oData.EOF = False Then
+        If oData Is Nothing = False AndAlso oData.EOF = False Then
             pauseInt = oData.Fields("pauseint").Value
             Subject = oData.Fields("subject").Value
             txtName.Text = oData.Fields("taskname").Value
@@ -115,7 +115,7 @@ Public Class frmTaskRunSchedule
         End If
 
         ' Runs whether or not a row was found.
-        oData.Close()
+        If oData Is Nothing = False Then oData.Close()
 
         UserCancel = True
         Me.ShowDialog()
