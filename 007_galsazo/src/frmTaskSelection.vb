@@ -85,7 +85,7 @@ Public Class frmTaskSelection
     Private Sub tvTaskTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvTaskTypes.DoubleClick
         ' Group nodes such as "General", "FTP" or "Table" have children and are ignored, so
         ' double-clicking one only expands or collapses it.
-        If tvTaskTypes.SelectedNode.GetNodeCount(False) = 0 Then
+        If tvTaskTypes.SelectedNode IsNot Nothing AndAlso tvTaskTypes.SelectedNode.GetNodeCount(False) = 0 Then
 
             ' Dispatch is on the lowercased display text, so "Execute SQL Script (from file)"
             ' matches "execute sql script (from file)". Renaming a node in the designer without
