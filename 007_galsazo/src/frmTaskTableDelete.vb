@@ -141,6 +141,8 @@ Partial Public Class frmTaskTableDelete
                     oUI.SetTaskRunWhen(nTaskID)
                 End If
 
+            Else
+                oRs.Close()
             End If
         End If
 
