@@ -221,6 +221,8 @@ Public Class frmTaskTableModify
             Dim oTask As New frmTaskRunWhen
 
             If ShowAfter = True Then oTask.SetTaskRunWhen(nTaskID)
+        ElseIf Not oRs Is Nothing Then
+            oRs.Close()
         End If
     End Sub
 
