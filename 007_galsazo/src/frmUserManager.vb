@@ -209,7 +209,10 @@ Partial Public Class frmUserManager
                 _NeedUpgrade(gEdition.ENTERPRISEPROPLUS)
                 Return
             End If
-        Catch : End Try
+        Catch
+        Finally
+            If oRs Is Nothing = False Then oRs.Close()
+        End Try
 
         Dim oText As TextBox
 
@@ -222,7 +225,7 @@ Partial Public Class frmUserManager
                 oText.ReadOnly = False
 
                 Me.cmbRole.Enabled = True
-                Me.cmbRole.Text = "Users"
+                Me.cmbRole.Text = "User"
             End If
         Next
         ' The cleared boxes have fired TextChanged and enabled Apply, so the blank form is ready
@@ -321,7 +324,7 @@ Partial Public Class frmUserManager
             Me.cmdPermit.Enabled = True
         End If
         Me.cmdAddUser.Enabled = True
-        Me.cmdRemove.Enabled = True
+        Me.cmdRemove.Enabled = (Me.txtUserID.Text.ToLower <> gUser.ToLower)
     End Sub
 
     Private Sub cmdAbandon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAbandon.Click
@@ -343,7 +346,7 @@ Partial Public Class frmUserManager
             Me.cmdPermit.Enabled = True
         End If
         Me.cmdAddUser.Enabled = True
-        Me.cmdRemove.Enabled = True
+        Me.cmdRemove.Enabled = (Me.txtUserID.Text.ToLower <> gUser.ToLower)
     End Sub
 
     ''' <summary>
@@ -577,7 +580,7 @@ Partial Public Class frmUserManager
         ElseIf Me.cmbNTUser.Text.Length = 0 Then
 
             Me.ep.SetError(Me.cmbNTUser, "Please provide the Windows User name")
-            Me.cmbNTDomain.Focus()
+            Me.cmbNTUser.Focus()
             Exit Sub
         ElseIf Me.cmbNTRole.Text.Length = 0 Then
 
