@@ -60,9 +60,9 @@ Public Class frmUserTips
 
         Dim values() As String = tips.Split(sep)
 
-        ' The upper bound is the exclusive maximum, so "a|b|c" yields 0 or 1 and the final segment
-        ' is never shown.
-        Dim tip As String = values(GetTipNumber(values.GetUpperBound(0), currentVal))
+        ' The tip count is the exclusive maximum, so "a|b|c" yields 0, 1 or 2 and every segment
+        ' can be shown.
+        Dim tip As String = values(GetTipNumber(values.Length, currentVal))
 
         Return tip
     End Function
