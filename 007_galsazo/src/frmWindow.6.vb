@@ -536,7 +536,7 @@ Partial Public Class frmWindow
                     Dim oAuto As New frmAutoProp
 
                     oAuto.EditSchedule(ID)
-                Case "packaged report"
+                Case "packed report"
                     Dim oRpt As New frmPackedReport
 
                     oRpt.EditReport(ID)
