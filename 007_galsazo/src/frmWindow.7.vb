@@ -81,6 +81,7 @@ Partial Public Class frmWindow
         ' the item's display text becomes the proposed package name.
         nReportid = Me.lsvWindow.SelectedItems(0).Tag.Split(":")(1)
         sPackage = Me.lsvWindow.SelectedItems(0).Text
+        Dim sOldTitle As String = Me.lsvWindow.SelectedItems(0).Text
         sWhere = " WHERE ReportID =" & nReportid
 
         ' Every email destination of the report is checked, and a single row with Embed = 1 blocks
@@ -205,6 +206,7 @@ CleanUp:
         clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID =" & PackID)
         'clean up the report attributes
         clsMarsData.WriteData("UPDATE ReportAttr SET PackID =0 WHERE ReportID =" & nReportid)
+        clsMarsData.MakeCommand("UPDATE ReportAttr SET ReportTitle = ? WHERE ReportID = ?", sOldTitle, nReportid).Execute(Nothing)
         'clean up the schedule attributes
         clsMarsData.WriteData("UPDATE ScheduleAttr SET PackID =0, ReportID =" & nReportid & " WHERE PackID = " & PackID)
         'clean up the packaged report attributes
@@ -264,7 +266,7 @@ CleanUp:
                 sReportTitle = oRs("reporttitle").Value
                 ' The package title carries an order prefix, so the part after the first colon
                 ' becomes the schedule name, e.g. "2:Sales" gives "Sales".
-                sReportTitle = sReportTitle.Split(":")(1)
+                sReportTitle = sReportTitle.Substring(sReportTitle.IndexOf(":") + 1)
 
                 ' The new parent folder is read from the selected tree node's tag for every
                 ' report.
@@ -277,6 +279,8 @@ CleanUp:
                     sReportTitle = InputBox("Please provide a new name for the single schedule", Application.ProductName, sReportTitle & "1")
 
                     If sReportTitle.Length = 0 Then
+                        oRs.Close()
+                        oUI.BusyProgress(, , True)
                         Return
                     End If
                 Loop
@@ -442,6 +446,9 @@ CleanUp:
         Catch ex As Exception
             ' Any error in the loop is reported with the method name and the line from the stack
             ' trace; rows already written are not rolled back.
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+            If oRs1 IsNot Nothing AndAlso oRs1.State = ADODB.ObjectStateEnum.adStateOpen Then oRs1.Close()
+            oUI.BusyProgress(, , True)
             _ErrorHandle(ex.Message, Err.Number, "frmWindow.mnuSplitPackage_Click", _GetLineNumber(ex.StackTrace))
         End Try
     End Sub
