@@ -272,10 +272,10 @@ Partial Public Class frmWindow
             _ErrorHandle(ex.Message, Err.Number, System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
         End Try
         ' Cleanup clears the drag highlight, removes the selection and reselects the node saved in
-        ' m_node, which needs m_node to have been set by ItemDrag or DragEnter.
+        ' m_node by ItemDrag or DragEnter, if one was selected then.
         ResetTreeviewNodeColor()
         Me.tvFolders.SelectedNode = Nothing
-        oUI.FindNode(m_node.Tag, Me.tvFolders, Nothing)
+        If m_node IsNot Nothing Then oUI.FindNode(m_node.Tag, Me.tvFolders, Nothing)
     End Sub
 
     Private Sub tvFolders_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tvFolders.DragOver
@@ -327,7 +327,7 @@ Partial Public Class frmWindow
         ' node; m_node is used after the drop to restore the selection.
         m_node = tvFolders.SelectedNode
 
-        Console.WriteLine(m_node.Text)
+        If m_node IsNot Nothing Then Console.WriteLine(m_node.Text)
 
         tvFolders.SelectedNode = Nothing
 
@@ -518,7 +518,10 @@ Partial Public Class frmWindow
 
         ' A missing recordset or no matching row ends the handler without any message.
         If oRs Is Nothing Then Exit Sub
-        If oRs.EOF = True Then Exit Sub
+        If oRs.EOF = True Then
+            oRs.Close()
+            Exit Sub
+        End If
 
         sTEventType = oRs("eventtype").Value
 
@@ -529,6 +532,7 @@ Partial Public Class frmWindow
                 search2 = IsNull(oRs("search2").Value, "")
                 filepath = IsNull(oRs("filepath").Value, "")
                 popserver = IsNull(oRs("popserver").Value, "")
+                oRs.Close()
                 Dim oEvent As New clsMarsEvent
 
                 ' CacheData receives the item text, search2, search1 and filepath in that order;
@@ -539,6 +543,7 @@ Partial Public Class frmWindow
                     MessageBox.Show("Database snapshot recreated successfully!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Case Else
+                oRs.Close()
                 MessageBox.Show("The selected action is not valid for this type of Event-Based Schedule", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
         End Select
