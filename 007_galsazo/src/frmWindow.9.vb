@@ -70,6 +70,8 @@ Partial Public Class frmWindow
             SQL(0) = "SELECT * FROM (ReportAttr INNER JOIN ScheduleHistory ON ReportAttr.ReportID = ScheduleHistory.ReportID) " & _
                 "INNER JOIN ScheduleAttr ON ReportAttr.ReportID = ScheduleAttr.ReportID WHERE Success =0 AND " & _
                 "DATEDIFF([d], [CurrentDate],EntryDate) = 0"
+        Else
+            Return
         End If
 
         ' Fills in the placeholders to suit the connection type. For "DAT", "DATEDIFF([d],
