@@ -217,6 +217,7 @@ Partial Class ucBursting
         Me.Size = New System.Drawing.Size(392, 392)
         Me.GroupBox1.ResumeLayout(False)
         Me.Panel1.ResumeLayout(False)
+        CType(Me.crp, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
