@@ -136,9 +136,14 @@ Public Class ucConditions
             Return
         End If
 
-        ' Puts the new condition after the existing rows. For example, with three rows listed the
-        ' new one gets OrderID 4.
+        ' Puts the new condition after the existing rows, one past the highest stored OrderID for
+        ' this event, or at 1 when none is stored.
         nOrderID = lsvConditions.Items.Count + 1
+        Dim oMaxRs As ADODB.Recordset = clsMarsData.GetDataWith("SELECT MAX(OrderID) FROM EventConditions WHERE EventID = ?", nEventID)
+        If Not oMaxRs Is Nothing Then
+            If oMaxRs.EOF = False AndAlso Not IsDBNull(oMaxRs(0).Value) Then nOrderID = CInt(oMaxRs(0).Value) + 1
+            oMaxRs.Close()
+        End If
 
         Select Case mnu.Text.ToLower
             Case "database record exists"
@@ -323,7 +328,10 @@ Public Class ucConditions
 
         If oRs Is Nothing Then Return
 
-        If oRs.EOF = True Then Return
+        If oRs.EOF = True Then
+            oRs.Close()
+            Return
+        End If
 
         sCon = oRs("conditiontype").Value
 
@@ -339,6 +347,7 @@ Public Class ucConditions
         ' A null anyall value becomes an empty string, which never matches "NEW" below.
         sUseWhat = IsNull(oRs("anyall").Value, "")
         sKey = oRs("keycolumn").Value
+        oRs.Close()
 
         ' This is an exact, case-sensitive comparison with the stored type. A "record exists"
         ' condition is cached only in NEW mode and without a key column; every other database type
@@ -374,6 +383,7 @@ Public Class ucConditions
                 sCon = oRs(0).Value
                 sPath = IsNull(oRs("filepath").Value, "")
             End If
+            oRs.Close()
         End If
 
         If sCon.ToLower.IndexOf("database") > -1 Then
