@@ -38,6 +38,7 @@ Public Class ucDSN
         Try
             cn.Open(cmbDSN.Text, txtUserID.Text, txtPassword.Text)
             _Validate = True
+            cn.Close()
         Catch ex As Exception
             ' The connection error is shown beside the DSN box rather than thrown, so callers only
             ' see False.
