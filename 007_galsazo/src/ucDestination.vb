@@ -290,6 +290,9 @@ Public Class ucDestination
         If Me.isDynamic = True And Me.lsvDestination.Items.Count > 0 And Me.StaticDest = False Then
             MessageBox.Show("A dynamic schedule can only have one destination", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
+        ElseIf Me.ExcelBurst And Me.lsvDestination.Items.Count > 0 Then
+            MessageBox.Show("A schedule set to burst groups to excel can only have one destination", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         ElseIf Me.lsvDestination.Items.Count >= 1 AndAlso gnEdition < 6 Then
             _NeedUpgrade(gEdition.ENTERPRISEPRO)
             Exit Sub
