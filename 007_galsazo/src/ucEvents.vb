@@ -205,6 +205,8 @@ Public Class ucEvents
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
             SQLValid = False
+        Finally
+            If cn.State <> ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
 
         ' Runs after both the success and the failure path, so the DSN control's error mark is
@@ -289,6 +291,10 @@ Public Class ucEvents
             MessageBox.Show("POP3 Aunthentication succeeded!", _
             Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
+            Try
+                oPOP.Disconnect()
+            Catch
+            End Try
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "Please check the pop3 server details and try again", False)
         End Try
         AppStatus(False)
@@ -447,6 +453,8 @@ Public Class ucEvents
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
 
             SQLValid = False
+        Finally
+            If cn.State <> ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
 
         ep.SetError(Me.UcDSN1, String.Empty)
@@ -470,18 +478,25 @@ Public Class ucEvents
 
         Me.cmbRsColumn.Items.Clear()
 
-        With UcDSN1
-            cn.Open(.cmbDSN.Text, .txtUserID.Text, .txtPassword.Text)
-        End With
+        Try
+            With UcDSN1
+                cn.Open(.cmbDSN.Text, .txtUserID.Text, .txtPassword.Text)
+            End With
 
 
-        oRs.Open(Me.txtRsQuery.Text, cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            oRs.Open(Me.txtRsQuery.Text, cn, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
 
-        For i = 0 To oRs.Fields.Count - 1
-            Me.cmbRsColumn.Items.Add(oRs.Fields(i).Name)
-        Next
+            For i = 0 To oRs.Fields.Count - 1
+                Me.cmbRsColumn.Items.Add(oRs.Fields(i).Name)
+            Next
 
-        oRs.Close()
+            oRs.Close()
+        Catch ex As Exception
+            _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "Please check the provided credentials", False)
+        Finally
+            If oRs.State <> ObjectStateEnum.adStateClosed Then oRs.Close()
+            If cn.State <> ObjectStateEnum.adStateClosed Then cn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -516,6 +531,9 @@ Public Class ucEvents
 
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "Please check the provided credentials", False)
+        Finally
+            If oRs.State <> ObjectStateEnum.adStateClosed Then oRs.Close()
+            If cn.State <> ObjectStateEnum.adStateClosed Then cn.Close()
         End Try
     End Sub
 
