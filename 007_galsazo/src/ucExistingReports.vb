@@ -22,6 +22,7 @@ Public Class ucExistingReports
     ''' </summary>
     Private Sub InitImages()
         '///init images for trees and listview
+        If Me.imgList IsNot Nothing Then Me.imgList.Dispose()
         Me.imgList = New ImageList
         Me.imgList.ImageSize = New Size(16, 16)
         Me.imgList.ColorDepth = ColorDepth.Depth32Bit
@@ -175,6 +176,8 @@ Public Class ucExistingReports
 
             oRs.MoveNext()
         Loop
+
+        oRs.Close()
 
     End Sub
 
