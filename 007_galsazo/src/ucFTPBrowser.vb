@@ -68,14 +68,14 @@ Public Class ucFTPBrowser
             End Try
 
             Select Case Me.cmbFTPType.Text
-                Case "FTP"
+                Case "FTP", ""
                     Me.oFTP.Connect(Me.txtServerAddress.Text, nPort)
                 Case "FTP - SSL 3.1 (TLS)"
-                    Me.oFTP.Connect(Me.txtServerAddress.Text, _
+                    Me.oFTP.Connect(Me.txtServerAddress.Text, nPort, _
                         AuthenticationMethod.Tls, _
                         VerificationFlags.None, Nothing)
                 Case "FTP - SSL 3.0"
-                    Me.oFTP.Connect(Me.txtServerAddress.Text, _
+                    Me.oFTP.Connect(Me.txtServerAddress.Text, nPort, _
                                                AuthenticationMethod.Ssl, _
                                                VerificationFlags.None, Nothing)
             End Select
@@ -206,10 +206,15 @@ Public Class ucFTPBrowser
             Item = .SelectedItems(0)
 
             If Item.Tag = "Folder" Then
-                oFTP.ChangeCurrentFolder(Item.Text)
-                Me.sPath = Me.sPath & Item.Text & "/"
-                Me.lblPath.Text = Me.sPath
-                Me.GetDirContent()
+                Try
+                    oFTP.ChangeCurrentFolder(Item.Text)
+                    Me.sPath = Me.sPath & Item.Text & "/"
+                    Me.lblPath.Text = Me.sPath
+                    Me.GetDirContent()
+                Catch ex As Exception
+                    _ErrorHandle(ex.Message, Err.Number, _
+                    System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+                End Try
             ElseIf Item.Tag = "Up" Then
                 Try
                     oFTP.ChangeToParentFolder()

@@ -67,6 +67,8 @@ namespace Xceed.Ftp
 
         public void Connect(string host, int port) { Open(host, port, AuthenticationMethod.None); }
 
+        public void Connect(string host, int port, AuthenticationMethod method, VerificationFlags flags, object clientCertificate) { Open(host, port, method); }
+
         public void Connect(string host, AuthenticationMethod method, VerificationFlags flags, object clientCertificate)
         {
             Open(host, method == AuthenticationMethod.Ssl ? 990 : 21, method);
