@@ -141,6 +141,10 @@ Public Class ucRegistryBrowser
 
                         oKey.Close()
                 End Select
+
+                ' A key that cannot be opened leaves oKey empty. Err cannot tell it, as BusyProgress
+                ' leaves its own errors there.
+                If oKey Is Nothing Then System.Windows.Forms.MessageBox.Show("The key could not be read: " & lblPath.Text, "Registry", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
         End Select
 
         ' Runs for new children and for the root node alike, before the indicator is set back to
