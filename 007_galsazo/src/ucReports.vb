@@ -173,15 +173,15 @@ Public Class ucReports
 
         OldName = CStr(li.Tag)
 
-        ' The move swaps list positions rather than stored PackOrderID values. For example, if the
-        ' selected item is at index 2 and the one above is at 1, the selected report gets 1 and
-        ' its neighbour gets 2.
-        SQL = "UPDATE ReportAttr SET PackOrderID =" & SwopIndex & _
+        ' The move swaps one-based list positions rather than stored PackOrderID values. For example,
+        ' if the selected item is at index 2 and the one above is at 1, the selected report gets 2 and
+        ' its neighbour gets 3.
+        SQL = "UPDATE ReportAttr SET PackOrderID =" & (SwopIndex + 1) & _
         " WHERE ReportID =" & ReportID
 
         clsMarsData.WriteData(SQL, True, False)
 
-        SQL = "UPDATE ReportAttr SET PackOrderID =" & OldIndex & _
+        SQL = "UPDATE ReportAttr SET PackOrderID =" & (OldIndex + 1) & _
             " WHERE ReportID =" & SwopReportID
 
         clsMarsData.WriteData(SQL, True, False)
@@ -224,14 +224,14 @@ Public Class ucReports
 
         OldName = CStr(li.Tag)
 
-        ' This is the mirror of cmdUp. The selected report takes the index of the item below it,
-        ' and that item takes the old index.
-        SQL = "UPDATE ReportAttr SET PackOrderID =" & SwopIndex & _
+        ' This is the mirror of cmdUp. The selected report takes the one-based position of the item
+        ' below it, and that item takes the old position.
+        SQL = "UPDATE ReportAttr SET PackOrderID =" & (SwopIndex + 1) & _
         " WHERE ReportID =" & ReportID
 
         clsMarsData.WriteData(SQL, True, False)
 
-        SQL = "UPDATE ReportAttr SET PackOrderID =" & OldIndex & _
+        SQL = "UPDATE ReportAttr SET PackOrderID =" & (OldIndex + 1) & _
             " WHERE ReportID =" & SwopReportID
 
         clsMarsData.WriteData(SQL, True, False)
