@@ -302,10 +302,11 @@ Public Class ucScheduleSet
 
     ''' <summary>
     ''' Checks run in order and stop at the first failure, which marks a control through the
-    ''' ErrorProvider, moves focus and returns False. The calendar checks are in the Else branch, so
-    ''' they run only when hourly repeat is off.
+    ''' ErrorProvider, moves focus and returns False. The calendar checks run whether or not hourly
+    ''' repeat is on.
     ''' </summary>
     Public Function ValidateSchedule() As Boolean
+        ep.Clear()
         If StartDate.Value > EndDate.Value Then
             ep.SetError(Me.EndDate, "Please select a valid date range")
             StartDate.Focus()
@@ -314,7 +315,7 @@ Public Class ucScheduleSet
 
 
         If chkRepeat.Checked = True Then
-            If cmbRpt.Text = 0 Then
+            If cmbRpt.Text = "" OrElse cmbRpt.Text = 0 Then
                 ep.SetError(Me.cmbRpt, "Please select the repeat interval")
                 cmbRpt.Focus()
                 Return False
@@ -328,7 +329,7 @@ Public Class ucScheduleSet
                 Return False
             End If
 
-        Else
+        End If
             If optCustom.Checked = True And (cmbCustom.Text.Length = 0 Or cmbCustom.Text = "[New...]") Then
                 ep.SetError(Me.cmbCustom, "Please select a valid calendar")
                 cmbCustom.Focus()
@@ -348,7 +349,6 @@ Public Class ucScheduleSet
                 cmbException.Focus()
                 Return False
             End If
-        End If
 
         Return True
     End Function
