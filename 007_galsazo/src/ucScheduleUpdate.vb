@@ -279,7 +279,7 @@ Public Class ucScheduleUpdate
 
         If chkRepeat.Checked = True Then
             Do While ConTime(Now) > ConTime(Me.NextRunTime.Value)
-                If ConTime(Me.NextRunTime.Value.AddHours(Interval)) <= ConTime(Me.RepeatUntil.Value) Then
+                If Me.NextRunTime.Value.AddHours(Interval).Date = Me.NextRunTime.Value.Date AndAlso ConTime(Me.NextRunTime.Value.AddHours(Interval)) <= ConTime(Me.RepeatUntil.Value) Then
                     Me.NextRunTime.Value = Me.NextRunTime.Value.AddHours(Interval)
                     ' Taking a later slot means the next run is today.
                     Me.NextRun.Value = Now.Date
@@ -353,8 +353,8 @@ Public Class ucScheduleUpdate
     End Sub
 
     ''' <summary>
-    ''' The checks stop at the first failure. With repeat on, only the interval and the until time
-    ''' are checked. The calendar checks run only when repeat is off.
+    ''' The checks stop at the first failure. With repeat on, the interval and the until time
+    ''' are checked first. The calendar checks always run.
     ''' </summary>
     Public Function ValidateSchedule(ByVal tabProperties As DevComponents.DotNetBar.TabControl) As Boolean
 
@@ -375,7 +375,8 @@ Public Class ucScheduleUpdate
                 Me.RepeatUntil.Focus()
                 Return False
             End If
-        Else
+        End If
+
             If Me.chkException.Checked = True And Me.cmbException.Text.Length = 0 Then
                 ep.SetError(Me.cmbException, "Please select the exception calendar")
                 tabProperties.SelectedTabIndex = 1
@@ -395,7 +396,6 @@ Public Class ucScheduleUpdate
                 Me.cmbException.Focus()
                 Return False
             End If
-        End If
 
         Return True
 
