@@ -548,6 +548,8 @@ Public Class ucTasks
 
         Catch ex As Exception
             _ErrorHandle("Failed to export the task list (" & ex.Message & ")", Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Sub
 
@@ -661,7 +663,7 @@ Public Class ucTasks
 
 			' Stops at the first failed insert; rows written before it stay in the table and the
 			' list is not reloaded.
-			If clsMarsData.WriteData(SQL, True, False) = False Then Exit Sub
+			If clsMarsData.WriteData(SQL, True, False) = False Then oRs.Close() : Exit Sub
 
 			oRs.MoveNext()
 		End While
