@@ -28,9 +28,8 @@ Partial Public Class ucXLConv
         ret(0) = XLConv.ErrorString
         ret(1) = lRet
 
-        ' The converter control is disposed after a single conversion, so this instance cannot run
-        ' another one.
-        XLConv.Dispose()
+        ' The converter control is left alive so this instance can run another conversion; it is
+        ' released with the control itself.
 
         Return ret
     End Function
@@ -57,7 +56,7 @@ Partial Public Class ucXLConv
         'We use the first file as the base file
         sOutputFile = sFiles(0)
 
-        For i = 0 To sFiles.GetUpperBound(0)
+        For i = 1 To sFiles.GetUpperBound(0)
             ' Empty paths are skipped.
             If sFiles(i).Length > 0 Then
                 sSheet = oMerge._GetWorkSheetName(sFiles(i), 1)
