@@ -20,6 +20,7 @@ Public Class briletec5svc
     Dim sProc As System.Diagnostics.Process
     Dim FirstRun As Boolean
     Dim WorkInProgress As Boolean = False
+    Dim oDbLock As New Object
     Public sKey As String = "Software\SelreTor\BRILETEC"
     Dim oUI As clsMarsUI
     Dim DSN As String
@@ -205,6 +206,14 @@ Public Class briletec5svc
         FirstRun = False
     End Sub
 
+    Private Function ProcessIdle() As Boolean
+        Try
+            Return sProc.HasExited
+        Catch ex As InvalidOperationException
+            Return True
+        End Try
+    End Function
+
     ''' <summary>
     ''' The flag and the disabled timer together keep a new tick from starting while one is still
     ''' running.
@@ -223,7 +232,7 @@ Public Class briletec5svc
 
         ' Relaunches only after the previous run has ended, so sProc never has two runs going at
         ' once.
-        If sProc.HasExited = True Then
+        If ProcessIdle() = True Then
             intTotal = UI.schedulesToRun()
 
             If intTotal > 0 Then
@@ -256,6 +265,7 @@ Public Class briletec5svc
     ''' compacted and the due time moves a day ahead, keeping its hour and minute.
     ''' </summary>
     Private Sub _AutoKompact()
+        SyncLock oDbLock
         Try
             Dim sTemp As String = oUI.ReadRegistry("ConType", "DAT", False)
             Dim done As Boolean
@@ -299,6 +309,7 @@ Public Class briletec5svc
         Catch
             tmMailer.Enabled = True
         End Try
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -328,6 +339,7 @@ Public Class briletec5svc
     ''' processed, and Finally switches it back on however the handler ends.
     ''' </summary>
     Private Sub tmMailer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmMailer.Elapsed
+        SyncLock oDbLock
         Try
             tmMailer.Enabled = False
 
@@ -349,6 +361,7 @@ Public Class briletec5svc
         Finally
             tmMailer.Enabled = True
         End Try
+        End SyncLock
     End Sub
 
 End Class
