@@ -15,6 +15,8 @@ Public Class clsMarsParser
             mStart = sIn.IndexOf("<[m]")
             mEnd = sIn.IndexOf(">", mStart) + 1
 
+            If mEnd = 0 Then Exit While
+
             mask = sIn.Substring(mStart, mEnd - mStart)
 
             Dim result As String
@@ -38,6 +40,8 @@ Public Class clsMarsParser
 
             cStart = sIn.IndexOf("<[u]")
             cEnd = sIn.IndexOf(">", cStart) + 1
+
+            If cEnd = 0 Then Exit While
 
             method = sIn.Substring(cStart, cEnd - cStart)
 
@@ -318,8 +322,14 @@ Public Class clsMarsParser
     Public Function _ParseDirectory(ByVal sPath As String) As Boolean
         Dim sTemp As String
         Dim s As String
+        Dim nSkip As Integer = 0
 
         Try
+            If sPath.StartsWith("\\") Then
+                sTemp = "\\"
+                nSkip = 2
+            End If
+
             For Each s In sPath.Split("\")
                 If s.Length > 0 Then
                     s = s.Replace("/", String.Empty).Replace("*", String.Empty).Replace("""", String.Empty) _
@@ -328,7 +338,9 @@ Public Class clsMarsParser
 
                     sTemp &= s & "\"
 
-                    If Directory.Exists(sTemp) = False Then
+                    If nSkip > 0 Then
+                        nSkip -= 1
+                    ElseIf Directory.Exists(sTemp) = False Then
                         'we create it
                         Directory.CreateDirectory(sTemp)
                     End If
