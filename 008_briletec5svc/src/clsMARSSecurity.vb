@@ -16,6 +16,8 @@ Public Class clsMarsSecurity
         ByVal dwLogonType As Int32, ByVal dwLogonProvider As Int32, _
         ByRef phToken As IntPtr) As Int32
 
+    Private Declare Function CloseHandle Lib "kernel32.dll" (ByVal hObject As IntPtr) As Boolean
+
     Public Function _VerifyLogin(ByVal sUser As String, ByVal sPassword As String, ByVal sDomain As String) As Boolean
         Dim lngLogonSuccess As Long
         Dim UserToken As IntPtr = IntPtr.Zero
@@ -25,6 +27,7 @@ Public Class clsMarsSecurity
         If lngLogonSuccess = 0 Then
             Return False
         Else
+            CloseHandle(UserToken)
             Return True
         End If
     End Function
