@@ -4,6 +4,7 @@ Imports System.Data.SqlClient
 Imports Microsoft.Win32
 Imports ADODB
 Imports System.ServiceProcess
+Imports System.Collections.Generic
 
 ''' <summary>
 ''' Sends report mail through a MAPI profile, queues mail in SendWait for later sending, and logs
@@ -13,6 +14,8 @@ Imports System.ServiceProcess
 Public Class clsMarsMessaging
     Dim oUI As New clsMarsUI
     Dim oSec As New clsMarsSecurity
+    ' Names of the address groups currently being expanded by ResolveEmailAddress.
+    Dim resolvingGroups As New List(Of String)
     ''' <summary>
     ''' Full paths of the report files for a "Package" send. ProcessEmailQueue rebuilds it for every
     ''' queued row from the pipe-separated FileList column. SendMAPI attaches every non-empty entry.
@@ -181,7 +184,7 @@ Public Class clsMarsMessaging
 
                     'add each file
 490:                For Each s As String In rptFileNames
-500:                    If s.Length > 0 Then .Attachments.Add(s)
+500:                    If Not s Is Nothing AndAlso s.Length > 0 Then .Attachments.Add(s)
 510:
                     Next
 
@@ -258,6 +261,7 @@ Public Class clsMarsMessaging
 610:            oUtils.DeliverNow(0, 0)
 
 620:            oUtils.Cleanup()
+                oUtils = Nothing
 
                 ' The receipt rows are written only after Send and DeliverNow return. If sending
                 ' throws, the catch returns False and nothing is logged.
@@ -281,6 +285,15 @@ Public Class clsMarsMessaging
             Call MarsCommon._ErrorHandle(ex.Message, Err.Number, _
             "clsMarsMessaging.SendMAPI", Erl, _
             "")
+        Finally
+            Try
+                If Not oUtils Is Nothing Then oUtils.Cleanup()
+            Catch
+            End Try
+            Try
+                If Not oSession Is Nothing Then CObj(oSession).Logoff()
+            Catch
+            End Try
         End Try
     End Function
 
@@ -306,7 +319,10 @@ Public Class clsMarsMessaging
 
         If Rs Is Nothing Then Exit Sub
         ' A destination with no read-receipt settings logs nothing and raises no error.
-        If Rs.EOF = True Then Exit Sub
+        If Rs.EOF = True Then
+            Rs.Close()
+            Exit Sub
+        End If
 
         ' Minutes to wait before the first check for a receipt.
         waitFor = Rs.Fields("waitfor").Value
@@ -593,6 +609,7 @@ Public Class clsMarsMessaging
 580:        Call MarsCommon._ErrorHandle(ex.Message, Err.Number, _
             System.Reflection.MethodBase.GetCurrentMethod.Name, Erl, _
             "")
+            If Not oRs Is Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
 
     End Function
@@ -642,23 +659,33 @@ Public Class clsMarsMessaging
                     oRs = clsMarsData.GetData(Sql, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
                     If Not oRs Is Nothing Then
-                        Do While oRs.EOF = False
-                            sResult = oRs.Fields("emailaddress").Value & ";"
+                        resolvingGroups.Add(s)
+                        Try
+                            Do While oRs.EOF = False
+                                sResult = oRs.Fields("emailaddress").Value & ";"
 
-                            ' An entry without "@" is taken as the name of another group and
-                            ' resolved recursively. If Sales holds "East", this calls
-                            ' ResolveEmailAddress("<[a]East>;").
-                            If sResult.IndexOf("@") < 0 Then
-                                sResult = sResult.Replace(";", String.Empty)
-                                sResult = ResolveEmailAddress("<[a]" & sResult & ">;")
-                            End If
+                                ' An entry without "@" is taken as the name of another group and
+                                ' resolved recursively. If Sales holds "East", this calls
+                                ' ResolveEmailAddress("<[a]East>;"). A group already being
+                                ' expanded adds nothing.
+                                If sResult.IndexOf("@") < 0 Then
+                                    sResult = sResult.Replace(";", String.Empty)
+                                    If resolvingGroups.Contains(sResult) Then
+                                        sResult = String.Empty
+                                    Else
+                                        sResult = ResolveEmailAddress("<[a]" & sResult & ">;")
+                                    End If
+                                End If
 
-                            oRs.MoveNext()
+                                oRs.MoveNext()
 
-                            ' Each member address is appended to this token's slot, so a whole
-                            ' group fills one slot.
-                            oRes(i) &= sResult
-                        Loop
+                                ' Each member address is appended to this token's slot, so a whole
+                                ' group fills one slot.
+                                oRes(i) &= sResult
+                            Loop
+                        Finally
+                            resolvingGroups.Remove(s)
+                        End Try
 
                         oRs.Close()
                     End If
