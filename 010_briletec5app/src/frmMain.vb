@@ -20,6 +20,7 @@ Public Class frmMain
 
     Private gsKey As String = "Software\SelreTor\BRILETEC"
     Private sProc As Process
+    Private appLaunchMutex As Threading.Mutex
     Private gConfigFile As String
     ''' <summary>
     ''' Set when the form is built, so the status text has a time to show before the first poll.
@@ -62,6 +63,7 @@ Public Class frmMain
             systray.Visible = False
             End
         End If
+        appLaunchMutex = UniqueAppLaunchMutex
         sProc = New Process
 
         Me.ShowInTaskbar = False
@@ -194,7 +196,10 @@ Public Class frmMain
                         .EnableRaisingEvents = True
                         .StartInfo.FileName = AppPath
                         .StartInfo.Arguments = Parameters
-                        .Start()
+                        Try
+                            .Start()
+                        Catch
+                        End Try
                     End With
                 End If
 
@@ -423,9 +428,11 @@ Public Class frmMain
     ''' so an unreadable database still counts as due and the engine is restarted.
     ''' </summary>
     Private Function schedulesToRun() As Integer
+        Dim oRs As ADODB.Recordset = Nothing
+        Dim oCn As ADODB.Connection = Nothing
         Try
-            Dim oRs As New ADODB.Recordset
-            Dim oCn As New ADODB.Connection
+            oRs = New ADODB.Recordset
+            oCn = New ADODB.Connection
             Dim ConString As String = ""
             Dim ConType As String
 
@@ -497,6 +504,14 @@ Public Class frmMain
 
             Return jobCount
         Catch ex As Exception
+            Try
+                If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            Catch
+            End Try
+            Try
+                If oCn IsNot Nothing AndAlso oCn.State <> ADODB.ObjectStateEnum.adStateClosed Then oCn.Close()
+            Catch
+            End Try
             Return 1
         End Try
     End Function
