@@ -48,8 +48,8 @@ Imports System.ServiceProcess
         mProcessInstaller.Account = ServiceAccount.User
         mServiceInstaller.StartType = ServiceStartMode.Automatic
         mServiceInstaller.ServiceName = "BRILETEC"
-        Installers.Add(mServiceInstaller)
-        Installers.Add(mProcessInstaller)
+        If Not Installers.Contains(mServiceInstaller) Then Installers.Add(mServiceInstaller)
+        If Not Installers.Contains(mProcessInstaller) Then Installers.Add(mProcessInstaller)
     End Sub
 
     Private Sub Installer1_BeforeInstall(ByVal sender As System.Object, ByVal e As System.Configuration.Install.InstallEventArgs) Handles Me.BeforeInstall
