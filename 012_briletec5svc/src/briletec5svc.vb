@@ -16,6 +16,7 @@ Public Class briletec5svc
     ''' clears it again.
     ''' </summary>
     Private WorkInProgress As Boolean = False
+    Private instanceMutex As System.Threading.Mutex
     Friend WithEvents tmOthers As System.Timers.Timer
     Public sKey As String = "Software\SelreTor\BRILETEC"
     Private oUI As clsMarsUI
@@ -111,12 +112,13 @@ Public Class briletec5svc
             Dim unc As String
 
             Try
-                ' WaitOne with a zero timeout returns at once; if the named mutex is already held,
-                ' End terminates this process. Any error creating the mutex is ignored.
-                Dim mutex As New System.Threading.Mutex(False, "SINGLE_INSTANCE_APP_MUTEX")
-                If mutex.WaitOne(0, False) = False Then
-                    mutex.Close()
-                    mutex = Nothing
+                ' The handle is kept open for the life of the service; if the named mutex already
+                ' exists, End terminates this process. Any error creating the mutex is ignored.
+                Dim createdNew As Boolean
+                instanceMutex = New System.Threading.Mutex(False, "SINGLE_INSTANCE_APP_MUTEX", createdNew)
+                If createdNew = False Then
+                    instanceMutex.Close()
+                    instanceMutex = Nothing
                     End
                 End If
             Catch
@@ -230,9 +232,10 @@ Public Class briletec5svc
 
     ''' <summary>
     ''' The timer is stopped first so slow work cannot stack ticks; Finally restarts both Timer and
-    ''' tmOthers and clears WorkInProgress on every path.
+    ''' tmOthers and clears WorkInProgress on every path of a tick that did the work.
     ''' </summary>
     Private Sub Timer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer.Elapsed
+        Dim ownsWork As Boolean = False
         Try
             Timer.Stop()
 
@@ -246,6 +249,7 @@ Public Class briletec5svc
                 GoTo EndTask
             Else
                 WorkInProgress = True
+                ownsWork = True
             End If
 
             Try
@@ -300,11 +304,13 @@ Public Class briletec5svc
             oMsg.ProcessEmailQueue()
 
 ' Reached directly when a tick overlaps; both paths then pass through Finally.
-EndTask: WorkInProgress = False
+EndTask: If ownsWork Then WorkInProgress = False
         Catch : Finally
-            Timer.Start()
-            tmOthers.Start()
-            WorkInProgress = False
+            If ownsWork Then
+                Timer.Start()
+                tmOthers.Start()
+                WorkInProgress = False
+            End If
         End Try
     End Sub
 
