@@ -257,6 +257,7 @@ L0:
         oMsg = Nothing
 
 8500:
+        CloseMapiSession(ses, Nothing)
         ses = Nothing
 
 8600:
@@ -283,10 +284,22 @@ L1:
         Else
             SendMAPI = False
             _ErrorHandle(Err.Description, Err.Number, "clsMarsMessaging.SendMAPI", Erl, "")
+            CloseMapiSession(ses, mapi)
         End If
 9990:    Exit Function
 
     End Function
+
+    Private Shared Sub CloseMapiSession(ByVal ses As Object, ByVal mapi As Object)
+        Try
+            If mapi IsNot Nothing Then mapi.Cleanup()
+        Catch
+        End Try
+        Try
+            If ses IsNot Nothing Then ses.Logoff()
+        Catch
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Records one "Pending" row per address for a receipt request. The wait period comes from
@@ -306,7 +319,10 @@ L1:
 
         If rs Is Nothing Then Exit Sub
 
-        If rs.EOF = True Then Exit Sub
+        If rs.EOF = True Then
+            rs.Close()
+            Exit Sub
+        End If
 
         Dim waitFor As Integer = rs("waitlength").Value
         Dim checkDate As Date
@@ -591,9 +607,9 @@ L1:
         For Each s As String In sIn.Split(";")
             If s.Length > 0 Then
                 ' The prefix test takes the first four characters in lower case, so "<[A]" matches
-                ' like "<[a]". A non-empty entry shorter than four characters makes Substring
-                ' raise, and that error is not caught here.
-                sFact = s.Substring(0, 4).ToLower
+                ' like "<[a]". A non-empty entry shorter than four characters is taken whole and
+                ' passed through as a plain address.
+                sFact = s.Substring(0, Math.Min(4, s.Length)).ToLower
                 ReDim Preserve oNo(I)
 
                 Select Case sFact
