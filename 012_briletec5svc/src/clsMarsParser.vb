@@ -16,6 +16,8 @@ Public Class clsMarsParser
 
             nEndPos = sIn.IndexOf(">", nStartPos) + 1
 
+            If nEndPos = 0 Then Exit While
+
             sTag = sIn.Substring(nStartPos, nEndPos - nStartPos)
 
             sValue = sTag.Replace("<[m]", String.Empty).Replace(">", String.Empty)
@@ -31,6 +33,8 @@ Public Class clsMarsParser
             nStartPos = sIn.IndexOf("<[u]")
 
             nEndPos = sIn.IndexOf(">", nStartPos) + 1
+
+            If nEndPos = 0 Then Exit While
 
             sTag = sIn.Substring(nStartPos, nEndPos - nStartPos)
 
@@ -50,6 +54,8 @@ Public Class clsMarsParser
 
             End Try
 
+            sFormula = sFormula.Replace(sTag, String.Empty)
+
             sIn = sIn.Replace(sTag, sFormula)
 
             oRs.Close()
@@ -59,6 +65,8 @@ Public Class clsMarsParser
             nStartPos = sIn.IndexOf("<[d]")
 
             nEndPos = sIn.IndexOf(">", nStartPos) + 1
+
+            If nEndPos = 0 Then Exit While
 
             sTag = sIn.Substring(nStartPos, nEndPos - nStartPos)
 
@@ -314,6 +322,8 @@ Public Class clsMarsParser
             Dim sFinal As String
             Dim s As String
 
+            If sPath.StartsWith("\\") Then sFinal = "\\"
+
             For Each s In sPath.Split("\")
                 sValue = s
 
@@ -324,7 +334,7 @@ Public Class clsMarsParser
 
                     sFinal &= sValue & "\"
 
-                    If IO.Directory.Exists(sFinal) = False Then
+                    If Not (sFinal.StartsWith("\\") AndAlso sFinal.IndexOf("\", 2) = sFinal.Length - 1) AndAlso IO.Directory.Exists(sFinal) = False Then
                         IO.Directory.CreateDirectory(sFinal)
                     End If
                 End If
