@@ -8,6 +8,8 @@ Public Class clsMarsSecurity
 
     Public Declare Function LogonUserA Lib "advapi32.dll" (ByVal lpszUsername As String, ByVal lpszDomain As String, ByVal lpszPassword As String, ByVal dwLogonType As Int32, ByVal dwLogonProvider As Int32, ByRef phToken As IntPtr) As Int32
 
+    Private Declare Function CloseHandle Lib "kernel32.dll" (ByVal hObject As IntPtr) As Boolean
+
     Const LOGON32_LOGON_INTERACTIVE As Long = 2
     Const LOGON32_LOGON_NETWORK As Long = 3
     Const LOGON32_PROVIDER_DEFAULT As Long = 0
@@ -26,6 +28,7 @@ Public Class clsMarsSecurity
         If lReturn = 0 Then
             Return False
         Else
+            CloseHandle(lToken)
             Return True
         End If
     End Function
@@ -49,6 +52,7 @@ Public Class clsMarsSecurity
 
         'Create a CryptoStream through which we are going to be pumping our data.
         Dim encStream As CryptoStream = New CryptoStream(outMemStream, desEncrypt, CryptoStreamMode.Write)
+        Try
 
         'Use the crypto stream to write the byte array to the stream.
         encStream.Write(inputInBytes, 0, inputInBytes.Length)
@@ -71,6 +75,11 @@ Public Class clsMarsSecurity
         encStream.Close()
 
         Return encrypted
+        Finally
+            encStream.Dispose()
+            desEncrypt.Dispose()
+            des.Clear()
+        End Try
     End Function
 
     Public Function _Decrypt(ByVal inputInBytes As Byte()) As String
@@ -85,6 +94,7 @@ Public Class clsMarsSecurity
 
         'Create a CryptoStream through which we are going to be pumping our data.
         Dim encStream As CryptoStream = New CryptoStream(outMemStream, desDecrypt, CryptoStreamMode.Write)
+        Try
 
         'Use the crypto stream to write the byte array to the stream.
         encStream.Write(inputInBytes, 0, inputInBytes.Length)
@@ -110,6 +120,11 @@ Public Class clsMarsSecurity
         Dim s = MyUtf8Data.GetString(encrypted)
 
         Return s
+        Finally
+            encStream.Dispose()
+            desDecrypt.Dispose()
+            des.Clear()
+        End Try
     End Function
 
     Public Function iEnc(ByVal PlainText As String, ByVal WatchWord As String) As Object
