@@ -25,7 +25,7 @@ Public Class clsMarsUI
 
         Try
 
-            oKey = ParentKey.OpenSubKey(SubKey, True)
+            oKey = ParentKey.OpenSubKey(SubKey, False)
 
             If oKey Is Nothing Then
                 Return ret
@@ -157,14 +157,22 @@ L0:
 
             IO.File.Move(sPath & "temp1.tmp", sPath & "crdlive.dat")
         Catch ex As Exception
+            Try
+                If IO.File.Exists(sPath & "crdlive.dat") = False AndAlso IO.File.Exists(sPath & "crdlive.bak") = True Then
+                    IO.File.Copy(sPath & "crdlive.bak", sPath & "crdlive.dat")
+                End If
+
+                _ErrorHandle(ex.Message, Err.Number, "clsMarsUI.CompactSystem", 0)
+            Catch
+            End Try
         End Try
 
     End Sub
 
     Public Function schedulesToRun() As Integer
+        Dim oRs As ADODB.Recordset = New ADODB.Recordset
+        Dim sCon As ADODB.Connection = New ADODB.Connection
         Try
-            Dim oRs As ADODB.Recordset = New ADODB.Recordset
-            Dim sCon As ADODB.Connection = New ADODB.Connection
             Dim sql As String
             Dim sPath As String = System.Reflection.Assembly.GetExecutingAssembly.Location.Replace("crdsvc.exe", "")
             Dim n As Integer = 0
@@ -259,6 +267,11 @@ L0:
             Return n
 
         Catch ex As Exception
+            Try
+                If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+                If sCon IsNot Nothing AndAlso sCon.State <> ADODB.ObjectStateEnum.adStateClosed Then sCon.Close()
+            Catch
+            End Try
             Return 1
         End Try
 
