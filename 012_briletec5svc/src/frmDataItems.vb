@@ -34,7 +34,7 @@ Public Class frmDataItems
                 Try
                     allowMultiples = Convert.ToBoolean(oRs("allowmultiple").Value)
                     sSep = oRs("multiplesep").Value
-                    sSep = sSep.ToLower.Replace("<marscrlf>", ControlChars.CrLf)
+                    sSep = System.Text.RegularExpressions.Regex.Replace(sSep, "<marscrlf>", ControlChars.CrLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Catch
                     allowMultiples = False
                 End Try
@@ -67,8 +67,13 @@ Public Class frmDataItems
 
                 Return sReturn
             End If
+
+            Return String.Empty
         Catch ex As Exception
             Return String.Empty
+        Finally
+            If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            If oCon IsNot Nothing AndAlso oCon.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon.Close()
         End Try
     End Function
 
