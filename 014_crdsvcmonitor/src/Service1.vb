@@ -67,7 +67,7 @@ Public Class Service1
 
 
     Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles Timer1.Elapsed
-        On Error Resume Next
+        Try
         Dim processname As New Process
         Dim strTimerLocation As String = System.Reflection.Assembly.GetExecutingAssembly.Location
         strTimerLocation = strTimerLocation.Replace("crdsvcmonitor.exe", "crdlive.config")
@@ -82,7 +82,7 @@ Public Class Service1
             If Not sc Is Nothing Then
                 If sc.Status = ServiceProcess.ServiceControllerStatus.Running Then
                     sc.Stop()
-                    _Delay(5)
+                    sc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
                     sc.Start()
                 Else
                     sc.Start()
@@ -90,6 +90,9 @@ Public Class Service1
             End If
 
         End If
+        Catch ex As Exception
+            Me.EventLog.WriteEntry(ex.Message, System.Diagnostics.EventLogEntryType.Error)
+        End Try
 
     End Sub
 
