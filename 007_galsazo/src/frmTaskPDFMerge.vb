@@ -242,7 +242,10 @@ Public Class frmTaskPDFMerge
 
                 End If
             End If
-		Catch : End Try
+		Catch
+		Finally
+			If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
+		End Try
 
 		UserCancel = True
 		Me.ShowDialog()
@@ -323,7 +326,7 @@ Public Class frmTaskPDFMerge
 
         With Me.ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         oFiles = ofd.FileNames
@@ -345,7 +348,7 @@ Public Class frmTaskPDFMerge
         Dim sFile As String
 
         With Me.fbg
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             ' An empty SelectedPath adds nothing.
             If .SelectedPath.Length = 0 Then Exit Sub
 
