@@ -88,8 +88,8 @@ Public Class frmTaskRunWhen
 
         Call oData.DisposeRecordset(oRs)
 
-        ' Execution waits here until OK closes the form.
-        Me.ShowDialog()
+        ' Execution waits here until the form closes; only OK confirms the choice.
+        If Me.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return Nothing
 
 
         ReDim strRunWhen(1)
@@ -118,6 +118,7 @@ Public Class frmTaskRunWhen
 
         clsMarsData.WriteData(SQL, True, False)
 
+        Return strRunWhen
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -128,6 +129,7 @@ Public Class frmTaskRunWhen
             Return
         End If
 
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 End Class
