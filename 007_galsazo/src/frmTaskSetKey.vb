@@ -86,6 +86,7 @@ Public Class frmTaskSetKey
                     For Each sItem In regKey.GetValueNames
                         cmbKey.Items.Add(sItem)
                     Next
+                    regKey.Close()
 
 
                 Case "hkey_current_user"
@@ -99,6 +100,7 @@ Public Class frmTaskSetKey
                     For Each sItem In regKey.GetValueNames
                         cmbKey.Items.Add(sItem)
                     Next
+                    regKey.Close()
 
 
                 ' Paths under any other hive, or an empty path, leave the list empty.
