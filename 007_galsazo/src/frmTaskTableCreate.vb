@@ -61,16 +61,6 @@ Partial Public Class frmTaskTableCreate
 
         Dim newName As String
 
-        ' Compares the typed name, ignoring case, against the whole text of each list entry, and
-        ' that text includes the type suffix.
-        For Each item As ListViewItem In lsvColumns.Items
-            If txtColumnName.Text.ToLower = item.Text.ToLower Then
-                ep.SetError(txtColumnName, "The column name already exists in the table definition")
-                txtColumnName.Focus()
-                Exit Sub
-            End If
-        Next
-
         ' A space counts only after the first character: "order date" becomes "[ORDER DATE]",
         ' while " id" becomes " ID" without brackets.
         If txtColumnName.Text.IndexOf(" ") > 0 Then
@@ -79,6 +69,15 @@ Partial Public Class frmTaskTableCreate
             newName = txtColumnName.Text.ToUpper
         End If
 
+        ' Compares the formatted name, ignoring case, against the name part of each list entry,
+        ' which is followed by a space and the type suffix.
+        For Each item As ListViewItem In lsvColumns.Items
+            If item.Text.ToLower.StartsWith(newName.ToLower & " ") Then
+                ep.SetError(txtColumnName, "The column name already exists in the table definition")
+                txtColumnName.Focus()
+                Exit Sub
+            End If
+        Next
 
         ' Each entry is a ready column definition. For example, "price" with DECIMAL adds "PRICE
         ' FLOAT", and MEMO maps to TEXT. Text typed into the combo that matches no Case adds
@@ -263,6 +262,8 @@ Partial Public Class frmTaskTableCreate
                     oRunWhen.SetTaskRunWhen(nTaskID)
                 End If
 
+            Else
+                oRs.Close()
             End If
         End If
     End Sub
