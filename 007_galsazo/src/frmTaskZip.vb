@@ -9,7 +9,7 @@ Public Class frmTaskZip
     Private Sub cmdAddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFiles.Click
         With ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
 
         ' FileNames is read after the dialog closes. Each chosen file passes through _CreateUNC
@@ -144,18 +144,18 @@ Public Class frmTaskZip
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
         ' The fields are filled only when a matching row exists. Otherwise the dialog opens empty.
-        If oRs Is Nothing = False And oRs.EOF = False Then
+        If oRs Is Nothing = False AndAlso oRs.EOF = False Then
             Me.txtName.Text = oRs("taskname").Value
             sFiles = oRs("filelist").Value
 
             For Each sFile In sFiles.Split("|")
-                Me.lsvFiles.Items.Add(sFile)
+                If sFile.Length > 0 Then Me.lsvFiles.Items.Add(sFile)
             Next
 
             Me.txtPath.Text = oRs("programpath").Value
         End If
 
-        oRs.Close()
+        If oRs Is Nothing = False Then oRs.Close()
 
         UserCancel = True
         Me.ShowDialog()
