@@ -164,7 +164,7 @@ Public Class frmTaskPrint
         oRecord = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
         ' When no row matches, the dialog opens with empty fields.
-        If oRecord Is Nothing = False And oRecord.EOF = False Then
+        If oRecord Is Nothing = False AndAlso oRecord.EOF = False Then
             Me.txtName.Text = oRecord("taskname").Value
             Me.cmbPrinterName.Text = oRecord("printername").Value
             FileList = oRecord("filelist").Value
@@ -174,7 +174,7 @@ Public Class frmTaskPrint
             Next
         End If
 
-        oRecord.Close()
+        If oRecord Is Nothing = False Then oRecord.Close()
 
         UserCancel = True
         Me.ShowDialog()
