@@ -4,7 +4,7 @@ Imports galsazo
 Imports Xunit
 
 ''' <summary>
-''' The task editors on a stored task.
+''' The task editors on a stored task, and a new user added in the user manager.
 ''' </summary>
 Partial Public Class GalsazoTests
     ' The user opens a stored print task and a stored zip task and presses OK on each.
@@ -24,5 +24,28 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("a.pdf|b.doc|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 730")))
         Assert.Equal("a.pdf|b.doc|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 731")))
+    End Sub
+
+    ' The administrator adds a user and applies it with the role that Add User puts in the box.
+    <Fact>
+    Public Sub NewUserKeepsTheRoleThatAddUserOffers()
+        StartAsMainDoes()
+        gUser = "BRILETECAdmin"
+        Dim f As New frmUserManager
+        Try
+            f.Show()
+            Pump()
+            f.cmdAddUser.PerformClick()
+            f.txtFirstName.Text = "Jane"
+            f.txtLastName.Text = "Doe"
+            f.txtUserID.Text = "jdoe"
+            f.txtPassword.Text = "secret"
+            f.cmdApply.PerformClick()
+        Finally
+            f.Close()
+            gUser = Nothing
+        End Try
+
+        Assert.Equal("User", CStr(Sql("SELECT UserRole FROM BRILETECUsers WHERE UserID = 'jdoe'")))
     End Sub
 End Class
