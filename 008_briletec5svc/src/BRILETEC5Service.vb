@@ -45,7 +45,7 @@ Public Class clsMarsUI
         ResultValue = Value
 
         Try
-            ResultKey = ParentKey.OpenSubKey(SubKey, True)
+            ResultKey = ParentKey.OpenSubKey(SubKey, False)
 
             If ResultKey Is Nothing Then
                 Return ResultValue
@@ -171,13 +171,20 @@ out: Return ""
 
             System.IO.File.Move(sPath & "temp1.tmp", sPath & "crdlive.dat")
         Catch ex As Exception
+            Try
+                If System.IO.File.Exists(sPath & "crdlive.dat") = False AndAlso System.IO.File.Exists(sPath & "crdlive.bak") = True Then
+                    System.IO.File.Copy(sPath & "crdlive.bak", sPath & "crdlive.dat")
+                End If
 
+                _ErrorHandle(ex.Message, Err.Number, "clsMarsUI.CompactSystem", 0)
+            Catch
+            End Try
         End Try
     End Sub
     Public Function schedulesToRun() As Integer
+        Dim oRs As ADODB.Recordset = New ADODB.Recordset
+        Dim oData As ADODB.Connection = New ADODB.Connection
         Try
-            Dim oRs As ADODB.Recordset = New ADODB.Recordset
-            Dim oData As ADODB.Connection = New ADODB.Connection
             Dim SQL As String
             Dim constr As String = ""
             Dim nextrun, timenow As Date
@@ -254,7 +261,13 @@ out: Return ""
             oData = Nothing
 
             Return count
-        Catch : Return 1
+        Catch
+            Try
+                If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+                If oData IsNot Nothing AndAlso oData.State <> ADODB.ObjectStateEnum.adStateClosed Then oData.Close()
+            Catch
+            End Try
+            Return 1
         End Try
     End Function
 
@@ -404,7 +417,7 @@ Public Class clsSettingsManager
             Return True
 
         Catch ex As Exception
-            MsgBox(Err.Description)
+            If Environment.UserInteractive Then MsgBox(Err.Description)
             Return False
         End Try
 
@@ -560,11 +573,11 @@ Public Class frmDataItems
 
         Dim SQL As String = "SELECT * FROM DataItems WHERE ItemName ='" & SQLPrepare(sName) & "'"
         Dim oData As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
-
+        Dim oCon1 As ADODB.Connection = Nothing
 
         Try
             If oData.EOF = False Then
-                Dim oCon1 As ADODB.Connection = New ADODB.Connection
+                oCon1 = New ADODB.Connection
                 Dim AllowMulti As Boolean = False
                 Dim sDefault As String
                 Dim sItems() As String
@@ -617,6 +630,8 @@ Public Class frmDataItems
 
         Catch
             Return ""
+        Finally
+            If oCon1 IsNot Nothing AndAlso oCon1.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon1.Close()
         End Try
 
     End Function
@@ -634,18 +649,20 @@ Module Impersonate
         ByVal ImpersonationLevel As Integer, _
         ByRef DuplicateTokenHandle As IntPtr) As Integer
 
+    Declare Auto Function CloseHandle Lib "kernel32.dll" (ByVal handle As IntPtr) As Boolean
+
     Dim moImpersonationContext As WindowsImpersonationContext
     Dim LOGON32_LOGON_INTERACTIVE As Integer = 2
     Dim LOGON32_PROVIDER_DEFAULT As Integer = 0
 
     Public Function ImpersonateUser(ByVal userName As String, ByVal domain As String, ByVal password As String) As Boolean
+        Dim token As IntPtr = IntPtr.Zero
+        Dim tokenDuplicate As IntPtr = IntPtr.Zero
 
         Try
 
 
             Dim tempWindowsIdentity As WindowsIdentity
-            Dim token As IntPtr = IntPtr.Zero
-            Dim tokenDuplicate As IntPtr = IntPtr.Zero
 
             If LogonUser(userName, domain, password, LOGON32_LOGON_INTERACTIVE, LOGON32_PROVIDER_DEFAULT, token) <> 0 Then
                 If DuplicateToken(token, 2, tokenDuplicate) <> 0 Then
@@ -659,6 +676,9 @@ Module Impersonate
 
         Catch ex As Exception
             Throw New Exception("Error Occured in ImpersonateUser() : " & ex.ToString)
+        Finally
+            If tokenDuplicate <> IntPtr.Zero Then CloseHandle(tokenDuplicate)
+            If token <> IntPtr.Zero Then CloseHandle(token)
         End Try
 
     End Function
