@@ -594,7 +594,7 @@ Public Class frmDataItems
                 Try
                     AllowMulti = oData("allowmultiple").Value
                     MultiSep = oData("multiplesep").Value
-                    MultiSep = MultiSep.ToLower.Replace("<marscrlf>", vbCrLf)
+                    MultiSep = System.Text.RegularExpressions.Regex.Replace(MultiSep, "<marscrlf>", vbCrLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Catch
                     AllowMulti = False
                 End Try
@@ -627,10 +627,11 @@ Public Class frmDataItems
                 Return sDefault
             End If
 
-
+            Return ""
         Catch
             Return ""
         Finally
+            If oData IsNot Nothing AndAlso oData.State <> ADODB.ObjectStateEnum.adStateClosed Then oData.Close()
             If oCon1 IsNot Nothing AndAlso oCon1.State <> ADODB.ObjectStateEnum.adStateClosed Then oCon1.Close()
         End Try
 
