@@ -76,6 +76,8 @@ Public Class clsMarsParser
             dStart = sIn.IndexOf("<[d]")
             dEnd = sIn.IndexOf(">", dStart) + 1
 
+            If dEnd = 0 Then Exit While
+
             method = sIn.Substring(dStart, dEnd - dStart)
 
             frmDI = New frmDataItems
