@@ -57,8 +57,8 @@ Imports System.Configuration.Install
         mServiceInstaller.StartType = ServiceStartMode.Automatic
         mServiceInstaller.ServiceName = "GALSAZO"
 
-        Installers.Add(mServiceInstaller)
-        Installers.Add(mProcessInstaller)
+        If Not Installers.Contains(mServiceInstaller) Then Installers.Add(mServiceInstaller)
+        If Not Installers.Contains(mProcessInstaller) Then Installers.Add(mProcessInstaller)
     End Sub
 
     Private Sub Installer1_BeforeInstall(ByVal sender As Object, ByVal e As System.Configuration.Install.InstallEventArgs) Handles MyBase.BeforeInstall
