@@ -46,8 +46,8 @@ Imports System.Configuration.Install
             .ServiceName = "BRILETEC Monitor"
         End With
 
-        Installers.Add(mServiceInstaller)
-        Installers.Add(mProcessInstaller)
+        If Not Installers.Contains(mServiceInstaller) Then Installers.Add(mServiceInstaller)
+        If Not Installers.Contains(mProcessInstaller) Then Installers.Add(mProcessInstaller)
     End Sub
 
     Private Sub Installer1_BeforeInstall(ByVal sender As System.Object, ByVal e As System.Configuration.Install.InstallEventArgs) Handles Me.BeforeInstall
