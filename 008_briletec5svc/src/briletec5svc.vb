@@ -21,6 +21,7 @@ Public Class briletec5svc
     Dim FirstRun As Boolean
     Dim WorkInProgress As Boolean = False
     Dim oDbLock As New Object
+    Dim oMutex As Mutex
     Public sKey As String = "Software\SelreTor\BRILETEC"
     Dim oUI As clsMarsUI
     Dim DSN As String
@@ -105,15 +106,15 @@ Public Class briletec5svc
         Try
             Dim nSec As Integer
             Dim app As String
-            Dim oMutex As Mutex
+            Dim createdNew As Boolean
 
             oUI = New clsMarsUI
 
-            ' A named mutex allows only one running instance: if another process owns it,
-            ' WaitOne(0) fails at once and End terminates this process.
-            oMutex = New Mutex(False, "SINGLE_INSTANCE_APP_MUTEX")
+            ' A named mutex, held open for the life of the service, allows only one running
+            ' instance: if another process already has it, End terminates this process.
+            oMutex = New Mutex(False, "SINGLE_INSTANCE_APP_MUTEX", createdNew)
 
-            If oMutex.WaitOne(0, False) = False Then
+            If createdNew = False Then
                 oMutex.Close()
                 oMutex = Nothing
                 End
