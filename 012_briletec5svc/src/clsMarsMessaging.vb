@@ -170,7 +170,7 @@ tryother:
 5710:
             For Each sAtt In rptFileNames
 5720:
-                If sAtt.Length > 0 Then
+                If sAtt IsNot Nothing AndAlso sAtt.Length > 0 Then
 5760:
                     oMsg.Attachments.Add(sAtt)
 5770:
@@ -469,6 +469,7 @@ L1:
     ''' attempt whatever the result.
     ''' </summary>
     Function ProcessEmailQueue()
+        Dim oRs As ADODB.Recordset
         Try
             Dim clsMars As New clsMarsData
             Dim Addresses As String
@@ -500,7 +501,6 @@ L1:
 50:         End Try
 
             Dim SQL As String
-            Dim oRs As ADODB.Recordset
 
 60:         SQL = "SELECT * FROM SendWait"
 
@@ -588,6 +588,7 @@ L1:
             End If
         Catch ex As Exception
 580:        _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, Erl, "")
+            If oRs IsNot Nothing AndAlso oRs.State = ADODB.ObjectStateEnum.adStateOpen Then oRs.Close()
         End Try
     End Function
 
