@@ -1803,7 +1803,7 @@ defaultSMTP:
         End Try
     End Sub
 
-    Public Shared Function ResolveEmailAddress(ByVal sIn As String) As String
+    Public Shared Function ResolveEmailAddress(ByVal sIn As String, Optional ByVal sGroups As String = ";") As String
         Dim sOut As String
         Dim arr() As String
         Dim I As Integer
@@ -1848,7 +1848,11 @@ defaultSMTP:
                                     If sTemp.IndexOf("@") < 0 Then
                                         sTemp = sTemp.Replace(";", String.Empty)
 
-                                        sTemp = ResolveEmailAddress("<[a]" & sTemp & ">" & ";")
+                                        If (sGroups & Str & ";").IndexOf(";" & sTemp & ";") < 0 Then
+                                            sTemp = ResolveEmailAddress("<[a]" & sTemp & ">" & ";", sGroups & Str & ";")
+                                        Else
+                                            sTemp = String.Empty
+                                        End If
                                     End If
 
                                     oRs.MoveNext()
