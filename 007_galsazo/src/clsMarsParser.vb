@@ -56,6 +56,7 @@ Public Class clsMarsParser
 
             nStart = sIn.IndexOf("<[u]")
             nEnd = sIn.IndexOf(">", nStart) + 1
+            If nEnd = 0 Then Exit While
 
             sTemp = sIn.Substring(nStart, nEnd - nStart)
 
@@ -75,6 +76,8 @@ Public Class clsMarsParser
                     Dim sFormula As String = ""
 
                     sFormula = oRs("formuladef").Value
+
+                    sFormula = sFormula.Replace(sTemp, String.Empty)
 
                     sFormula = ParseString(sFormula, ForHTML, False)
 
@@ -99,6 +102,7 @@ Public Class clsMarsParser
             'get the formula first
             nStart = sIn.IndexOf("<[d]")
             nEnd = sIn.IndexOf(">", nStart) + 1
+            If nEnd = 0 Then Exit While
 
             sTemp = sIn.Substring(nStart, nEnd - nStart)
 
@@ -125,6 +129,7 @@ Public Class clsMarsParser
             'get the formula first
             nStart = sIn.IndexOf("<[p]")
             nEnd = sIn.IndexOf(">", nStart) + 1
+            If nEnd = 0 Then Exit While
 
             sTemp = sIn.Substring(nStart, nEnd - nStart)
 
@@ -149,6 +154,7 @@ Public Class clsMarsParser
             'get the formula first
             nStart = sIn.IndexOf("<[e]")
             nEnd = sIn.IndexOf(">", nStart) + 1
+            If nEnd = 0 Then Exit While
 
             sTemp = sIn.Substring(nStart, nEnd - nStart)
 
