@@ -135,4 +135,22 @@ Public Class SchedulerServiceTests
         Assert.Equal(1, clsMarsData.GetData("SELECT * FROM ScheduleAttr WHERE ScheduleID = 7").RecordCount)
         Assert.Equal("2024-03-16 03:00", ui.ReadRegistry("CompactDue", "", False))
     End Sub
+
+    ' A tick that fires while another still does the work skips it and leaves that tick busy,
+    ' so no third tick starts the work beside it.
+    <Fact>
+    Public Sub APollTickThatOverlapsARunningOneLeavesItBusy()
+        Dim svc As New briletec5svc.briletec5svc
+        Dim busy As FieldInfo = GetType(briletec5svc.briletec5svc).GetField("WorkInProgress", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Try
+            busy.SetValue(svc, True)
+            GetType(briletec5svc.briletec5svc).GetMethod("Timer_Elapsed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(svc, {Nothing, Nothing})
+
+            Assert.True(CBool(busy.GetValue(svc)))
+            Assert.False(svc.Timer.Enabled)
+        Finally
+            svc.Timer.Enabled = False
+            svc.tmOthers.Enabled = False
+        End Try
+    End Sub
 End Class
