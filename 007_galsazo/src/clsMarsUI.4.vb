@@ -555,8 +555,7 @@ Partial Public Class clsMarsUI
 
         If gPCName.Length = 0 Then
             Try
-                ' The subkey is opened with write access even though it is only read here.
-                nKey = ParentKey.OpenSubKey(SubKey, True)
+                nKey = ParentKey.OpenSubKey(SubKey, False)
 
                 If nKey Is Nothing Then Return nDefault
 
