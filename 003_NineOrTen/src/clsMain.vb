@@ -136,6 +136,7 @@ Public Class clsMain
             File.Delete(path & "crdlive.dat")
             File.Move(path & "temp1.tmp", path & "crdlive.dat")
         Catch
+            If File.Exists(path & "crdlive.dat") = False AndAlso File.Exists(path & "crdlive.bak") Then File.Copy(path & "crdlive.bak", path & "crdlive.dat")
         End Try
     End Sub
 
