@@ -128,7 +128,8 @@ Partial Public Class frmSingleProp
                     OkayToClose = False
                     Exit Sub
                 End If
-            Else
+            End If
+
                 If Me.UcDest.lsvDestination.Items.Count = 0 Then
                     Me.UcDest.ep.SetError(Me.UcDest.lsvDestination, _
                                           "Please add at least one destination")
@@ -151,7 +152,6 @@ Partial Public Class frmSingleProp
                     OkayToClose = False
                     Exit Sub
                 End If
-            End If
 
             Dim sWhere As String = " WHERE PackID = " & 0 & " and ReportID = " & txtID.Text
 
