@@ -116,7 +116,8 @@ Partial Public Class frmPackageProp
                 OkayToClose = False
                 Return
             End If
-        Else
+        End If
+
             If UcDest.lsvDestination.Items.Count = 0 Then
                 UcDest.ep.SetError(UcDest.lsvDestination, "Please add at least one destination")
                 tabProperties.SelectedTabIndex = 3
@@ -159,7 +160,6 @@ Partial Public Class frmPackageProp
                 OkayToClose = False
                 Return
             End If
-        End If
 
         Dim SQL As String
         Dim sPackCond As String = " WHERE PackID = " & txtID.Text
