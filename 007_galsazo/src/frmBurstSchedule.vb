@@ -620,8 +620,8 @@ Public Class frmBurstSchedule
 
         SQL = "INSERT INTO ReportAttr(" & Columns & ") VALUES (" & Values & ")"
 
-        ' Everything up to the matching End If runs only when the ReportAttr row was written. The
-        ' steps after that block run either way.
+        ' Everything up to the matching Else runs only when the ReportAttr row was written; on a
+        ' failure the save stops there.
         If clsMarsData.WriteData(SQL, True, False) = True Then
 
             ScheduleID = clsMarsData.CreateDataID("", "")
@@ -656,16 +656,17 @@ Public Class frmBurstSchedule
 
             Success = clsMarsData.WriteData(SQL, True, False)
 
-            ' Moves ScheduleOptions rows saved under 99999 to the new ScheduleID. This runs before
-            ' Success is checked.
-            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & ScheduleID & " WHERE ScheduleID = 99999", True, False)
-
             ' If the schedule row failed, the report row is deleted by ReportID and PackID 0 and
             ' the save stops.
             If Success = False Then
                 clsMarsData.WriteData("DELETE FROM ReportAttr WHERE ReportID = " & ReportID & " AND PackID = 0", True, False)
+                Me.cmdFinish.Enabled = True
+                oErr.BusyProgress(0, "Ready", True)
                 Exit Sub
             End If
+
+            ' Moves ScheduleOptions rows saved under 99999 to the new ScheduleID.
+            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & ScheduleID & " WHERE ScheduleID = 99999", True, False)
 
             oErr.BusyProgress(75, "Saving destination data...", False)
 
@@ -678,6 +679,8 @@ Public Class frmBurstSchedule
             If clsMarsData.WriteData(SQL, True, False) = False Then
                 clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE ReportID = " & ReportID & " AND PackID = 0", True, False)
                 clsMarsData.WriteData("DELETE FROM ReportAttr WHERE ReportID = " & ReportID & " AND PackID = 0", True, False)
+                Me.cmdFinish.Enabled = True
+                oErr.BusyProgress(0, "Ready", True)
                 Exit Sub
             Else
 
@@ -753,6 +756,10 @@ Public Class frmBurstSchedule
 
             End If
 
+        Else
+            Me.cmdFinish.Enabled = True
+            oErr.BusyProgress(0, "Ready", True)
+            Exit Sub
         End If
 
         clsMarsData.WriteData("UPDATE ReportOptions SET ReportID =0 WHERE ReportID =99999", True, False)
