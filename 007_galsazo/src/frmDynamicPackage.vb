@@ -468,15 +468,15 @@ Public Class frmDynamicPackage
 
         IsNew = clsMarsData.WriteData(SQL, True, False)
 
-        SQL = "UPDATE ScheduleOptions SET ScheduleID = " & scheduleID & " WHERE ScheduleID = 99999"
-        clsMarsData.WriteData(SQL, True, False)
-
         If IsNew = False Then
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & nID, True, False)
             oErr.BusyProgress(0, "Ready", True)
             cmdFinish.Enabled = True
             Exit Sub
         End If
+
+        SQL = "UPDATE ScheduleOptions SET ScheduleID = " & scheduleID & " WHERE ScheduleID = 99999"
+        clsMarsData.WriteData(SQL, True, False)
 
         oErr.BusyProgress(50, "Saving destination data...", False)
 
