@@ -520,10 +520,6 @@ Public Class clsCommandLines
 
                 bCreateReport = clsMarsData.WriteData(sSQL, True, False)
 
-                ' Runs before the ScheduleAttr result is checked: ScheduleOptions rows whose
-                ' ScheduleID is 99999 are given the new schedule's ID.
-                clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & nScheduleID & " WHERE ScheduleID = 99999", True, False)
-
                 ' On failure, the ReportAttr row just inserted is removed, so no report is left
                 ' without a schedule.
                 If bCreateReport = False Then
@@ -531,6 +527,9 @@ Public Class clsCommandLines
 
                     Exit Sub
                 Else
+                    ' ScheduleOptions rows whose ScheduleID is 99999 are given the new schedule's ID.
+                    clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & nScheduleID & " WHERE ScheduleID = 99999", True, False)
+
                     'update the destination with the report id and packid
                     sSQL = "UPDATE DestinationAttr SET ReportID =" & nReportID & _
                     ",PackID = 0 WHERE ReportID = 99999"
