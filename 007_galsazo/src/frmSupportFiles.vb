@@ -176,6 +176,8 @@ Public Class frmSupportFiles
                 zipFile = sLoc & zipName & ".zip"
                 newFileName = sLoc & zipName & txtExt.Text
 
+                If IO.File.Exists(newFileName) = True Then IO.File.Delete(newFileName)
+
                 IO.File.Move(zipFile, newFileName)
             End If
 
