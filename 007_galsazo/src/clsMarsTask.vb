@@ -1058,7 +1058,7 @@ Public Class clsMarsTask
         Dim oFtp As Xceed.Ftp.FtpClient = New Xceed.Ftp.FtpClient
 
         If authType <> AuthenticationMethod.None Then
-            oFtp.Connect(sServer, authType, VerificationFlags.None, Nothing)
+            oFtp.Connect(sServer, nPort, authType, VerificationFlags.None, Nothing)
         Else
             oFtp.Connect(sServer, nPort)
         End If
