@@ -112,7 +112,7 @@ Partial Public Class clsMarsReport
 130:                    customName = customName.Replace(":", "").Replace("\", "").Replace("/", "").Replace("|", "").Replace("?", "") _
                     .Replace("""", "").Replace("<", "").Replace(">", "").Replace("*", "")
 140:                Else
-150:                    customName = CStr(oData("ReportTitle").Value).Split(":")(1)
+150:                    customName = CStr(oData("ReportTitle").Value).Split(New Char() {":"c}, 2)(1)
 160:                    customName = customName.Replace(":", "").Replace("\", "").Replace("/", "").Replace("|", "").Replace("?", "") _
                     .Replace("""", "").Replace("<", "").Replace(">", "").Replace("*", "")
 170:                End If
