@@ -44,7 +44,7 @@ Partial Public Class clsMarsReport
                     sReportTitle = InputBox("Please enter the name of the copied report", Application.ProductName, "Copy of " & sReportTitle)
                 Else
                     Try
-                        sReportTitle = sReportTitle.Split(":")(1)
+                        sReportTitle = sReportTitle.Split(New Char() {":"c}, 2)(1)
                     Catch
                     End Try
                 End If
