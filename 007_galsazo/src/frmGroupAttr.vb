@@ -14,9 +14,11 @@ Public Class frmGroupAttr
     ''' </summary>
     Dim UserCancel As Boolean
     ''' <summary>
-    ''' "Add" or "Edit"; cmdOK_Click applies the duplicate-name check only in "Add" mode.
+    ''' "Add" or "Edit"; in "Edit" mode cmdOK_Click applies the duplicate-name check only when the
+    ''' name changes.
     ''' </summary>
     Dim sMode As String
+    Dim sOldName As String = ""
     Dim nID As Integer
 
     Public Sub EditGroup(ByVal nID As Integer)
@@ -45,6 +47,7 @@ Public Class frmGroupAttr
         ' Captured before the dialog because the textbox holds the edited name afterwards, and the
         ' BRILETECUsers update below needs the old one.
         oldGroup = txtGroupName.Text
+        sOldName = oldGroup
 
         UserCancel = True
         Me.ShowDialog()
@@ -115,7 +118,7 @@ Public Class frmGroupAttr
             "BRILETEC group name, please pick a different name and try again")
             txtGroupName.Focus()
             Exit Sub
-        ElseIf clsMarsData.IsDuplicate("GroupAttr", "GroupName", txtGroupName.Text, False) = True And sMode = "Add" Then
+        ElseIf clsMarsData.IsDuplicate("GroupAttr", "GroupName", txtGroupName.Text, False) = True And (sMode = "Add" Or txtGroupName.Text.ToLower <> sOldName.ToLower) Then
             ep.SetError(txtGroupName, "A group with this name already exists")
             txtGroupName.Focus()
             Exit Sub
