@@ -80,6 +80,7 @@ Partial Public Class frmOptions
 
                     With oRes
                         .Logon(Me.cmbMAPIProfile.Text, Me.txtMAPIPassword.Text, False, True)
+                        .Logoff()
                     End With
 
                     MessageBox.Show("MAPI Mail test succeeded.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
