@@ -1,0 +1,58 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports galsazo
+Imports Mono.Data.Sqlite
+Imports Xunit
+
+''' <summary>
+''' The editor's administration windows: the schedule export wizard, the ODBC login editor and the
+''' user group editor.
+''' </summary>
+Partial Public Class GalsazoTests
+    ''' <summary>
+    ''' Tools → Export Schedules: a report with two destinations goes to another system file, into
+    ''' the second of two folders named alike there.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportWizardCopiesEveryRowIntoTheFolderChosen()
+        StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, OutputFormat) " &
+            "VALUES (503, 500, 0, 0, 'Disk', 'Copy', @p0, 'Acrobat Format (*.pdf)')", outDir & "/")
+        Dim remote As String = Path.Combine(outDir, "remote")
+        Directory.CreateDirectory(remote)
+        File.Copy(Path.Combine(dir, "briletec.dat"), Path.Combine(remote, "crdlive.dat"))
+        Using con As New SqliteConnection("Data Source=" & Path.Combine(remote, "crdlive.dat"))
+            con.Open()
+            Call New SqliteCommand("INSERT INTO Folders (FolderID, FolderName, Parent) VALUES (9, 'Daily', 2)", con).ExecuteNonQuery()
+        End Using
+        ' The administrator, logged in as the login window does.
+        gUser = "admin"
+        gRole = "Administrator"
+
+        Dim wiz As New frmExportWizard
+        wiz.Show()
+        Try
+            ' The user's part: the schedule, the destination system and its second Daily folder, Finish.
+            wiz.tvFolders.SelectedNode = wiz.tvFolders.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).
+                SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Daily Sales")
+            wiz.cmdAdd.PerformClick()
+            wiz.cmdNext.PerformClick()
+            wiz.optDat.Checked = True
+            wiz.txtDatPath.Text = remote & Path.DirectorySeparatorChar
+            wiz.cmdTest.PerformClick()
+            wiz.cmbFolders.SelectedIndex = wiz.cmbFolders.Items.Cast(Of Object).ToList().LastIndexOf("Daily")
+            wiz.cmdNext.PerformClick()
+            WhenShown(Of Form)(Sub(f) f.Close(), GetType(frmExportWizard).Assembly.GetName().Name)
+            wiz.cmdFinish.PerformClick()
+        Finally
+            wiz.Dispose()
+        End Try
+
+        Using con As New SqliteConnection("Data Source=" & Path.Combine(remote, "crdlive.dat"))
+            con.Open()
+            Assert.Equal(2L, New SqliteCommand("SELECT COUNT(*) FROM DestinationAttr WHERE ReportID = 500", con).ExecuteScalar())
+            Assert.Equal(9L, New SqliteCommand("SELECT Parent FROM ReportAttr WHERE ReportID = 500", con).ExecuteScalar())
+        End Using
+    End Sub
+End Class
