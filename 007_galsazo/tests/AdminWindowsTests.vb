@@ -55,4 +55,27 @@ Partial Public Class GalsazoTests
             Assert.Equal(9L, New SqliteCommand("SELECT Parent FROM ReportAttr WHERE ReportID = 500", con).ExecuteScalar())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Tools → Update ODBC Login Info shows the saved login as it was typed, "=" and ";" in the
+    ''' password included; a local SQL Server's connection string opens the editor too.
+    ''' </summary>
+    <Fact>
+    Public Sub OdbcLoginEditorShowsTheSavedLoginWhole()
+        StartAsMainDoes()
+        Dim shown As New List(Of String)
+        For Each con As String In {"Provider=MSDASQL.1;Password=p;w=1;Persist Security Info=True;User ID=ops;Data Source=BRILETEC",
+                                   "Provider=SQLOLEDB.1;Integrated Security=SSPI;Persist Security Info=False;Initial Catalog=BRILETEC;Data Source=PC01"}
+            clsMarsUI.MainUI.SaveRegistry("ConString", con)
+            ' The user's part: look, then Cancel.
+            WhenShown(Of frmODBCLogin)(Sub(f)
+                                           shown.Add(f.UcDSN.txtPassword.Text & "|" & f.UcDSN.txtUserID.Text & "|" & f.UcDSN.cmbDSN.Text)
+                                           f.cmdCancel.PerformClick()
+                                       End Sub)
+
+            Assert.False(New frmODBCLogin().EditLogins())
+        Next
+
+        Assert.Equal("p;w=1|ops|BRILETEC", shown(0))
+    End Sub
 End Class
