@@ -78,4 +78,28 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("p;w=1|ops|BRILETEC", shown(0))
     End Sub
+
+    ''' <summary>
+    ''' Tools → User Manager, a group's properties: its description can be changed under its own
+    ''' name, but it can't take another group's name.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupEditorKeepsGroupNamesUnique()
+        StartAsMainDoes()
+        Sql("INSERT INTO GroupAttr (GroupID, GroupName, GroupDesc) VALUES (700, 'Sales', ''), (701, 'Finance', '')")
+        For Each name As String In {"Sales", "Finance"}
+            ' The user's part: the name and a description, OK, and Cancel when OK leaves the window open.
+            WhenShown(Of frmGroupAttr)(Sub(f)
+                                           f.txtGroupName.Text = name
+                                           f.txtGroupDesc.Text = "Edited as " & name
+                                           f.cmdOK.PerformClick()
+                                           If f.Visible Then f.cmdCancel.PerformClick()
+                                       End Sub)
+
+            Call New frmGroupAttr().EditGroup(700)
+        Next
+
+        Assert.Equal("Sales", CStr(Sql("SELECT GroupName FROM GroupAttr WHERE GroupID = 700")))
+        Assert.Equal("Edited as Sales", CStr(Sql("SELECT GroupDesc FROM GroupAttr WHERE GroupID = 700")))
+    End Sub
 End Class
