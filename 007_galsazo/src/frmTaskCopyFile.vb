@@ -21,7 +21,7 @@ Public Class frmTaskCopyFile
     End Sub
 
     ''' <summary>
-    ''' The result of ShowDialog is not checked; whatever FileNames holds afterwards is added,
+    ''' Nothing is added unless ShowDialog returns OK; the selected FileNames are then added,
     ''' with each path passed through _CreateUNC first.
     ''' </summary>
     Private Sub cmdAddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFiles.Click
@@ -31,7 +31,7 @@ Public Class frmTaskCopyFile
 
         With ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Return
         End With
 
         files = ofd.FileNames
@@ -190,20 +190,20 @@ Public Class frmTaskCopyFile
 
         ' The controls are filled only when a row exists; otherwise the form opens empty for
         ' that TaskID.
-        If oRs Is Nothing = False And oRs.EOF = False Then
+        If oRs Is Nothing = False AndAlso oRs.EOF = False Then
             Me.txtName.Text = oRs("taskname").Value
             sTemp = oRs("filelist").Value
 
-            ' The stored file list is split on "|", and each piece becomes one list item.
+            ' The stored file list is split on "|", and each non-empty piece becomes one list item.
             For Each file As String In sTemp.Split("|"c)
-                Me.lsvFiles.Items.Add(file)
+                If file <> "" Then Me.lsvFiles.Items.Add(file)
             Next
 
             Me.txtPath.Text = oRs("programpath").Value
             Me.chkReplace.Checked = CBool(oRs("replacefiles").Value)
         End If
 
-        oRs.Close()
+        If oRs Is Nothing = False Then oRs.Close()
 
         UserCancel = True
         Me.ShowDialog()
