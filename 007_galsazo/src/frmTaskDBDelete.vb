@@ -470,7 +470,7 @@ Public Class frmTaskDBDelete
         oTemp = Me.ActiveControl
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
-            oTemp.SelectAll()
+            oTemp.Undo()
         End If
     End Sub
 
@@ -481,7 +481,8 @@ Public Class frmTaskDBDelete
         oTemp = Me.ActiveControl
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
-            oTemp.SelectAll()
+            Clipboard.SetText(oTemp.SelectedText)
+            oTemp.SelectedText = ""
         End If
     End Sub
 
@@ -492,7 +493,7 @@ Public Class frmTaskDBDelete
         oTemp = Me.ActiveControl
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
-            oTemp.SelectAll()
+            Clipboard.SetText(oTemp.SelectedText)
         End If
     End Sub
 
@@ -503,7 +504,7 @@ Public Class frmTaskDBDelete
         oTemp = Me.ActiveControl
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
-            oTemp.SelectAll()
+            oTemp.SelectedText = Clipboard.GetText()
         End If
     End Sub
 
@@ -514,7 +515,7 @@ Public Class frmTaskDBDelete
         oTemp = Me.ActiveControl
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
-            oTemp.SelectAll()
+            oTemp.SelectedText = ""
         End If
     End Sub
 
