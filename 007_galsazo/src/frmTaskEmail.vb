@@ -74,9 +74,9 @@ Public Class frmTaskEmail
         ofd.Multiselect = True
         ofd.Title = "Select files to attach"
 
-        ofd.ShowDialog()
+        If ofd.ShowDialog() <> DialogResult.OK Then Return
 
-        ' A cancelled dialog returns no file names, which leaves the list untouched.
+        ' A dialog that returns no file names leaves the list untouched.
         If ofd.FileNames.GetLength(0) = 0 Then Return
 
         ' Adds a separator only when existing text does not already end in one, so entries never
@@ -207,7 +207,7 @@ Public Class frmTaskEmail
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If oRs Is Nothing = False And oRs.EOF = False Then
+        If oRs Is Nothing = False AndAlso oRs.EOF = False Then
             txtName.Text = oRs("taskname").Value
             txtTo.Text = oRs("sendto").Value
             txtCC.Text = oRs("cc").Value
@@ -221,7 +221,7 @@ Public Class frmTaskEmail
             Me.cmbMailFormat.Text = MarsCommon.IsNull(oRs("programpath").Value, "TEXT")
         End If
 
-        oRs.Close()
+        If oRs Is Nothing = False Then oRs.Close()
 
         UserCancel = True
         Me.ShowDialog()
@@ -610,6 +610,8 @@ Public Class frmTaskEmail
 
         sValue = oUI.ReadRegistry("DefSubject", "", False, "")
 
+        If oField Is Nothing Then Return
+
         oField.SelectedText = sValue
     End Sub
 
@@ -618,6 +620,8 @@ Public Class frmTaskEmail
         Dim sValue As String
 
         sValue = oUI.ReadRegistry("DefSubject", "", False, "")
+
+        If oField Is Nothing Then Return
 
         oField.SelectedText = sValue
     End Sub
@@ -644,6 +648,8 @@ Public Class frmTaskEmail
         Dim sValue As String
 
         sValue = oUI.ReadRegistry("DefAttach", "", False, "")
+
+        If oField Is Nothing Then Return
 
         oField.SelectedText = sValue
     End Sub
@@ -689,6 +695,8 @@ Public Class frmTaskEmail
         cmbSMTPServer.Items.Add("Default")
 
         oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
+
+        If oRs Is Nothing Then Return
 
         Do While oRs.EOF = False
             cmbSMTPServer.Items.Add(oRs("smtpname").Value)
