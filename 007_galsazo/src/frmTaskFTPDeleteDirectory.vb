@@ -92,7 +92,7 @@ Public Class frmTaskFTPDeleteDirectory
 
         oRes = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-        If oRes Is Nothing = False And oRes.EOF = False Then
+        If oRes Is Nothing = False AndAlso oRes.EOF = False Then
             Me.txtName.Text = oRes("taskname").Value
 
             Dim sFolder As String = oRes("filelist").Value
@@ -129,7 +129,7 @@ Public Class frmTaskFTPDeleteDirectory
             End With
         End If
 
-        oRes.Close()
+        If oRes Is Nothing = False Then oRes.Close()
 
         UserCancel = True
         Me.ShowDialog()
