@@ -133,14 +133,14 @@ Partial Public Class frmTaskFTPDownload
             sFile = .sFTPItem
 
             ' Builds the VALUES list in the same order as Fields. Text values are passed through
-            ' SQLPrepare and quoted. FTPPort is inserted unquoted, and ReplaceFiles becomes 1 when
-            ' checked and 0 when not. FTPDirectory gets a leading "/" added to the browsed path,
-            ' so "pub" is stored as "/pub".
+            ' SQLPrepare and quoted. FTPPort is inserted as the number Val reads, and ReplaceFiles
+            ' becomes 1 when checked and 0 when not. FTPDirectory gets a leading "/" added to the
+            ' browsed path, so "pub" is stored as "/pub".
             Values = nTaskID & "," & _
             ScheduleID & ",'FTPDownload','" & _
             SQLPrepare(Me.txtName.Text) & "','" & _
             SQLPrepare(.txtServerAddress.Text) & "'," & _
-            SQLPrepare(.txtPort.Text) & ",'" & _
+            Val(.txtPort.Text) & ",'" & _
             SQLPrepare(.txtUserName.Text) & "','" & _
             SQLPrepare(.txtPassword.Text) & "','" & _
             SQLPrepare("/" & .lblPath.Text) & "','" & _
@@ -241,7 +241,7 @@ Partial Public Class frmTaskFTPDownload
         With Me.oFtp
             SQL = "TaskName = '" & SQLPrepare(Me.txtName.Text) & "'," & _
             "FTPServer = '" & SQLPrepare(.txtServerAddress.Text) & "'," & _
-            "FTPPort = " & SQLPrepare(.txtPort.Text) & "," & _
+            "FTPPort = " & Val(.txtPort.Text) & "," & _
             "FTPuser = '" & SQLPrepare(.txtUserName.Text) & "'," & _
             "FTPPassword = '" & SQLPrepare(.txtPassword.Text) & "'," & _
             "FTPDirectory = '" & SQLPrepare(.lblPath.Text) & "'," & _
