@@ -40,13 +40,13 @@ Public Class frmTaskFolderCreate
     End Sub
 
     ''' <summary>
-    ''' Only an empty folder name keeps the dialog open; the error icon is set against the clicked
-    ''' OK button.
+    ''' Only an empty folder name keeps the dialog open; the error icon is set against the
+    ''' folder-name box.
     ''' </summary>
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
 
         If txtFolderName.Text.Length = 0 Then
-            ep.SetError(sender, "Please enter a folder name")
+            ep.SetError(txtFolderName, "Please enter a folder name")
             txtFolderName.Text = ""
             txtFolderName.Focus()
             Exit Sub
