@@ -1720,8 +1720,8 @@ defaultSMTP:
                     If IsNumeric(sNumattach) = False Then sNumattach = 0
 
                     Extras = oRS("extras").Value
-                    sCc = oRS("sendcc").Value
-                    sBcc = oRS("sendbcc").Value
+                    sCc = IsNull(oRS("sendcc").Value, "")
+                    sBcc = IsNull(oRS("sendbcc").Value, "")
                     sName = oRS("sname").Value
                     sSMTPName = IsNull(oRS("smtpname").Value, "Default")
                     Try
