@@ -599,8 +599,8 @@ Public Class frmTaskDBUpdate
     End Sub
 
     ''' <summary>
-    ''' Selects all text in the active TextBox or ComboBox, exactly as Select All does. Members are
-    ''' called late-bound on Object, and On Error Resume Next skips any call that fails.
+    ''' Undoes the last edit in the active TextBox or ComboBox. Members are called late-bound on
+    ''' Object, and On Error Resume Next skips any call that fails.
     ''' </summary>
     Private Sub mnuUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUndo.Click
         On Error Resume Next
@@ -611,7 +611,7 @@ Public Class frmTaskDBUpdate
 
         Select Case True
             Case TypeOf control Is TextBox, TypeOf control Is ComboBox
-                control.SelectAll()
+                control.Undo()
         End Select
     End Sub
 
