@@ -41,7 +41,7 @@ Public Class frmTaskFTPUpload
 
         With Me.ofd
             .Multiselect = True
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Return
         End With
 
         Dim sfiles() As String
