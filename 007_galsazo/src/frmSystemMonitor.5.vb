@@ -110,13 +110,13 @@ Partial Public Class frmSystemMonitor
                 mainNode.ExpandAll()
             Next
 
-            tvSingle.EndUpdate()
-
             Me.grpSingleSort.Enabled = True
         Catch ex As Exception
             ' The error text, method name and a line number parsed from the stack trace are passed
             ' to the shared handler.
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            tvSingle.EndUpdate()
         End Try
     End Sub
 
@@ -211,11 +211,11 @@ Partial Public Class frmSystemMonitor
                 mainNode.ExpandAll()
             Next
 
-            tvPackage.EndUpdate()
-
             Me.grpPackageSort.Enabled = True
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        Finally
+            tvPackage.EndUpdate()
         End Try
     End Sub
 
