@@ -3,7 +3,7 @@ Imports galsazo
 Imports Xunit
 
 ''' <summary>
-''' The file task editors' save after an edit.
+''' The file task editors' save after an edit, and the System Monitor's removal of a due item.
 ''' </summary>
 Partial Public Class GalsazoTests
     <Fact>
@@ -20,5 +20,31 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("a.txt|b.txt|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 703")))
         Assert.Equal("a.txt|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 704")))
+    End Sub
+
+    <Fact>
+    Public Sub SystemMonitorRemovesADueAutomationIntoItsOwnHistory()
+        Sql("INSERT INTO AutomationAttr (AutoID, AutoName, Owner, Parent) VALUES (700, 'Write file', 'BRILETECAdmin', 1)")
+        ' A daily schedule of the automation, due five minutes ago.
+        Dim due As Date = Now.AddMinutes(-5)
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, AutoID, ReportID, PackID, SmartID, Frequency, StartDate, EndDate, NextRun, StartTime, " &
+            "Status, [Repeat], RepeatInterval, RepeatUntil, UseException) VALUES (701, 700, 0, 0, 0, 'Daily', @p0, @p1, @p2, @p3, 1, 0, '0', '23:59:59', 0)",
+            due.AddDays(-10).ToString("yyyy-MM-dd HH:mm:ss"), Now.AddYears(5).ToString("yyyy-MM-dd HH:mm:ss"),
+            due.ToString("yyyy-MM-dd HH:mm:ss"), due.ToString("HH:mm:ss"))
+        StartAsMainDoes()
+        oMain = Nothing
+        Dim monitor As New frmSystemMonitor
+
+        Try
+            monitor.Show()
+            ' The user's Remove on the due automation in the Schedule Manager.
+            monitor.lsvTaskManager.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Write file").Selected = True
+            monitor.mnuRemove.PerformClick()
+        Finally
+            monitor.Close()
+        End Try
+
+        Assert.Equal(700L, CLng(Sql("SELECT AutoID FROM ScheduleHistory")))
+        Assert.Equal(0L, CLng(Sql("SELECT PackID FROM ScheduleHistory")))
     End Sub
 End Class
