@@ -29,4 +29,28 @@ Partial Public Class GalsazoTests
             gnEdition = Nothing
         End Try
     End Sub
+
+    <Fact>
+    Public Sub MovingAnEventsReportKeepsTheOneBasedOrder()
+        StartAsMainDoes()
+        For Each r In {New With {.ID = 801, .Title = "First"}, New With {.ID = 802, .Title = "Second"}, New With {.ID = 803, .Title = "Third"}}
+            Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, PackOrderID) VALUES (@p0, @p1, 0, 800, @p2)", r.ID, r.Title, r.ID - 800)
+        Next
+        Dim page As New ucReports With {.m_MasterID = 800}
+        Using host As New Form
+            host.Controls.Add(page)
+            host.Show()
+            page.LoadReports()
+
+            ' The third up, then the first down, as the buttons beside the list do.
+            page.lsvReports.Items(2).Selected = True
+            page.cmdUp.PerformClick()
+            page.lsvReports.Items(0).Selected = True
+            page.cmdDown.PerformClick()
+
+            Assert.Equal({"Third", "First", "Second"}, page.lsvReports.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        End Using
+        Assert.Equal(1L, Sql("SELECT PackOrderID FROM ReportAttr WHERE ReportID = 803"))
+        Assert.Equal(3L, Sql("SELECT PackOrderID FROM ReportAttr WHERE ReportID = 802"))
+    End Sub
 End Class
