@@ -251,7 +251,7 @@ Partial Public Class GalsazoTests
 
         Using book As New NPOI.HSSF.UserModel.HSSFWorkbook(File.OpenRead(Path.Combine(outDir, "Merged Book.xls")))
             Dim titles = Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetAt(i).GetRow(0).GetCell(1).StringCellValue)
-            Assert.Equal({"Sales", "Stock"}, titles.Distinct())
+            Assert.Equal({"Sales", "Stock"}, titles)
         End Using
     End Sub
 
