@@ -357,6 +357,7 @@ Public Class ucScheduleUpdate
     ''' are checked first. The calendar checks always run.
     ''' </summary>
     Public Function ValidateSchedule(ByVal tabProperties As DevComponents.DotNetBar.TabControl) As Boolean
+        ep.Clear()
 
         If Me.chkRepeat.Checked = True Then
             ' The text is empty when the user clears the box, even though Value still holds a
