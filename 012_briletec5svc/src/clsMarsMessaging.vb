@@ -524,8 +524,8 @@ L1:
 200:                    Numattach = 0
 210:                End If
 230:                Extras = oRs("extras").Value
-240:                SendCc = oRs("sendcc").Value
-250:                SendBcc = oRs("sendbcc").Value
+240:                SendCc = IsNull(oRs("sendcc").Value, "")
+250:                SendBcc = IsNull(oRs("sendbcc").Value, "")
 260:                SendName = oRs("sname").Value
 270:                Try
 280:                    sInBody = Convert.ToBoolean(oRs("inbody").Value)
