@@ -370,6 +370,7 @@ Public Class frmMain
             System.IO.File.Move(path & "temp1.tmp", path & "crdlive.dat")
 
         Catch ex As Exception
+            If System.IO.File.Exists(path & "crdlive.dat") = False AndAlso System.IO.File.Exists(path & "crdlive.bak") Then System.IO.File.Copy(path & "crdlive.bak", path & "crdlive.dat")
         End Try
 
 
