@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Windows.Forms
 Imports galsazo
 Imports Xunit
@@ -7,19 +8,30 @@ Imports Xunit
 ''' </summary>
 Partial Public Class GalsazoTests
     <Fact>
-    Public Sub FileTasksEditedAndSavedKeepTheirFileList()
+    Public Sub FileTasksEditedWithOKKeepTheirFileLists()
         StartAsMainDoes()
         Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, FileList, OrderID) VALUES (703, 701, 'DeleteFile', 'Delete', 'a.txt|b.txt|', 1)")
         Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, ReplaceFiles, OrderID) VALUES (704, 701, 'CopyFile', 'Copy', @p0, 'a.txt|', 1, 2)", outDir & "\")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, PrinterName, FileList, OrderID) VALUES (730, 701, 'Print', 'Print', 'Printer', 'a.pdf|b.doc|', 1)")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, OrderID) VALUES (731, 701, 'ZipFiles', 'Zip', @p0, 'a.pdf|b.doc|', 2)", Path.Combine(outDir, "a.zip"))
 
         ' The user's part: OK on the task as it was stored.
         WhenShown(Of frmTaskDeleteFile)(Sub(f) f.cmdOK.PerformClick())
         Call New frmTaskDeleteFile().EditTask(703, False)
         WhenShown(Of frmTaskCopyFile)(Sub(f) f.cmdOK.PerformClick())
         Call New frmTaskCopyFile().EditTask(704, False)
+        WhenShown(Of frmTaskPrint)(Sub(f)
+                                       f.cmbPrinterName.SelectedItem = "Printer"
+                                       f.cmdOK.PerformClick()
+                                   End Sub)
+        Call New frmTaskPrint().EditTask(730, False)
+        WhenShown(Of frmTaskZip)(Sub(f) f.cmdOK.PerformClick())
+        Call New frmTaskZip().EditTask(731, False)
 
         Assert.Equal("a.txt|b.txt|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 703")))
         Assert.Equal("a.txt|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 704")))
+        Assert.Equal("a.pdf|b.doc|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 730")))
+        Assert.Equal("a.pdf|b.doc|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 731")))
     End Sub
 
     <Fact>
