@@ -310,10 +310,10 @@ Partial Public Class frmPackageProp
                                     .optIgnore.Checked = True
                             End Select
                         End With
-
-                        ' The recordset is closed only inside the branch where a row was found.
-                        oRs.Close()
                     End If
+
+                    ' The recordset is closed whether or not a row was found.
+                    oRs.Close()
                 Catch ex As Exception
                     _ErrorHandle(ex.Message, Err.Number, "frmSingleProp.EditSchedule", _GetLineNumber(ex.StackTrace), "", False)
                 End Try
@@ -504,6 +504,8 @@ Partial Public Class frmPackageProp
                                 Me.optStatic.Checked = True
                             End Try
                         End If
+
+                        oRs.Close()
                     End If
                 End If
             End If
