@@ -39,9 +39,8 @@ Partial Public Class frmPackageProp
 
                 oRs.MoveNext()
             Loop
+            oRs.Close()
         End If
-
-        oRs.Close()
     End Function
 
     Private Sub lsvReports_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvReports.DoubleClick
@@ -307,12 +306,14 @@ Partial Public Class frmPackageProp
 
             oData = clsMarsData.GetData("SELECT SnapPath FROM SnapshotsAttr WHERE PackID =" & txtID.Text, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-            Do While oData.EOF = False
-                File.Delete(oData("snappath").Value)
-                oData.MoveNext()
-            Loop
+            If Not oData Is Nothing Then
+                Do While oData.EOF = False
+                    File.Delete(oData("snappath").Value)
+                    oData.MoveNext()
+                Loop
 
-            oData.Close()
+                oData.Close()
+            End If
 
             clsMarsData.WriteData("DELETE FROM SnapshotsAttr WHERE PackID =" & txtID.Text, True, False)
 
