@@ -259,6 +259,7 @@ Partial Public Class frmPackageProp
     End Sub
 
     Private Sub tvPacks_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvPacks.AfterSelect
+        Dim oRs As ADODB.Recordset = Nothing
         Try
             With e.Node
                 Dim ID As Integer = .Tag
@@ -267,7 +268,7 @@ Partial Public Class frmPackageProp
 
                 Dim SQL As String = "SELECT * FROM SnapshotsAttr WHERE ExecID = " & ID
 
-                Dim oRs As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
+                oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
                 If oRs Is Nothing Then Exit Sub
 
@@ -280,6 +281,7 @@ Partial Public Class frmPackageProp
                         Else
                             clsMarsData.WriteData("DELETE FROM SnapshotsAttr WHERE AttrID =" & _
                             oRs("attrid").Value, True, False)
+                            .Remove()
                         End If
 
                     End With
@@ -289,7 +291,10 @@ Partial Public Class frmPackageProp
 
                 oRs.Close()
             End With
-        Catch : End Try
+        Catch ex As Exception
+            If oRs IsNot Nothing AndAlso oRs.State <> ADODB.ObjectStateEnum.adStateClosed Then oRs.Close()
+            _ErrorHandle(ex.Message, Err.Number, System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+        End Try
     End Sub
 
     Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdView.Click
@@ -428,6 +433,8 @@ Partial Public Class frmPackageProp
         Catch ex As Exception
             _ErrorHandle(ex.Message, Err.Number, System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), _
             LinkSQL, False)
+        Finally
+            If oConnection IsNot Nothing AndAlso oConnection.State <> ADODB.ObjectStateEnum.adStateClosed Then oConnection.Close()
         End Try
     End Sub
 
