@@ -261,8 +261,8 @@ Partial Public Class frmPrinterAttr
     End Sub
 
     ''' <summary>
-    ''' The selection is copied to the clipboard before it is cleared; On Error Resume Next drops
-    ''' any clipboard error.
+    ''' The selection is copied to the clipboard before it is cleared; it is cleared only when the
+    ''' copy raised no error.
     ''' </summary>
     Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCut.Click
         On Error Resume Next
@@ -274,7 +274,7 @@ Partial Public Class frmPrinterAttr
         If TypeOf oCtrl Is ComboBox Then
             Dim oTemp As ComboBox = oCtrl
             Clipboard.SetDataObject(oTemp.SelectedText)
-            oTemp.SelectedText = ""
+            If Err.Number = 0 Then oTemp.SelectedText = ""
         End If
 
     End Sub
