@@ -630,7 +630,7 @@ Public Class frmTaskDBUpdate
         Select Case True
             Case TypeOf control Is TextBox, TypeOf control Is ComboBox
                 Clipboard.SetText(control.SelectedText)
-                control.SelectedText = ""
+                If Err.Number = 0 Then control.SelectedText = ""
         End Select
     End Sub
 
