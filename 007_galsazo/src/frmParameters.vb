@@ -1104,7 +1104,7 @@ skip:
     Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCut.Click
         On Error Resume Next
         Clipboard.SetDataObject(oText.SelectedText)
-        oText.SelectedText = String.Empty
+        If Err.Number = 0 Then oText.SelectedText = String.Empty
     End Sub
 
     Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
