@@ -92,6 +92,8 @@ Public Class frmSMTP
             Me.chkBackup.Checked = Convert.ToBoolean(oRs("isbackup").Value)
         End If
 
+        oRs.Close()
+
         UserCancel = True
         Me.ShowDialog()
 
