@@ -279,9 +279,9 @@ Public Class frmPackWizard
         For Each sReport As String In ofd.FileNames
             oReps = New frmPackedReport
 
-            ' The order number is the current item count plus 1. The count grows as items are
-            ' added, so three files picked into an empty list get 1, 2 and 3.
-            sOutput = oReps.AddReport(Me.lsvReports.Items.Count + 1, sReport, 99999)
+            ' The order number is one more than the highest order prefix in the list. It grows as
+            ' items are added, so three files picked into an empty list get 1, 2 and 3.
+            sOutput = oReps.AddReport(NextOrderID(), sReport, 99999)
             ' An empty title stops the loop. Files already added stay in the list, and later files
             ' are skipped.
             If sOutput(0) = "" Then Exit Sub
@@ -301,6 +301,17 @@ Public Class frmPackWizard
         Next
         Return
     End Sub
+
+    Private Function NextOrderID() As Int32
+        Dim nMax As Int32 = 0
+        Dim n As Int32
+
+        For Each oItem As ListViewItem In Me.lsvReports.Items
+            If Int32.TryParse(oItem.Text.Split(":")(0), n) AndAlso n > nMax Then nMax = n
+        Next
+
+        Return Math.Max(nMax, Me.lsvReports.Items.Count) + 1
+    End Function
 
     ''' <summary>
     ''' The order of writes matters. PackageAttr comes first, to get pID, and ScheduleAttr second,
@@ -337,7 +348,11 @@ Public Class frmPackWizard
             "," & "'" & SQLPrepare(Me.cmbDateTime.Text) & "',0," & Me.txtAdjustStamp.Value & ")"
 
         ' If the package row cannot be written, the method exits before anything else is saved.
-        If clsMarsData.WriteData(sSQL, True, False) = False Then Exit Sub
+        If clsMarsData.WriteData(sSQL, True, False) = False Then
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
+            Exit Sub
+        End If
 
         oErr.BusyProgress(30, "Saving schedule data...", False)
 
@@ -364,15 +379,16 @@ Public Class frmPackWizard
 
         bOut = clsMarsData.WriteData(sSQL, True, False)
 
-        ' ScheduleOptions rows saved under 99999 are moved to sID before bOut is checked, so this
-        ' happens even when the schedule insert fails.
-        clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & sID & " WHERE ScheduleID = 99999", True, False)
-
         If bOut = False Then
             ' A failed schedule insert deletes the package row written above.
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & pID, True, False)
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
             Exit Sub
         End If
+
+        ' ScheduleOptions rows saved under 99999 are moved to sID once the schedule row exists.
+        clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & sID & " WHERE ScheduleID = 99999", True, False)
 
         oErr.BusyProgress(50, "Saving destination data...", False)
 
@@ -389,10 +405,15 @@ Public Class frmPackWizard
         ' chkMergeXL_CheckedChanged.
         clsMarsData.WriteData("UPDATE PackageOptions SET PackID =" & pID & " WHERE PackID = 99999", True, False)
 
-        ' A failed destination update deletes both the package row and the schedule row.
+        ' A failed destination update deletes both the package row and the schedule row, and
+        ' puts the options back under 99999 for a retry.
         If bOut = False Then
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & pID, True, False)
             clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE PackID = " & pID, True, False)
+            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = 99999 WHERE ScheduleID = " & sID, True, False)
+            clsMarsData.WriteData("UPDATE PackageOptions SET PackID = 99999 WHERE PackID = " & pID, True, False)
+            oErr.BusyProgress(0, "Ready", True)
+            cmdFinish.Enabled = True
             Exit Sub
         End If
 
@@ -432,8 +453,8 @@ Public Class frmPackWizard
         oErr.BusyProgress(90, "Saving reports data...", False)
 
         ' The report rows that AddReport saved under 99999 now join the package. If this fails,
-        ' every row inserted for pID is deleted and Finish is enabled again, so the user can
-        ' retry.
+        ' every row inserted for pID is deleted, the rows moved from 99999 are put back, and
+        ' Finish is enabled again, so the user can retry.
         sSQL = "UPDATE ReportAttr SET PackID = " & _
             pID & " WHERE PackID = 99999"
 
@@ -441,7 +462,10 @@ Public Class frmPackWizard
             oErr.BusyProgress(0, "Ready", True)
             clsMarsData.WriteData("DELETE FROM PackageAttr WHERE PackID = " & pID, True, False)
             clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE PackID = " & pID, True, False)
-            clsMarsData.WriteData("DELETE FROM DestinationAttr WHERE PackID = " & pID, True, False)
+            clsMarsData.WriteData("UPDATE DestinationAttr SET PackID = 99999 WHERE PackID = " & pID, True, False)
+            clsMarsData.WriteData("UPDATE PackageOptions SET PackID = 99999 WHERE PackID = " & pID, True, False)
+            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = 99999 WHERE ScheduleID = " & sID, True, False)
+            clsMarsData.WriteData("UPDATE Tasks SET ScheduleID = 99999 WHERE ScheduleID = " & sID, True, False)
             clsMarsData.WriteData("DELETE FROM BlankReportAlert WHERE PackID =" & pID, True, False)
             cmdFinish.Enabled = True
             Exit Sub
