@@ -190,18 +190,17 @@ Public Class frmAutoScheduleWizard
 
             bWrote = clsMarsData.WriteData(sSQL, True, False)
 
-            ' ScheduleOptions is moved to the new ID before bWrote is checked, so the failure
-            ' branch deletes those rows by the new ID.
-            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & nScheduleID & " WHERE ScheduleID = 99999", True, False)
-
             If bWrote = False Then
                 clsMarsData.WriteData("DELETE FROM AutomationAttr WHERE AutoID =" & nAutoID, True, False)
                 clsMarsData.WriteData("DELETE FROM ScheduleAttr WHERE AutoID =" & nAutoID, True, False)
                 clsMarsData.WriteData("DELETE FROM Tasks WHERE ScheduleID =" & nScheduleID, True, False)
-                clsMarsData.WriteData("DELETE FROM ScheduleOptions WHERE ScheduleID =" & nScheduleID, True, False)
                 cmdFinish.Enabled = True
                 Exit Sub
             End If
+
+            ' ScheduleOptions rows saved under 99999 are moved to the new ID once the schedule row
+            ' exists.
+            clsMarsData.WriteData("UPDATE ScheduleOptions SET ScheduleID = " & nScheduleID & " WHERE ScheduleID = 99999", True, False)
 
             ' Tasks are moved only after the schedule row was written successfully.
             sSQL = "UPDATE Tasks SET ScheduleID = " & nScheduleID & " WHERE ScheduleID = 99999"
