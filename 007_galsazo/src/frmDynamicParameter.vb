@@ -560,10 +560,10 @@ Public Class frmDynamicParameter
         ElseIf TypeOf oControl Is ComboBox Then
             Dim oCombo As ComboBox = oControl
 
-            ' ComboBox has no Cut method, so the selected text is copied to the clipboard and then
-            ' cleared.
+            ' ComboBox has no Cut method, so the selected text is copied to the clipboard and
+            ' cleared only when the copy raised no error.
             Clipboard.SetText(oCombo.SelectedText)
-            oCombo.SelectedText = ""
+            If Err.Number = 0 Then oCombo.SelectedText = ""
         End If
     End Sub
 
