@@ -482,7 +482,7 @@ Public Class frmTaskDBDelete
 
         If TypeOf (oTemp) Is TextBox Or TypeOf (oTemp) Is ComboBox Then
             Clipboard.SetText(oTemp.SelectedText)
-            oTemp.SelectedText = ""
+            If Err.Number = 0 Then oTemp.SelectedText = ""
         End If
     End Sub
 
