@@ -425,7 +425,7 @@ Partial Public Class frmTaskDBInsert
 
         If TypeOf oControl Is TextBox Or TypeOf oControl Is ComboBox Then
             Clipboard.SetText(oControl.SelectedText)
-            oControl.SelectedText = ""
+            If Err.Number = 0 Then oControl.SelectedText = ""
 
         End If
     End Sub
