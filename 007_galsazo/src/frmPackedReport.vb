@@ -137,9 +137,9 @@ Public Class frmPackedReport
                     nCount = 0
                 End If
 
-                ' IIf evaluates both branches, so GetDelimitedWord runs even for event reports,
-                ' which keep the title whole.
-                Me.txtReportName.Text = IIf(Me.m_EventReport = False, GetDelimitedWord(oRs("reporttitle").Value, 2, ":"), oRs("reporttitle").Value)
+                ' IIf evaluates both branches, so the text after the first colon is taken even for
+                ' event reports, which keep the title whole.
+                Me.txtReportName.Text = IIf(Me.m_EventReport = False, oRs("reporttitle").Value.Substring(oRs("reporttitle").Value.IndexOf(":") + 1), oRs("reporttitle").Value)
                 Me.txtDBLocation.Text = oRs("databasepath").Value
                 Me.txtFormula.Text = IsNull(oRs("selectionformula").Value, "")
 
