@@ -60,6 +60,20 @@ Module MarsCommon
     Public Function FromKeywordIndex(ByVal SQL As String) As Integer
         Return System.Text.RegularExpressions.Regex.Match(SQL, "\bfrom\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
     End Function
+    ''' <summary>
+    ''' The order number for a report added to a package list: one more than the highest "n:" prefix
+    ''' in it, so a removed report's number is not given twice.
+    ''' </summary>
+    Public Function NextOrderID(ByVal lsvReports As ListView) As Int32
+        Dim nMax As Int32 = 0
+        Dim n As Int32
+
+        For Each oItem As ListViewItem In lsvReports.Items
+            If Int32.TryParse(oItem.Text.Split(":")(0), n) AndAlso n > nMax Then nMax = n
+        Next
+
+        Return Math.Max(nMax, lsvReports.Items.Count) + 1
+    End Function
     Function GetDelimitedWord(ByVal strIn As String, _
         ByVal lngIndex As Int64, _
         ByVal chrDelimit As String) As String

@@ -381,7 +381,7 @@ Public Class frmDynamicPackage
         For Each sFile In ofd.FileNames
             oPack = New frmPackedReport
 
-            sPath = oPack.AddReport(NextOrderID(), sFile, 99999)
+            sPath = oPack.AddReport(NextOrderID(Me.lsvReports), sFile, 99999)
 
             If sPath(0) = "" Then Exit Sub
 
@@ -397,19 +397,6 @@ Public Class frmDynamicPackage
         Next
 
     End Sub
-
-    ' One more than the highest order prefix in the list, so a removed report's number is not
-    ' given twice.
-    Private Function NextOrderID() As Int32
-        Dim nMax As Int32 = 0
-        Dim n As Int32
-
-        For Each oItem As ListViewItem In Me.lsvReports.Items
-            If Int32.TryParse(oItem.Text.Split(":")(0), n) AndAlso n > nMax Then nMax = n
-        Next
-
-        Return Math.Max(nMax, Me.lsvReports.Items.Count) + 1
-    End Function
 
 #End Region
     Private Sub cmdFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFinish.Click

@@ -281,7 +281,7 @@ Public Class frmPackWizard
 
             ' The order number is one more than the highest order prefix in the list. It grows as
             ' items are added, so three files picked into an empty list get 1, 2 and 3.
-            sOutput = oReps.AddReport(NextOrderID(), sReport, 99999)
+            sOutput = oReps.AddReport(NextOrderID(Me.lsvReports), sReport, 99999)
             ' An empty title stops the loop. Files already added stay in the list, and later files
             ' are skipped.
             If sOutput(0) = "" Then Exit Sub
@@ -301,17 +301,6 @@ Public Class frmPackWizard
         Next
         Return
     End Sub
-
-    Private Function NextOrderID() As Int32
-        Dim nMax As Int32 = 0
-        Dim n As Int32
-
-        For Each oItem As ListViewItem In Me.lsvReports.Items
-            If Int32.TryParse(oItem.Text.Split(":")(0), n) AndAlso n > nMax Then nMax = n
-        Next
-
-        Return Math.Max(nMax, Me.lsvReports.Items.Count) + 1
-    End Function
 
     ''' <summary>
     ''' The order of writes matters. PackageAttr comes first, to get pID, and ScheduleAttr second,
