@@ -54,10 +54,6 @@ Partial Public Class frmSystemMonitor
                     sGroup.Height = 502
                     sGroup.Top = 48
                     sGroup.Left = 152
-                    sGroup.Anchor = AnchorStyles.Top
-                    sGroup.Anchor = AnchorStyles.Bottom
-                    sGroup.Anchor = AnchorStyles.Left
-
                     sGroup.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 End If
             Next
