@@ -205,18 +205,13 @@ Public Class ucFTPBrowser
 
             Item = .SelectedItems(0)
 
-            If Item.Tag = "Folder" Then
-                Try
+            Try
+                If Item.Tag = "Folder" Then
                     oFTP.ChangeCurrentFolder(Item.Text)
                     Me.sPath = Me.sPath & Item.Text & "/"
                     Me.lblPath.Text = Me.sPath
                     Me.GetDirContent()
-                Catch ex As Exception
-                    _ErrorHandle(ex.Message, Err.Number, _
-                    System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
-                End Try
-            ElseIf Item.Tag = "Up" Then
-                Try
+                ElseIf Item.Tag = "Up" Then
                     oFTP.ChangeToParentFolder()
                     Dim sParts() As String = Me.sPath.Split("/")
                     Me.sPath = ""
@@ -228,11 +223,11 @@ Public Class ucFTPBrowser
                     Me.lblPath.Text = Me.sPath
 
                     Me.GetDirContent()
-                Catch ex As Exception
-                    _ErrorHandle(ex.Message, Err.Number, _
-                    System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
-                End Try
-            End If
+                End If
+            Catch ex As Exception
+                _ErrorHandle(ex.Message, Err.Number, _
+                System.Reflection.MethodInfo.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            End Try
         End With
     End Sub
 
