@@ -63,11 +63,13 @@ Public Class clsMain
                     If scService.Status <> ServiceControllerStatus.Stopped Then
                         serviceRunning = True
                         scService.Stop()
+                        scService.WaitForStatus(ServiceControllerStatus.Stopped)
                     End If
                     scService = New ServiceController("BRILETEC")
                     If scService.Status <> ServiceControllerStatus.Stopped Then
                         serviceRunning = True
                         scService.Stop()
+                        scService.WaitForStatus(ServiceControllerStatus.Stopped)
                     End If
 
             End Select
@@ -104,8 +106,8 @@ Public Class clsMain
 
             myForm._ShowProgress("Cleaning Interop files...")
 
-            ' For example "100" selects interop10.dll. Any other value leaves sInteropDLL unset,
-            ' so the copy below receives only the folder path and throws after briletec.exe is gone.
+            ' For example "100" selects interop10.dll. Any other value stops the refresh before
+            ' any file is changed.
             Select Case CRAXVersion
                 Case "85"
                     sInteropName = "interop.CRAXDRT85.dll"
@@ -119,10 +121,12 @@ Public Class clsMain
                 Case "110"
                     sInteropName = "interop.CRAXDRT11.dll"
                     sInteropDLL = "interop11.dll"
+                Case Else
+                    Throw New InvalidOperationException("Unsupported Crystal version: " & CRAXVersion)
             End Select
 
-            ' Kill and ServiceController.Stop return without waiting for exit, so this pause gives
-            ' them time to release briletec.exe before it is deleted.
+            ' Kill returns without waiting for exit, so this pause gives it time to release
+            ' briletec.exe before it is deleted.
             System.Threading.Thread.Sleep(5000)
 
             File.Delete(sPath & "briletec.exe")
@@ -134,8 +138,6 @@ Public Class clsMain
             If serviceRunning Then
                 myForm._ShowProgress("Restarting BRILETEC scheduler...")
 
-                ' A new ServiceController reads the current status; a service still stopping is
-                ' not Stopped, so it is not started here.
                 Select Case keyData.ToLower
                     Case "windowsapp"
                         Process.Start(sPath & "crdapp.exe")
@@ -179,7 +181,7 @@ Public Class clsMain
 
     ''' <summary>
     ''' Returns the value, or the caller's original Value when the subkey or value is missing or
-    ''' opening fails; opening asks for write access, so a read-only key also gives the default.
+    ''' opening fails; the key is opened read-only.
     ''' Value is ByRef and is overwritten with the read result, even Nothing.
     ''' </summary>
     Function _ReadRegistry(ByVal ParentKey As RegistryKey, ByVal SubKey As String, ByVal ValueName As String, ByRef Value As Object) As Object
@@ -187,7 +189,7 @@ Public Class clsMain
         Dim currKey As RegistryKey
 
         Try
-            currKey = ParentKey.OpenSubKey(SubKey, True)
+            currKey = ParentKey.OpenSubKey(SubKey, False)
 
             If currKey Is Nothing Then
                 Return defaultValue
