@@ -401,7 +401,7 @@ namespace PGPNET
         kPGPError_PKCS7DecryptFailure = -10971,
 
         /* PKIX errors */
-        kPGPError_InvalidCertificateFormat = -11970,
+        kPGPError_InvalidCertificateFormat = -10970,
 
         /* LDAP errors */
         kPGPError_LDAPMIN = -10950,
