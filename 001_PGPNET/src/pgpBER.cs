@@ -32,7 +32,7 @@ namespace PGPNET
 	[DllImport ("pgpsdknl.dll", EntryPoint="PGPberGetEncoding", ExactSpelling=true)]
 	public static extern PGPError PGPberGetEncoding (
 	 ref PGPberElement ber,
-	 int encoding);
+	 ref int encoding);
 
 	[DllImport ("pgpsdknl.dll", EntryPoint="PGPberRead", ExactSpelling=true)]
 	public static extern PGPError PGPberRead (
