@@ -105,7 +105,12 @@ namespace PGPNET
 		[DllImport("pgpsdknl.dll")]
 		public static extern PGPError PGPtlsGetAlert(IntPtr session, ref PGPtlsAlert outAlert);
 
-		[DllImport("pgpsdknl.dll")]
-		public static extern string PGPtlsGetAlertString(PGPtlsAlert alert);
+		[DllImport("pgpsdknl.dll", EntryPoint = "PGPtlsGetAlertString")]
+		private static extern IntPtr PGPtlsGetAlertStringNative(PGPtlsAlert alert);
+
+		public static string PGPtlsGetAlertString(PGPtlsAlert alert)
+		{
+			return Marshal.PtrToStringAnsi(PGPtlsGetAlertStringNative(alert));
+		}
 	}
 }
