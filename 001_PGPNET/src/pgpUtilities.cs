@@ -7,6 +7,7 @@
  */
 using System;
 using System.Runtime.InteropServices;
+using System.Text;
 namespace PGPNET
 {
 	public class pgpUtilities
@@ -48,7 +49,7 @@ namespace PGPNET
 		public static extern uint PGPGetPGPsdkVersion();
 
 		[DllImport("pgpsdknl.dll")]
-		public static extern PGPError PGPGetPGPsdkVersionString(ref string versionString);
+		public static extern PGPError PGPGetPGPsdkVersionString(StringBuilder versionString);
 
 		/// <summary>
 		/// Returns the API version as a uint, the same type that PGPNewContext takes as
@@ -80,7 +81,7 @@ namespace PGPNET
 		public static extern PGPError PGPSetContextUserValue(IntPtr context, IntPtr userValue);
 
 		[DllImport("pgpsdk.dll")]
-		public static extern PGPError PGPContextGetRandomBytes(IntPtr context, ref IntPtr buf, int len);
+		public static extern PGPError PGPContextGetRandomBytes(IntPtr context, byte[] buf, int len);
 
 		[DllImport("pgpsdk.dll")]
 		public static extern uint PGPContextReserveRandomBytes(IntPtr context, uint minSize);
