@@ -29,7 +29,7 @@ namespace PGPEncode
             err = pgpUtilities.PGPsdkInit(2);
 
             if (pgpErrors.IsPGPError(err))
-                error = string.Format("PGP Initialization error: {0}\n\r", err);
+                return "False|" + string.Format("PGP Initialization error: {0}\n\r", err);
             
             err = pgpUtilities.PGPNewContext(0x1000000, ref context);
 
@@ -61,6 +61,7 @@ namespace PGPEncode
                 // returned.
                 string retval = "False|";
                 retval += "PGP new context creation error: " + err;
+                pgpUtilities.PGPsdkCleanup();
                 return retval;
             }
         }
@@ -68,7 +69,7 @@ namespace PGPEncode
         /// <summary>
         /// Runs a fixed sequence: ring file specs, key database, filter, key search, input and
         /// output specs, then the encode. Each step needs the previous step's handle. On the first
-        /// failure it writes a message into serror and returns false at once.
+        /// failure it writes a message into serror, frees the handles made so far and returns false.
         /// </summary>
         public bool DoEncription(IntPtr context,
             string userID,
@@ -104,6 +105,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't create file spec: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -116,6 +118,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't open key file: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -130,6 +133,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't create filter: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -140,6 +144,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't find the key: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -152,6 +157,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't create file spec: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -163,6 +169,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Can't create file spec: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -184,6 +191,7 @@ namespace PGPEncode
             if (pgpErrors.IsPGPError(err))
             {
                 serror = string.Format("Encoding failed: {0}\n\r", err);
+                FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
                 return false;
             }
 
@@ -198,6 +206,18 @@ namespace PGPEncode
             pgpKeys.PGPFreeKeyDB(keyDB);
 
             return true;
+        }
+
+        private void FreeHandles(IntPtr specIn, IntPtr specOut, IntPtr keyFileSpec, IntPtr secringFileSpec,
+            IntPtr filter, IntPtr keyList, IntPtr keyDB)
+        {
+            if (specIn != IntPtr.Zero) pgpUtilities.PGPFreeFileSpec(specIn);
+            if (specOut != IntPtr.Zero) pgpUtilities.PGPFreeFileSpec(specOut);
+            if (keyFileSpec != IntPtr.Zero) pgpUtilities.PGPFreeFileSpec(keyFileSpec);
+            if (secringFileSpec != IntPtr.Zero) pgpUtilities.PGPFreeFileSpec(secringFileSpec);
+            if (filter != IntPtr.Zero) pgpKeys.PGPFreeFilter(filter);
+            if (keyList != IntPtr.Zero) pgpKeys.PGPFreeKeySet(keyList);
+            if (keyDB != IntPtr.Zero) pgpKeys.PGPFreeKeyDB(keyDB);
         }
     }
 }
