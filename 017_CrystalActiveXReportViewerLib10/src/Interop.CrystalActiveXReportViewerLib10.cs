@@ -103,6 +103,10 @@ namespace CrystalActiveXReportViewerLib10
 			Monitor.Enter(this);
 			try
 			{
+				if (m_aEventSinkHelpers == null)
+				{
+					return;
+				}
 				// count is read before any removal, so count <= 1 below means the sink being
 				// removed was the only one left.
 				int count = m_aEventSinkHelpers.Count;
