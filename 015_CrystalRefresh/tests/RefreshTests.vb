@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Reflection.Emit
 Imports Xunit
 
 Public Class RefreshTests
@@ -30,6 +32,29 @@ Public Class RefreshTests
             Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "interop11.dll")), File.ReadAllBytes(engine))
             Assert.True(InstallFolder.Shown(display, "Building  application UX"))
             Assert.Contains(AppProcesses.Running(folder, "crdapp.exe"), Function(p) p.Id <> crdapp.Id)
+        Finally
+            InstallFolder.Remove(folder, xvfb)
+        End Try
+    End Sub
+
+    ' A briletec.exe whose version Comments name a Crystal version with no build (here "/120"): crfr
+    ' reports it and leaves briletec.exe as it was.
+    <Fact>
+    Public Sub LeavesBriletecInPlaceForACrystalVersionWithoutABuild()
+        Dim folder As String = InstallFolder.Fresh(AppDomain.CurrentDomain.BaseDirectory)
+        Dim engine As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("briletec"), AssemblyBuilderAccess.Save, folder)
+        engine.SetCustomAttribute(New CustomAttributeBuilder(GetType(AssemblyDescriptionAttribute).GetConstructor({GetType(String)}), {"Crystal/120"}))
+        engine.DefineDynamicModule("briletec", "briletec.exe")
+        engine.DefineVersionInfoResource()
+        engine.Save("briletec.exe")
+        Dim built As Byte() = File.ReadAllBytes(Path.Combine(folder, "briletec.exe"))
+        Dim display As String = Nothing
+        Dim xvfb As Process = InstallFolder.StartDisplay(display)
+        Try
+            Dim crfr As Process = InstallFolder.Start(folder, "crfr.exe", display)
+            Assert.True(InstallFolder.PressReturnOn(display, "BRILETEC Refresh"))
+            Assert.True(crfr.WaitForExit(60000))
+            Assert.Equal(built, File.ReadAllBytes(Path.Combine(folder, "briletec.exe")))
         Finally
             InstallFolder.Remove(folder, xvfb)
         End Try
