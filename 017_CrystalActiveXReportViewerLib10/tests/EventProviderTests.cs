@@ -42,5 +42,9 @@ public class EventProviderTests
 
         provider.SelectionStatusUpdate -= a;
         Assert.Equal(new[] { 101 }, point.Sinks.Keys);
+
+        // A handler removed before any was added leaves nothing to unadvise.
+        new _ICRViewerSelectionEvents_EventProvider(point).SelectionStatusUpdate -= b;
+        Assert.Equal(new[] { 101 }, point.Sinks.Keys);
     }
 }
