@@ -71,7 +71,7 @@ Partial Public Class frmRptOptions
 
                 End If
 
-                chkExcelPass.Checked = ReadBoolean(rs("protectexcel").Value)
+                chkExcelPass.Checked = IsNull(rs("protectexcel").Value, False)
                 Me.txtExcelPass.Text = _DecryptDBValue(IsNull(rs("excelpassword").Value, ""))
             End If
         Catch ex As Exception

@@ -66,18 +66,18 @@ Partial Public Class frmRptOptions
                 txtWatermark.Text = IsNull(oRs.Fields("pdfwatermark").Value, "")
                 ' A DBNull flag reads as unchecked. Any other throw in this unguarded run
                 ' jumps to the outer Catch and skips all the loading that follows.
-                chkPrint.Checked = ReadBoolean(oRs("canprint").Value)
-                chkCopy.Checked = ReadBoolean(oRs("cancopy").Value)
-                chkEdit.Checked = ReadBoolean(oRs("canedit").Value)
-                chkNotes.Checked = ReadBoolean(oRs("cannotes").Value)
-                chkFill.Checked = ReadBoolean(oRs("canfill").Value)
-                chkAccess.Checked = ReadBoolean(oRs("canaccess").Value)
-                chkAssemble.Checked = ReadBoolean(oRs("canassemble").Value)
-                chkFullRes.Checked = ReadBoolean(oRs("canprintfull").Value)
+                chkPrint.Checked = IsNull(oRs("canprint").Value, False)
+                chkCopy.Checked = IsNull(oRs("cancopy").Value, False)
+                chkEdit.Checked = IsNull(oRs("canedit").Value, False)
+                chkNotes.Checked = IsNull(oRs("cannotes").Value, False)
+                chkFill.Checked = IsNull(oRs("canfill").Value, False)
+                chkAccess.Checked = IsNull(oRs("canaccess").Value, False)
+                chkAssemble.Checked = IsNull(oRs("canassemble").Value, False)
+                chkFullRes.Checked = IsNull(oRs("canprintfull").Value, False)
                 txtWidth.Text = oRs.Fields("colwidth").Value
-                chkExportHF.Checked = ReadBoolean(oRs("exporthf").Value)
-                chkPageBreak.Checked = ReadBoolean(oRs("pagebreak").Value)
-                chkDateConv.Checked = ReadBoolean(oRs("convertdate").Value)
+                chkExportHF.Checked = IsNull(oRs("exporthf").Value, False)
+                chkPageBreak.Checked = IsNull(oRs("pagebreak").Value, False)
+                chkDateConv.Checked = IsNull(oRs("convertdate").Value, False)
                 txtPageFrom.Value = oRs.Fields("pagefrom").Value
                 txtPageTo.Value = oRs.Fields("pageto").Value
                 txtWorksheetName.Text = IsNull(oRs.Fields("worksheetname").Value, "")
@@ -414,11 +414,6 @@ Partial Public Class frmRptOptions
             End If
         End If
     End Sub
-
-    Private Function ReadBoolean(ByVal value As Object) As Boolean
-        If value Is Nothing OrElse TypeOf value Is DBNull Then Return False
-        Return Convert.ToBoolean(value)
-    End Function
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         ' The flag tells ReportOptions, once ShowDialog returns, to skip the delete and insert.
