@@ -26,11 +26,11 @@ namespace PGPNET
 	/// negation.
 	/// </summary>
 	public static bool IsPGPError(PGPError err) {
-	    if ((int)err != 0 ) return true; 
+	    if (err != PGPError.kPGPError_NoErr) return true; 
 	    else return false;
 	}
 	public static bool IsntPGPError(PGPError err) {
-	    if ((int)err == 0 ) return true; 
+	    if (err == PGPError.kPGPError_NoErr) return true; 
 	    else return false;
 	}
 	}
