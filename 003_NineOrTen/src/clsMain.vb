@@ -251,7 +251,7 @@ Public Class clsMain
         On Error Resume Next
         Dim sDir As String = System.Windows.Forms.Application.StartupPath
         Dim oReg As Microsoft.Win32.RegistryKey
-        Dim key As Char = """"c
+        Dim quote As Char = """"c
         If sDir.EndsWith("\") = False Then sDir = sDir & "\"
 
         If CreateShortCut(Environment.GetFolderPath(Environment.SpecialFolder.Startup), sDir & "crdapp.exe") Then

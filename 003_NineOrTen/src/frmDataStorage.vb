@@ -105,7 +105,7 @@ Public Class frmDataStorage
         Dim conSQLserver As ADODB.Connection = Nothing
 
         Dim frmSTS As New frmStatus
-        Dim bBool As Boolean = False
+        Dim bMigrate As Boolean = False
 
         frmSTS.Label1.Text = "Starting SQL Server service..."
         frmSTS.Show()
@@ -120,10 +120,10 @@ Public Class frmDataStorage
                 Dim nAns As Integer = MessageBox.Show("Would you like to migrate your current system to the local SQL Server?", "BRILETEC", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
                 If nAns = vbYes Then
-                    bBool = True
+                    bMigrate = True
                 End If
             Else
-                bBool = False
+                bMigrate = False
                 File.Copy(Application.StartupPath & "\briletec.dat", Application.StartupPath & "\crdlive.dat")
             End If
 
@@ -230,8 +230,8 @@ Retry:
             ' but seeding and the registry save do not.
             Dim bOK As Boolean = _CreateDataTables(sCon)
 
-            ' bBool is True only when crdlive.dat already existed and the user answered Yes.
-            If bBool Then
+            ' bMigrate is True only when crdlive.dat already existed and the user answered Yes.
+            If bMigrate Then
                 'migrate data
                 If bOK Then
                     frmSTS.Label1.Text = "Migrating data..."
