@@ -26,12 +26,12 @@ namespace PGPEncode
             
             // The toolkit is set up before a context is requested, since the context is created by
             // the toolkit.
-            err = pgpUtilities.PGPsdkInit(2);
+            err = pgpUtilities.PGPsdkInit(pgpUtilities.kPGPFlags_ForceLocalExecution);
 
             if (pgpErrors.IsPGPError(err))
                 return "False|" + string.Format("PGP Initialization error: {0}\n\r", err);
             
-            err = pgpUtilities.PGPNewContext(0x1000000, ref context);
+            err = pgpUtilities.PGPNewContext((uint)sdkAPI.kPGPsdkAPIVersion, ref context);
 
             if (pgpErrors.IsntPGPError(err))
             {
@@ -49,8 +49,7 @@ namespace PGPEncode
                 if (ret == false) {
                     // ret is false here, so ToString gives "False", and an open failure yields,
                     // for example, "False|Can't open key file: " followed by the error code.
-                    string eret = ret.ToString() + "|" + error;
-                    return eret;
+                    return ret.ToString() + "|" + error;
                 }
 
                 return "True|";
