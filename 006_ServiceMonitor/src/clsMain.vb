@@ -10,7 +10,7 @@ Public Class clsMain
     Public Shared Sub Main()
         Application.EnableVisualStyles()
         Application.DoEvents()
-        Dim sNextEvent As String
+        Dim sAppName As String
         ' Now look for BRILETEC monitor service name and confirm its presence.
         Dim frmMain As frmMain
         Dim sAppPath As String
@@ -76,10 +76,10 @@ Public Class clsMain
         ' Now both services should be present.
 
         frmMain = New ServiceMonitor.frmMain
-        sNextEvent = My.Settings.AppName
+        sAppName = My.Settings.AppName
         ' AppName, in lowercase, picks the pair of service names. A name that matches no case sets
         ' neither field.
-        Select Case sNextEvent.ToLower
+        Select Case sAppName.ToLower
             Case "briletec"
                 frmMain.mainSvc = "BRILETEC"
                 frmMain.monSvc = "BRILETEC Monitor"

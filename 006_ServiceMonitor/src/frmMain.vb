@@ -233,9 +233,9 @@ Public Class frmMain
             ' folder.
             Using mySvc As New ServiceProcess.ServiceController
                 mySvc.ServiceName = mainSvc
-                msg = mainSvc & " status: " & CStr(mySvc.Status.ToString & vbCrLf)
+                msg = mainSvc & " status: " & mySvc.Status.ToString & vbCrLf
                 mySvc.ServiceName = monSvc
-                msg = msg & monSvc & " status: " & CStr(mySvc.Status.ToString) & vbCrLf
+                msg = msg & monSvc & " status: " & mySvc.Status.ToString & vbCrLf
                 Dim info As String = clsMain.ReadTextFromFile(Application.StartupPath & "\" & "ntservice.info")
 
                 msg = msg & vbCrLf & info
