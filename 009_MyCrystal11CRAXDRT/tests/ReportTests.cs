@@ -7,7 +7,7 @@ using CRAXDRT = galsazo.My.Crystal11.CRAXDRT;
 
 public class ReportTests
 {
-    // The scheduler's job: New Application (as clsMarsReports.6 does) reaches the engine registered
+    // The scheduler's job: New Application (as clsMarsReport.SingleSchedule does) reaches the engine registered
     // under the ProgId; the report opened through it takes a parameter, a logon and a selection
     // formula, and Export writes the PDF asked for, naming what was set.
     [Fact]
