@@ -36,25 +36,25 @@ namespace CalmeZa {
         private System.Collections.ArrayList m_aEventSinkHelpers;
         private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
         private void Init() {
-      System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
+      System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint;
       System.Guid eventsGuid;
       var guidBytes = new System.Byte[16];
-      guidBytes[0] = (System.Byte) 200;
-      guidBytes[1] = (System.Byte) 198;
-      guidBytes[2] = (System.Byte) 156;
-      guidBytes[3] = (System.Byte) 68;
-      guidBytes[4] = (System.Byte) 134;
-      guidBytes[5] = (System.Byte) 63;
-      guidBytes[6] = (System.Byte) 213;
-      guidBytes[7] = (System.Byte) 74;
-      guidBytes[8] = (System.Byte) 190;
-      guidBytes[9] = (System.Byte) 8;
-      guidBytes[10] = (System.Byte) 17;
-      guidBytes[11] = (System.Byte) 97;
-      guidBytes[12] = (System.Byte) 20;
-      guidBytes[13] = (System.Byte) 162;
-      guidBytes[14] = (System.Byte) 61;
-      guidBytes[15] = (System.Byte) 1;
+      guidBytes[0] = 200;
+      guidBytes[1] = 198;
+      guidBytes[2] = 156;
+      guidBytes[3] = 68;
+      guidBytes[4] = 134;
+      guidBytes[5] = 63;
+      guidBytes[6] = 213;
+      guidBytes[7] = 74;
+      guidBytes[8] = 190;
+      guidBytes[9] = 8;
+      guidBytes[10] = 17;
+      guidBytes[11] = 97;
+      guidBytes[12] = 20;
+      guidBytes[13] = 162;
+      guidBytes[14] = 61;
+      guidBytes[15] = 1;
       eventsGuid = new System.Guid(guidBytes);
       this.m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out connectionPoint);
       this.m_ConnectionPoint = connectionPoint;
@@ -67,7 +67,7 @@ namespace CalmeZa {
           this.Init();
         }
         CalmeZa._ITunerEvents_SinkHelper sinkHelper = new CalmeZa._ITunerEvents_SinkHelper();
-        var cookie = 0;
+        int cookie;
         this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
         sinkHelper.m_dwCookie = cookie;
         sinkHelper.m_OnStartPrintDelegate = value;
@@ -103,7 +103,7 @@ namespace CalmeZa {
           this.Init();
         }
         CalmeZa._ITunerEvents_SinkHelper sinkHelper = new CalmeZa._ITunerEvents_SinkHelper();
-        var cookie = 0;
+        int cookie;
         this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
         sinkHelper.m_dwCookie = cookie;
         sinkHelper.m_OnEndPrintDelegate = value;
@@ -139,7 +139,7 @@ namespace CalmeZa {
           this.Init();
         }
         CalmeZa._ITunerEvents_SinkHelper sinkHelper = new CalmeZa._ITunerEvents_SinkHelper();
-        var cookie = 0;
+        int cookie;
         this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
         sinkHelper.m_dwCookie = cookie;
         sinkHelper.m_OnQuerySettingsDelegate = value;
