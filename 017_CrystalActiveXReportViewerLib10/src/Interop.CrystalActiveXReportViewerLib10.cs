@@ -65,7 +65,7 @@ namespace CrystalActiveXReportViewerLib10
 		/// </summary>
 		private void Init()
 		{
-			UCOMIConnectionPoint connectionPoint = null;
+			UCOMIConnectionPoint connectionPoint;
 			Guid riid = new Guid(new byte[] { 108, 164, 248, 198, 179, 177, 160, 0x42, 0x9c, 0x6a, 0x8f, 0x65, 220, 0x11, 0x2e, 0x30 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref riid, out connectionPoint);
 			m_ConnectionPoint = connectionPoint;

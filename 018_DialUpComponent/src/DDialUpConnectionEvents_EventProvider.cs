@@ -39,12 +39,12 @@ namespace DialUpComponent
         /// </summary>
         private void Init()
         {
-            IConnectionPoint ppCP = null;
+            IConnectionPoint ppCP;
             // This interface id selects which connection point the container hands back; sinks
             // advised on it must implement that connection point's interface.
             Guid riid = new Guid(new byte[] { 2, 0xc9, 0xcd, 0x16, 0x6d, 0x7a, 0xbb, 70, 0xac, 0xb3, 0x56, 0x56, 0x29, 0x4f, 0x71, 0x16 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
-            this.m_ConnectionPoint = (IConnectionPoint) ppCP;
+            this.m_ConnectionPoint = ppCP;
             // Replacing the list is correct only because Init runs when no sinks remain advised;
             // sinks still listed here would be lost without Unadvise.
             this.m_aEventSinkHelpers = new ArrayList();
