@@ -17,11 +17,7 @@ Public Class clsMarsUI
 
     Function ReadRegistry(ByVal settingName As String, ByVal defaultValue As Object, Optional ByVal decryptValue As Boolean = False) As Object
 
-        Dim resultValue As Object
-
-        resultValue = clsSettingsManager.Appconfig.GetSettingValue(settingName, defaultValue, gConfigFile, decryptValue)
-
-        Return resultValue
+        Return clsSettingsManager.Appconfig.GetSettingValue(settingName, defaultValue, gConfigFile, decryptValue)
 
     End Function
     Function SaveRegistry(ByVal settingName As String, ByVal settingValue As Object, Optional ByVal encryptValue As Boolean = False) As Boolean
@@ -147,7 +143,7 @@ out: Return ""
 
         If sPath.EndsWith("\") = False Then sPath = sPath & "\"
 
-        Dim temppath As String = CStr(ReadRegistry("BRILETECService", "NONE"))
+        Dim sType As String = CStr(ReadRegistry("BRILETECService", "NONE"))
 
         Dim oJet As JRO.JetEngine
 
@@ -307,10 +303,10 @@ Public Class clsSettingsManager
         For Each oNode In oNodes
             sName = ""
 
-            sName = CType(oNode.Attributes("name").Value, String)
+            sName = oNode.Attributes("name").Value
 
             If sName.ToLower = SettingName.ToLower Then
-                DefaultValue = CType(oNode.ChildNodes(0).InnerText, Object)
+                DefaultValue = oNode.ChildNodes(0).InnerText
                 If Decrypt = True Then DefaultValue = DecryptString(DefaultValue)
                 Exit For
             End If
@@ -336,7 +332,7 @@ Public Class clsSettingsManager
         oNodes = oDoc.GetElementsByTagName("setting")
 
         For Each oNode In oNodes
-            sName = CType(oNode.Attributes("name").Value, String)
+            sName = oNode.Attributes("name").Value
 
             If sName.ToLower = SettingName.ToLower Then
                 oFound = oNode
@@ -367,7 +363,7 @@ Public Class clsSettingsManager
 
         For Each oNode In oNodes
 
-            sName = CType(oNode.Attributes("name").Value, String)
+            sName = oNode.Attributes("name").Value
 
             If sName.ToLower = SettingName.ToLower Then
                 Return True
@@ -401,7 +397,7 @@ Public Class clsSettingsManager
                 For Each oNode In oNodes
                     Dim sName As String
 
-                    sName = CType(oNode.Attributes("name").Value, String)
+                    sName = oNode.Attributes("name").Value
 
                     If sName.ToLower = SettingName.ToLower Then
                         oNode.ChildNodes(0).InnerText = CStr(SettingValue)
@@ -428,29 +424,29 @@ Public Class clsSettingsManager
     ByVal SettingValue As Object, _
     ByVal sconfigfile As String) As Boolean
 
-        Dim oRoot, oParent As XmlElement
+        Dim oSetting, oParent As XmlElement
 
         Dim oNameAttr As XmlAttribute
         Dim oNode As XmlNode
         Dim oValNode As XmlNode
         Dim oNodes As XmlNodeList
 
-        oRoot = oDoc.CreateElement("setting")
+        oSetting = oDoc.CreateElement("setting")
 
         oNameAttr = oDoc.CreateAttribute("name")
         oNameAttr.Value = SettingName
-        oRoot.Attributes.Append(oNameAttr)
+        oSetting.Attributes.Append(oNameAttr)
 
         oValNode = oDoc.CreateElement("value")
 
-        oRoot.AppendChild(oValNode)
+        oSetting.AppendChild(oValNode)
 
         oValNode.AppendChild(oDoc.CreateTextNode(SettingValue))
 
         oNodes = oDoc.GetElementsByTagName("settings")
 
         For Each oNode In oNodes
-            oNode.AppendChild(oRoot)
+            oNode.AppendChild(oSetting)
         Next
 
         oDoc.Save(sconfigfile)
@@ -528,9 +524,7 @@ Public Class clsSettingsManager
 
                 BytStream.Read(BytArray, 0, BytLength)
 
-                Dim sValue As String = System.Text.Encoding.UTF8.GetString(BytArray, 0, BytLength)
-
-                Return sValue
+                Return System.Text.Encoding.UTF8.GetString(BytArray, 0, BytLength)
 
             Finally
                 objCryptoStream.Close()

@@ -229,13 +229,10 @@ L0:
     Public Function ExtractFileName(ByVal FilePath) As String
         '//get the file name
         Dim lastslash As Integer
-        Dim sFile As String
 
         lastslash = FindOccurence(FilePath, "\") + 1
 
-        sFile = GetDelimitedWord(FilePath, lastslash, "\")
-
-        Return sFile
+        Return GetDelimitedWord(FilePath, lastslash, "\")
     End Function
 
     ''' <summary>

@@ -269,13 +269,13 @@ Public Class briletec5svc
         SyncLock oDbLock
         Try
             Dim sTemp As String = oUI.ReadRegistry("ConType", "DAT", False)
-            Dim done As Boolean
+            Dim autoKom As Boolean
 
             If sTemp <> "DAT" Then Exit Sub
 
-            done = Convert.ToBoolean(oUI.ReadRegistry("AutoCompact", 0, False))
+            autoKom = Convert.ToBoolean(oUI.ReadRegistry("AutoCompact", 0, False))
 
-            If done = True Then
+            If autoKom = True Then
                 Dim dueDate As Date
                 Dim sCompactDate As String
                 Dim nextDate As Date
@@ -350,9 +350,9 @@ Public Class briletec5svc
                 tmMailer.Enabled = True
                 Exit Sub
             Else
-                Dim oUser As New clsMarsMessaging
+                Dim oMsg As New clsMarsMessaging
 
-                oUser.ProcessEmailQueue()
+                oMsg.ProcessEmailQueue()
 
                 tmMailer.Enabled = True
             End If

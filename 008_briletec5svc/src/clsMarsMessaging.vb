@@ -43,13 +43,13 @@ Public Class clsMarsMessaging
         Dim oSession As MAPI.Session
         Dim nMax As Integer
         Dim ThisAdd() As String
-        Dim sMAPI, sPass, sCCFile As String
+        Dim sMAPI, sPass, sExtras As String
         Dim i As Integer
         Dim sAttachFile() As String
         ' Wrapper for the CDO message. Send and Attachments go through it, while recipients and
         ' ReadReceipt are set on oMsg directly.
         Dim oMail As Redemption.SafeMailItem
-        Dim SubPath As String
+        Dim sAlias As String
         Dim sParentID As Object
         Dim sProfName, sServer, sThisType As String
         Dim bRetry As Boolean
@@ -69,7 +69,7 @@ Public Class clsMarsMessaging
 
 40:         sThisType = oUI.ReadRegistry("MAPIType", "", False)
 
-50:         SubPath = oUI.ReadRegistry("MAPIAlias", "", False)
+50:         sAlias = oUI.ReadRegistry("MAPIAlias", "", False)
 
 60:         sServer = oUI.ReadRegistry("MAPIServer", "", False)
 
@@ -89,7 +89,7 @@ Public Class clsMarsMessaging
 100:            oSession.Logon(sProfName, sPass, False, True)
 110:
             Else
-120:            oSession.Logon(, , , True, , True, sServer & vbLf & SubPath)
+120:            oSession.Logon(, , , True, , True, sServer & vbLf & sAlias)
 130:
             End If
 
@@ -193,11 +193,11 @@ Public Class clsMarsMessaging
 
                 'attach the extras
 530:            If Extras <> Nothing Then
-540:                sCCFile = Extras
+540:                sExtras = Extras
 
                     ' Extras is a separate semicolon list. Each entry is either a wildcard
                     ' pattern, if it contains "*", or a literal file path.
-                    sAttachFile = sCCFile.Split(";")
+                    sAttachFile = sExtras.Split(";")
 
                     ' Empty entries, such as the one after a trailing ";", are skipped by the
                     ' length check inside the loop.
