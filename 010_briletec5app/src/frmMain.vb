@@ -260,9 +260,7 @@ Public Class frmMain
     ''' despite the name.
     ''' </summary>
     Public Function ReadRegistry(ByVal settingName As String, ByVal defaultValue As Object, Optional ByVal decryptValue As Boolean = False) As Object
-        Dim v As Object
-        v = clsSettingsManager.Appconfig.GetSettingValue(settingName, defaultValue, gConfigFile, decryptValue)
-        Return v
+        Return clsSettingsManager.Appconfig.GetSettingValue(settingName, defaultValue, gConfigFile, decryptValue)
     End Function
     Public Function SaveRegistry(ByVal settingName As String, ByVal settingValue As Object, Optional ByVal encryptValue As Boolean = False) As Boolean
         Return clsSettingsManager.Appconfig.SaveSettingValue(settingName, settingValue, gConfigFile, encryptValue)
@@ -346,7 +344,7 @@ Public Class frmMain
         If Not path.EndsWith("\") Then
             path &= "\"
         End If
-        Dim username As String = ReadRegistry("BRILETECService", "NONE")
+        Dim sType As String = ReadRegistry("BRILETECService", "NONE")
 
         Try
             Dim je As New JRO.JetEngine
@@ -416,8 +414,7 @@ Public Class frmMain
         Return ConDate(iDate) & " " & ConTime(iDate)
     End Function
     Public Function ConTime(ByVal iTime As Date) As String
-        Dim sTime As String = iTime.ToString("HH:mm:ss")
-        Return sTime
+        Return iTime.ToString("HH:mm:ss")
     End Function
     Public Function ConDate(ByVal iDate As Date) As String
         On Error Resume Next
@@ -534,7 +531,7 @@ Public Class frmMain
 
     Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal addCR As Boolean = True) As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As System.IO.StreamWriter = Nothing
+        Dim objWriter As System.IO.StreamWriter = Nothing
         Try
             ' A line break is prepended only when addCR is set and the text does not already start
             ' with one.
@@ -542,15 +539,15 @@ Public Class frmMain
                 strData = vbCrLf & strData
             End If
             ' Append False replaces the file contents; True adds to the end.
-            objReader = New System.IO.StreamWriter(FullPath, Append)
-            objReader.Write(strData)
-            objReader.Close()
+            objWriter = New System.IO.StreamWriter(FullPath, Append)
+            objWriter.Write(strData)
+            objWriter.Close()
             bAns = True
         Catch Ex As Exception
             ErrInfo = Ex.Message
             bAns = False
         Finally
-            If objReader IsNot Nothing Then objReader.Close()
+            If objWriter IsNot Nothing Then objWriter.Close()
         End Try
         Return bAns
     End Function
