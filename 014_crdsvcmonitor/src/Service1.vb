@@ -69,10 +69,10 @@ Public Class Service1
     Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles Timer1.Elapsed
         Try
         Dim processname As New Process
-        Dim strTimerLocation As String = System.Reflection.Assembly.GetExecutingAssembly.Location
-        strTimerLocation = strTimerLocation.Replace("crdsvcmonitor.exe", "crdlive.config")
+        Dim strConfigFile As String = System.Reflection.Assembly.GetExecutingAssembly.Location
+        strConfigFile = strConfigFile.Replace("crdsvcmonitor.exe", "crdlive.config")
 
-        Dim BRILETECServicetype As String = clsSettingsManager.Appconfig.GetSettingValue("BRILETECService", "NONE", strTimerLocation)
+        Dim BRILETECServicetype As String = clsSettingsManager.Appconfig.GetSettingValue("BRILETECService", "NONE", strConfigFile)
         If BRILETECServicetype.ToLower = "windowsnt" Then
             Dim sc As New ServiceProcess.ServiceController("BRILETEC")
             Dim sName As String = sc.ServiceName
