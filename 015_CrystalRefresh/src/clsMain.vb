@@ -97,10 +97,9 @@ Public Class clsMain
             ' the error box appears before any file is changed.
             fvi = FileVersionInfo.GetVersionInfo(sPath & "briletec.exe")
             sInteropName = fvi.Comments
-            Dim parseCRAX As String = sInteropName
             Dim delimstr(0) As Char
             delimstr(0) = "/"
-            Dim CRAXVersion As String = parseCRAX.Split(delimstr)(1)
+            Dim CRAXVersion As String = sInteropName.Split(delimstr)(1)
 
             fvi = Nothing
 

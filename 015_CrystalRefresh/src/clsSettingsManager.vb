@@ -36,7 +36,7 @@ Public Class clsSettingsManager
     ''' child throws.
     ''' </summary>
     Function GetSettingValue(ByVal SettingName As String, ByVal DefaultValue As Object, ByVal sConfigFile As String, Optional ByVal Decrypt As Boolean = False) As Object
-        Dim offset As String
+        Dim sName As String
         Dim oSub As XmlNode
         Dim oDoc As New XmlDocument
         ' With no resolver, Load never fetches external DTDs or entities.
@@ -51,12 +51,12 @@ Public Class clsSettingsManager
 
         'Process each sub item.
         For Each oSub In oDoc.GetElementsByTagName("setting")
-            offset = ""
+            sName = ""
 
             'Name subitem.
-            offset = oSub.Attributes("name").Value
+            sName = oSub.Attributes("name").Value
 
-            If offset.ToLower = SettingName.ToLower Then
+            If sName.ToLower = SettingName.ToLower Then
                 DefaultValue = oSub.ChildNodes.Item(0).InnerText
 
                 If Decrypt Then
@@ -130,7 +130,7 @@ Public Class clsSettingsManager
     Function SaveSettingValue(ByVal SettingName As String, ByVal SettingValue As Object, ByVal sConfigFile As String, Optional ByVal Encrypt As Boolean = False) As Boolean
         Dim oDoc As New XmlDocument
         Dim oSub As XmlNode
-        Dim root As XmlNodeList
+        Dim oNodes As XmlNodeList
         Try
             oDoc.XmlResolver = Nothing
             If Not File.Exists(sConfigFile) Then
@@ -138,7 +138,7 @@ Public Class clsSettingsManager
             End If
 
             oDoc.Load(sConfigFile)
-            root = oDoc.GetElementsByTagName("setting")
+            oNodes = oDoc.GetElementsByTagName("setting")
 
             If Encrypt Then
                 ' Encryption happens before the lookup, so both the update and the create paths
@@ -147,7 +147,7 @@ Public Class clsSettingsManager
             End If
 
             If SettingExists(SettingName, oDoc) Then
-                For Each oSub In root
+                For Each oSub In oNodes
                     Dim sName As String = oSub.Attributes("name").Value
 
                     If sName.ToLower = SettingName.ToLower Then
@@ -224,9 +224,7 @@ Public Class clsSettingsManager
                     memStream.Position = 0
                     Dim dataBytes((memStream.Length)) As Byte
                     memStream.Read(dataBytes, 0, memStream.Length)
-                    Dim crypText As String = System.Convert.ToBase64String(dataBytes, 0, dataBytes.Length)
-
-                    Return crypText
+                    Return System.Convert.ToBase64String(dataBytes, 0, dataBytes.Length)
                 Finally
                     writer.Close()
                 End Try
@@ -267,9 +265,7 @@ Public Class clsSettingsManager
                 Dim totalLength As Integer = CType(memStream.Length, Integer)
                 ReDim dataBytes(totalLength - 1)
                 memStream.Read(dataBytes, 0, totalLength)
-                Dim retVal As String = System.Text.Encoding.UTF8.GetString(dataBytes, 0, totalLength)
-
-                Return retVal
+                Return System.Text.Encoding.UTF8.GetString(dataBytes, 0, totalLength)
             Finally
                 cStream.Close()
             End Try
@@ -283,11 +279,11 @@ Public Class clsSettingsManager
     ''' </summary>
     Private Function CreateSettingsFile(ByVal sConfigFile As String) As Boolean
         Dim sw As StreamWriter
-        Dim oTest As String = "<?xml version=""1.0"" encoding=""utf-8"" ?>"
-        oTest &= Environment.NewLine & "<settings>"
-        oTest &= Environment.NewLine & "</settings>"
+        Dim sText As String = "<?xml version=""1.0"" encoding=""utf-8"" ?>"
+        sText &= Environment.NewLine & "<settings>"
+        sText &= Environment.NewLine & "</settings>"
         sw = New StreamWriter(sConfigFile)
-        sw.Write(oTest)
+        sw.Write(sText)
         sw.Close()
     End Function
 End Class
