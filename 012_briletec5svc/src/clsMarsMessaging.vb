@@ -51,13 +51,13 @@ Optional ByVal destinationid As Integer = 0) As Boolean
 100:
         Dim oTYpe As String
 110:
-        Dim ome As String
+        Dim sAlias As String
 120:
         Dim retry As Boolean
 130:
         Dim oMsg As Object
 140:
-        Dim acr As Object
+        Dim sParentID As Object
 150:
         oProfile = oUI.ReadRegistry("MAPIProfile", "", False)
 160:
@@ -65,7 +65,7 @@ Optional ByVal destinationid As Integer = 0) As Boolean
 170:
         oTYpe = oUI.ReadRegistry("MAPIType", "", False)
 180:
-        ome = oUI.ReadRegistry("MAPIAlias", "", False)
+        sAlias = oUI.ReadRegistry("MAPIAlias", "", False)
 190:
         Dim sSrv As String = oUI.ReadRegistry("MAPIServer", "", False)
 200:
@@ -83,7 +83,7 @@ Optional ByVal destinationid As Integer = 0) As Boolean
 2020:
         Else
 2030:
-            ses.LogonExchangeMailbox(ome, sSrv)
+            ses.LogonExchangeMailbox(sAlias, sSrv)
 2040:
         End If
 
@@ -100,7 +100,7 @@ retry:
 2140:
 tryother:
 2150:
-        acr = ses.GetDefaultFolder(3).EntryID
+        sParentID = ses.GetDefaultFolder(3).EntryID
 
 2160:
         ' Empty strings leave the To, Cc and Bcc fields untouched. Non-empty strings are assigned
@@ -486,7 +486,7 @@ L1:
             Dim retry As Boolean
             Dim mailFormat As String
             Dim x As Integer = 0
-            Dim sChild As String
+            Dim sFormat As String
             Dim Success As Boolean
             Dim fileList As String
             Dim QueueNumber As Integer
@@ -545,7 +545,7 @@ L1:
 323:                    rdRcpt = False
                     End Try
 
-330:                sChild = oRs("sformat").Value
+330:                sFormat = oRs("sformat").Value
 
 340:                fileList = oRs("filelist").Value & ""
 
@@ -572,7 +572,7 @@ L1:
 450:                QueueNumber = oRs("queuenumber").Value
 
 460:                Success = SendMAPI(Addresses, Subject, Body, SendType, Attach, Numattach, _
-                    Extras, SendCc, SendBcc, Convert.ToBoolean(sInBody), sChild, SendName, False, embedFile, rdRcpt, destinationID)
+                    Extras, SendCc, SendBcc, Convert.ToBoolean(sInBody), sFormat, SendName, False, embedFile, rdRcpt, destinationID)
 
 470:                If retry = True Then
 480:                    If Success = True Then
@@ -598,10 +598,10 @@ L1:
         Dim Sql As String
         Dim oRs As ADODB.Recordset
         Dim Temp As String
-        Dim ts As String
+        Dim sResult As String
         Dim oData As New clsMarsData
-        Dim sFact As String
-        Dim oNo() As String
+        Dim sMark As String
+        Dim oRes() As String
 
         If sIn.Length = 0 Then Return String.Empty
 
@@ -610,14 +610,14 @@ L1:
                 ' The prefix test takes the first four characters in lower case, so "<[A]" matches
                 ' like "<[a]". A non-empty entry shorter than four characters is taken whole and
                 ' passed through as a plain address.
-                sFact = s.Substring(0, Math.Min(4, s.Length)).ToLower
-                ReDim Preserve oNo(I)
+                sMark = s.Substring(0, Math.Min(4, s.Length)).ToLower
+                ReDim Preserve oRes(I)
 
-                Select Case sFact
+                Select Case sMark
                     Case "<[f]"
                         ' Replace removes every ">" in the entry, not only the closing one.
                         s = s.Replace("<[f]", String.Empty).Replace(">", String.Empty)
-                        oNo(I) = ReadTextFromFile(s)
+                        oRes(I) = ReadTextFromFile(s)
                     Case "<[a]"
                         s = s.Replace("<[a]", String.Empty).Replace(">", String.Empty)
 
@@ -627,19 +627,19 @@ L1:
 
                         If Not oRs Is Nothing Then
                             Do While oRs.EOF = False
-                                ts = oRs("emailaddress").Value & ";"
+                                sResult = oRs("emailaddress").Value & ";"
 
                                 ' A contact address without "@" is taken as another contact name
                                 ' and resolved recursively, with its expansion appended in place
                                 ' of that address.
-                                If ts.IndexOf("@") < 0 Then
-                                    ts = ts.Replace(";", String.Empty)
-                                    ts = ResolveEmailAddress("<[a]" & ts & ">" & ";")
+                                If sResult.IndexOf("@") < 0 Then
+                                    sResult = sResult.Replace(";", String.Empty)
+                                    sResult = ResolveEmailAddress("<[a]" & sResult & ">" & ";")
                                 End If
 
                                 oRs.MoveNext()
 
-                                oNo(I) &= ts
+                                oRes(I) &= sResult
                             Loop
 
                             oRs.Close()
@@ -648,23 +648,23 @@ L1:
 
                         Dim oItem As New frmDataItems
                         ' The whole token, prefix included, is passed to _GetDataItemValue.
-                        oNo(I) = oItem._GetDataItemValue(s) & ";"
+                        oRes(I) = oItem._GetDataItemValue(s) & ";"
                     Case Else
-                        oNo(I) = s
+                        oRes(I) = s
                 End Select
 
                 ' Nothing becomes empty, and any non-empty piece is given a trailing ";" so the
                 ' pieces concatenate into a valid list.
-                If oNo(I) Is Nothing Then oNo(I) = String.Empty
-                If oNo(I).EndsWith(";") = False And oNo(I).Length > 0 Then oNo(I) &= ";"
+                If oRes(I) Is Nothing Then oRes(I) = String.Empty
+                If oRes(I).EndsWith(";") = False And oRes(I).Length > 0 Then oRes(I) &= ";"
                 I += 1
             End If
         Next
 
-        ' When sIn holds only empty pieces, such as ";;", oNo is never allocated. The loop then
+        ' When sIn holds only empty pieces, such as ";;", oRes is never allocated. The loop then
         ' raises and the result becomes String.Empty.
         Try
-            For Each s As String In oNo
+            For Each s As String In oRes
                 If s.Length > 0 Then
                     Temp &= s
                 End If
