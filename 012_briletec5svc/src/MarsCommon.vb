@@ -28,7 +28,7 @@ Module MarsCommon
         Dim sTemp() As String
 
         sTemp = strIn.Split(chrDelimit)
-        Return sTemp(lngIndex - 1).ToString
+        Return sTemp(lngIndex - 1)
 L0:
 
     End Function
@@ -73,8 +73,7 @@ L0:
     End Function
     Public Function ExtractFileName(ByVal FilePath) As String
         Dim lastOccur As Integer = FindOccurence(FilePath, "\") + 1
-        Dim FileName As String = GetDelimitedWord(FilePath, lastOccur, "\")
-        Return FileName
+        Return GetDelimitedWord(FilePath, lastOccur, "\")
 
     End Function
 

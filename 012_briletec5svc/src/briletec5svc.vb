@@ -185,7 +185,7 @@ Public Class briletec5svc
     ''' </summary>
     Public Sub Init()
         Dim nPriority As String = oUI.ReadRegistry("CPU Priority", "Normal", False)
-        Dim sCon As String
+        Dim app As String
 
         Select Case nPriority
             Case "Real Time"
@@ -202,9 +202,9 @@ Public Class briletec5svc
                 priority = ProcessPriorityClass.Idle
         End Select
 
-        sCon = System.Reflection.Assembly.GetExecutingAssembly.Location
+        app = System.Reflection.Assembly.GetExecutingAssembly.Location
         ' Same folder, different executable, e.g. C:\App\crdsvc.exe becomes C:\App\briletec.exe.
-        sCon = sCon.Replace("crdsvc.exe", "briletec.exe")
+        app = app.Replace("crdsvc.exe", "briletec.exe")
 
         Dim arg As String = "-hide"
 
@@ -213,7 +213,7 @@ Public Class briletec5svc
         Try
             With sProc
                 .EnableRaisingEvents = True
-                .StartInfo.FileName = sCon
+                .StartInfo.FileName = app
                 .StartInfo.Arguments = arg
 
                 If oUI.schedulesToRun > 0 Then
@@ -412,15 +412,15 @@ EndTask: If ownsWork Then WorkInProgress = False
     ''' </summary>
     Private Sub tmOthers_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmOthers.Elapsed
         Try
-            Dim i As New Process
+            Dim p As New Process
 
             Dim MyExecutable As String = System.Reflection.Assembly.GetExecutingAssembly.Location
             MyExecutable = MyExecutable.Replace("crdsvc.exe", "briletec.exe")
 
-            i.StartInfo.FileName = MyExecutable
-            i.StartInfo.Arguments = "!xo"
+            p.StartInfo.FileName = MyExecutable
+            p.StartInfo.Arguments = "!xo"
 
-            i.Start()
+            p.Start()
         Catch
         End Try
     End Sub

@@ -40,8 +40,8 @@ Public Class clsMarsSecurity
     Public Function _Encrypt(ByVal plainText As String) As Byte()
         ' Convert text to stream of bytes
         Dim inputInBytes As Byte()
-        Dim id = New UTF8Encoding()
-        inputInBytes = id.GetBytes(plainText)
+        Dim MyUtf8Data = New UTF8Encoding()
+        inputInBytes = MyUtf8Data.GetBytes(plainText)
 
         ' Create a des encryptor from the key and IV.
         Dim des As TripleDESCryptoServiceProvider = New TripleDESCryptoServiceProvider
@@ -110,16 +110,14 @@ Public Class clsMarsSecurity
 
         ' Read the decrypted message from memory and put it into the output
         ' byte array.
-        Dim encrypted(CType(outMemStream.Length - 1, Integer)) As Byte
-        outMemStream.Read(encrypted, 0, CType(outMemStream.Length, Integer))
+        Dim decrypted(CType(outMemStream.Length - 1, Integer)) As Byte
+        outMemStream.Read(decrypted, 0, CType(outMemStream.Length, Integer))
 
         ' Close the memory and crypto streams.
         encStream.Close()
 
         Dim MyUtf8Data As New UTF8Encoding()
-        Dim s = MyUtf8Data.GetString(encrypted)
-
-        Return s
+        Return MyUtf8Data.GetString(decrypted)
         Finally
             encStream.Dispose()
             desDecrypt.Dispose()
