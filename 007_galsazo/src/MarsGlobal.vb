@@ -1154,7 +1154,7 @@ Module MarsGlobal
 
         If sMsg.Length = 0 Then Exit Sub
 
-        Dim sWierd As String
+        Dim sErrorLog As String
         Dim oError As frmError
         Dim ErrMsg As String
 
@@ -1182,9 +1182,9 @@ Module MarsGlobal
         If where.Length > 0 Then
             Select Case where.ToLower
                 Case "log"
-                    sWierd = sAppPath & "crderror.log"
+                    sErrorLog = sAppPath & "crderror.log"
 
-                    MarsCommon.SaveTextToFile(ErrMsg, sWierd, "", True, True)
+                    MarsCommon.SaveTextToFile(ErrMsg, sErrorLog, "", True, True)
 
                 Case "email"
                     If DoNotEmail = True Then Exit Sub
@@ -1210,9 +1210,9 @@ Module MarsGlobal
                     End If
 
                 Case "both"
-                    sWierd = sAppPath & "crderror.log"
+                    sErrorLog = sAppPath & "crderror.log"
 
-                    MarsCommon.SaveTextToFile(ErrMsg, sWierd, "", True, True)
+                    MarsCommon.SaveTextToFile(ErrMsg, sErrorLog, "", True, True)
 
                     If DoNotEmail = True Then Exit Sub
                     If RunEditor = True Then Exit Sub
@@ -1251,8 +1251,8 @@ Module MarsGlobal
             SMS = oUI.ReadRegistry("ErrorBySMS", 0, False, "")
 
             If log = 1 Then
-                sWierd = sAppPath & "crderror.log"
-                MarsCommon.SaveTextToFile(ErrMsg, sWierd, "", True, True)
+                sErrorLog = sAppPath & "crderror.log"
+                MarsCommon.SaveTextToFile(ErrMsg, sErrorLog, "", True, True)
             End If
 
             If email = 1 Then

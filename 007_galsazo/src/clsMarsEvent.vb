@@ -1304,7 +1304,7 @@ jumpCheck:
         Dim bResult As Boolean = True
 
         Dim oRes As ADODB.Recordset
-        Dim ocRs As New clsMarsTask
+        Dim oTask As New clsMarsTask
         Dim scheduleName As String = ""
 
         Select Case LCase(oRs("scheduletype").Value)
@@ -1312,7 +1312,7 @@ jumpCheck:
 
                 For lC = 0 To loopController
                     pointer = lC
-                    bResult = ocRs.ProcessTasks(eventID)
+                    bResult = oTask.ProcessTasks(eventID)
 
                     If bResult = True Then
                         SaveEventHistory(eventID, bResult)
@@ -1343,14 +1343,14 @@ jumpCheck:
                             Select Case executionFlow
                                 Case "AFTER"
                                     bResult = oSchedule.RunSingleSchedule(oRes(0).Value, False, False, "", "", "", "", True)
-                                    ocRs.ProcessTasks(eventID)
+                                    oTask.ProcessTasks(eventID)
                                 Case "BEFORE"
-                                    ocRs.ProcessTasks(eventID)
+                                    oTask.ProcessTasks(eventID)
                                     bResult = oSchedule.RunSingleSchedule(oRes(0).Value, False, False, "", "", "", "", True)
                                 Case "BOTH"
-                                    ocRs.ProcessTasks(eventID)
+                                    oTask.ProcessTasks(eventID)
                                     bResult = oSchedule.RunSingleSchedule(oRes(0).Value, False, False, "", "", "", "", True)
-                                    ocRs.ProcessTasks(eventID)
+                                    oTask.ProcessTasks(eventID)
                             End Select
 
 
@@ -1367,7 +1367,7 @@ jumpCheck:
                             oRes.MoveNext()
                         End While
                     Else
-                        ocRs.ProcessTasks(eventID)
+                        oTask.ProcessTasks(eventID)
                     End If
 
 
@@ -1380,14 +1380,14 @@ jumpCheck:
                     Select Case executionFlow
                         Case "AFTER"
                             bResult = ExecuteSchedule(oRs("eventname").Value, eventID)
-                            ocRs.ProcessTasks(eventID)
+                            oTask.ProcessTasks(eventID)
                         Case "BEFORE"
-                            ocRs.ProcessTasks(eventID)
+                            oTask.ProcessTasks(eventID)
                             bResult = ExecuteSchedule(oRs("eventname").Value, eventID)
                         Case "BOTH"
-                            ocRs.ProcessTasks(eventID)
+                            oTask.ProcessTasks(eventID)
                             bResult = ExecuteSchedule(oRs("eventname").Value, eventID)
-                            ocRs.ProcessTasks(eventID)
+                            oTask.ProcessTasks(eventID)
                     End Select
                 Next
 

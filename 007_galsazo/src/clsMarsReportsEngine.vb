@@ -13,7 +13,7 @@ Partial Public Class clsMarsReport
 
         ' One task runner serves the BEFORE, AFTERPROD and AFTERDEL hooks for this schedule, so
         ' all three use the same ScheduleID.
-        Dim bombAction As clsMarsTask = New clsMarsTask
+        Dim oTask As clsMarsTask = New clsMarsTask
 
         Dim oSchedule As New clsMarsScheduler
         ' The schedule is looked up by report ID alone, with zeros passed for the remaining three
@@ -60,12 +60,12 @@ Partial Public Class clsMarsReport
             Dim sPassword As String
             Dim sRemotePath As String
             Dim sProtocol As String
-            Dim sChr As String
+            Dim sDatabase As String
             Dim sDBLogin As String
             Dim bFlag As Boolean
 
             ' Tasks registered to run before the schedule execute before any report data is read.
-            bombAction.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.BEFORE)
+            oTask.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.BEFORE)
 
             ' Progress runs 25 when collecting data, 50 when exporting, 60 when zipping, 75 when
             ' delivering, 95 when cleaning up, and then 0 with "Ready" to close the busy display.
@@ -108,10 +108,10 @@ Partial Public Class clsMarsReport
                     ' applied to the report.
                     sPassword = _DecryptDBValue(IsNull(rsTemp("RptPassword").Value, ""))
                     sHost = IsNull(rsTemp("RptServer").Value, "")
-                    sChr = IsNull(rsTemp("RptDatabase").Value, "")
+                    sDatabase = IsNull(rsTemp("RptDatabase").Value, "")
                     Dim sType As String = IsNull(rsTemp("rptdatabasetype").Value, "")
 
-                    SetReportLogin(oRpt, sUser, sPassword, sHost, sChr, sType)
+                    SetReportLogin(oRpt, sUser, sPassword, sHost, sDatabase, sType)
                 End If
 
                 ' Table logins are always applied, after the optional report-level login.
@@ -251,7 +251,7 @@ Partial Public Class clsMarsReport
 
                 ' Post-production tasks run after export and encryption but before zipping and
                 ' delivery.
-                bombAction.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.AFTERPROD)
+                oTask.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.AFTERPROD)
 
                 Try
                     ' Any exception from zipping is swallowed and delivery continues. Clearing
@@ -449,7 +449,7 @@ Partial Public Class clsMarsReport
                         End Try
                     Case "ftp"
 
-                        Dim oBomb As New clsMarsTask
+                        Dim oFtpTask As New clsMarsTask
                         Dim files As String()
                         Dim SourceFiles As String = ""
                         Dim itemp As Integer = 0
@@ -488,7 +488,7 @@ Partial Public Class clsMarsReport
 
                             If HTMLPath.Length = 0 Then
                                 ' The port is fixed at 21 for every host and protocol.
-                                oBomb.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
+                                oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
                                                 sFileName, theProtocol)
                             Else
                                 files = IO.Directory.GetFiles(HTMLPath)
@@ -500,7 +500,7 @@ Partial Public Class clsMarsReport
                                     SourceFiles &= file & "|"
                                 Next
 
-                                oBomb.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
+                                oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
                                                 SourceFiles, theProtocol)
                             End If
 
@@ -525,7 +525,7 @@ Partial Public Class clsMarsReport
             rsTemp.Close()
 
             ' After-delivery tasks run only when delivery reported success.
-            If Result = True Then bombAction.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.AFTERDEL)
+            If Result = True Then oTask.TaskPreProcessor(ScheduleID, clsMarsTask.enRunTime.AFTERDEL)
 
             rsTemp = Nothing
 

@@ -22,7 +22,7 @@ Public Class clsMarsSnapshots
         Dim sVals As String
         Dim sPath As String
         Dim SQL As String
-        Dim dumbID As Integer
+        Dim nDot As Integer
         Dim sFile As String
         Dim sTagID As String
         Dim sNewName As String
@@ -47,9 +47,9 @@ Public Class clsMarsSnapshots
 
                 sNewName = ExtractFileName(s)
 
-                dumbID = sNewName.IndexOf(".")
+                nDot = sNewName.IndexOf(".")
 
-                sNewName = sNewName.Insert(dumbID, sTagID)
+                sNewName = sNewName.Insert(nDot, sTagID)
 
                 sPath &= sNewName
 
@@ -78,7 +78,7 @@ Public Class clsMarsSnapshots
         Dim sVals As String
         Dim sPath2 As String
         Dim SQL As String
-        Dim dumbID As Integer
+        Dim nDot As Integer
         Dim sFile As String
         Dim sTagID As String = "{" & clsMarsData.CreateDataID & "}"
         Dim sNewName As String
@@ -98,9 +98,9 @@ Public Class clsMarsSnapshots
 
             sNewName = ExtractFileName(sPath)
 
-            dumbID = sNewName.IndexOf(".")
+            nDot = sNewName.IndexOf(".")
 
-            sNewName = sNewName.Insert(dumbID, sTagID)
+            sNewName = sNewName.Insert(nDot, sTagID)
 
             sPath2 &= sNewName
 

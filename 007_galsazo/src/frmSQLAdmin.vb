@@ -526,11 +526,11 @@ MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
                 Throw New Exception(ex.Message)
             End Try
 
-            Dim sdataABASEPath As String
+            Dim sDataBasePath As String
 
-            sdataABASEPath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
+            sDataBasePath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
 
-            sdataABASEPath &= "\Microsoft SQL Server\MSSQL\Data\"
+            sDataBasePath &= "\Microsoft SQL Server\MSSQL\Data\"
 
             Try
                 oConn.Execute("DROP DATABASE BRILETEC")
@@ -538,8 +538,8 @@ MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
 
             Dim sMDF, sLDF As String
 
-            sMDF = sdataABASEPath & "BRILETEC_Data.MDF"
-            sLDF = sdataABASEPath & "BRILETEC_Log.LDF"
+            sMDF = sDataBasePath & "BRILETEC_Data.MDF"
+            sLDF = sDataBasePath & "BRILETEC_Log.LDF"
 
             Try
                 If System.IO.File.Exists(sMDF) Then System.IO.File.Delete(sMDF)

@@ -421,7 +421,7 @@ Public Class frmTaskDBUpdate
         Dim oData As New clsMarsData
         Dim oTask As New clsMarsTask
         Dim ProgramParameters As String
-        Dim sWhere, usercode As String
+        Dim sWhere, sUpdate As String
         Dim sCols, sVals As String
         Dim oItem As ListViewItem
         Dim SQL As String
@@ -432,10 +432,10 @@ Public Class frmTaskDBUpdate
 
         ProgramParameters = UcDSN.cmbDSN.Text & "|" & UcDSN.txtUserID.Text & "|" & UcDSN.txtPassword.Text & "|"
 
-        ' usercode and sWhere start as Nothing, which the & operator treats as an empty string.
+        ' sUpdate and sWhere start as Nothing, which the & operator treats as an empty string.
         ' Empty items are skipped here, while EditTask writes every item.
         For Each oItem In lsvUpdate.Items
-            If oItem.Text <> "" Then usercode &= oItem.Text & "|"
+            If oItem.Text <> "" Then sUpdate &= oItem.Text & "|"
         Next
 
         For Each oItem In lsvWhere.Items
@@ -453,7 +453,7 @@ Public Class frmTaskDBUpdate
                 MarsCommon.SQLPrepare(txtName.Text) & "','" & _
                 MarsCommon.SQLPrepare(ProgramParameters) & "','" & _
                 MarsCommon.SQLPrepare(cmbTables.Text) & "','" & _
-                MarsCommon.SQLPrepare(usercode) & "','" & _
+                MarsCommon.SQLPrepare(sUpdate) & "','" & _
                 MarsCommon.SQLPrepare(sWhere) & "','" & _
                 MarsCommon.SQLPrepare(txtFinal.Text) & "'," & _
                 oTask.GetOrderID(ScheduleID)
@@ -537,14 +537,14 @@ Public Class frmTaskDBUpdate
         If UserCancel = True Then Exit Sub
 
         Dim ProgramParameters As String
-        Dim usercode As String = ""
+        Dim sUpdate As String = ""
         Dim sWhere As String = ""
 
         Dim oItem As ListViewItem
 
         ' Both lists are rebuilt in the same trailing-"|" format that AddTask stores.
         For Each oItem In lsvUpdate.Items
-            usercode &= oItem.Text & "|"
+            sUpdate &= oItem.Text & "|"
         Next
 
         For Each oItem In lsvWhere.Items
@@ -558,7 +558,7 @@ Public Class frmTaskDBUpdate
         SQL = "TaskName = '" & MarsCommon.SQLPrepare(txtName.Text) & "'," & _
         "ProgramParameters = '" & MarsCommon.SQLPrepare(ProgramParameters) & "'," & _
         "ProgramPath = '" & MarsCommon.SQLPrepare(cmbTables.Text) & "'," & _
-        "SendTo = '" & MarsCommon.SQLPrepare(usercode) & "'," & _
+        "SendTo = '" & MarsCommon.SQLPrepare(sUpdate) & "'," & _
         "FileList = '" & MarsCommon.SQLPrepare(sWhere) & "'," & _
         "Msg = '" & MarsCommon.SQLPrepare(txtFinal.Text) & "'"
 

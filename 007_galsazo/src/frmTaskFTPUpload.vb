@@ -37,7 +37,7 @@ Public Class frmTaskFTPUpload
 
     Private Sub cmdAddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFiles.Click
         Dim lsv As ListViewItem
-        Dim fxList As String
+        Dim sFile As String
 
         With Me.ofd
             .Multiselect = True
@@ -47,8 +47,8 @@ Public Class frmTaskFTPUpload
         Dim sfiles() As String
         sfiles = Me.ofd.FileNames
 
-        For Each fxList In sfiles
-            lsv = Me.lsvFiles.Items.Add(fxList)
+        For Each sFile In sfiles
+            lsv = Me.lsvFiles.Items.Add(sFile)
             lsv.ImageIndex = 0
         Next
         Me.ep.SetError(Me.lsvFiles, "")

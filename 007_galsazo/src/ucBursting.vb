@@ -42,18 +42,18 @@ Public Class ucBursting
     Private Sub oSection_format(ByVal pFormattingInfo As Object) Handles oSection.Format
         Dim Value As String = oSection.ReportObjects(1).Value
         Dim I As Int32
-        Dim K As Boolean
+        Dim bFound As Boolean
 
         With oCombo.Items
             For I = 0 To .Count - 1
                 If .Item(I) = Value Then
-                    K = True
+                    bFound = True
                     Exit For
                 End If
             Next
         End With
 
-        If K = False Then
+        If bFound = False Then
             oCombo.Items.Add(Value)
         End If
 

@@ -149,32 +149,32 @@ Public Class ucEvents
     ''' Passes the current connection and query to frmDynamicParameter and writes back what it
     ''' returns. The connection travels as one string "dsn|user|password|". For example, DSN
     ''' "Sales", user "sa" and password "x" give "Sales|sa|x|", and Split on "|" returns them at
-    ''' indexes 0 to 2. If no DSN is entered, ue is passed as an empty string.
+    ''' indexes 0 to 2. If no DSN is entered, sCon is passed as an empty string.
     ''' </summary>
     Private Sub cmdBuild_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuild.Click
         Dim SQLB As New frmDynamicParameter
         Dim UserSQL() As String = New String(1) {}
-        Dim ue As String = ""
+        Dim sCon As String = ""
 
         If Me.UcDSN.cmbDSN.Text.Length > 0 Then
-            ue = Me.UcDSN.cmbDSN.Text & "|" & Me.UcDSN.txtUserID.Text & "|" & Me.UcDSN.txtPassword.Text & "|"
+            sCon = Me.UcDSN.cmbDSN.Text & "|" & Me.UcDSN.txtUserID.Text & "|" & Me.UcDSN.txtPassword.Text & "|"
         End If
 
 
-        UserSQL = SQLB.ReturnSQLQuery(ue, Me.txtQuery.Text)
+        UserSQL = SQLB.ReturnSQLQuery(sCon, Me.txtQuery.Text)
 
         ' A Nothing result leaves the query and connection fields exactly as they were.
         If UserSQL Is Nothing = True Then Exit Sub
 
-        ue = UserSQL(0)
+        sCon = UserSQL(0)
 
         Me.txtQuery.Text = UserSQL(1)
 
         ' The first returned element must contain at least three pipe-separated parts for these
         ' three indexes to exist.
-        Me.UcDSN.cmbDSN.Text = ue.Split("|"c)(0)
-        Me.UcDSN.txtUserID.Text = ue.Split("|"c)(1)
-        Me.UcDSN.txtPassword.Text = ue.Split("|"c)(2)
+        Me.UcDSN.cmbDSN.Text = sCon.Split("|"c)(0)
+        Me.UcDSN.txtUserID.Text = sCon.Split("|"c)(1)
+        Me.UcDSN.txtPassword.Text = sCon.Split("|"c)(2)
     End Sub
 
     ''' <summary>
@@ -403,24 +403,24 @@ Public Class ucEvents
     Private Sub cmdRsBuild_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRsBuild.Click
         Dim SQLB As New frmDynamicParameter
         Dim UserSQL() As String = New String(1) {}
-        Dim ue As String = ""
+        Dim sCon As String = ""
 
         If Me.UcDSN1.cmbDSN.Text.Length > 0 Then
-            ue = Me.UcDSN1.cmbDSN.Text & "|" & Me.UcDSN1.txtUserID.Text & "|" & Me.UcDSN1.txtPassword.Text & "|"
+            sCon = Me.UcDSN1.cmbDSN.Text & "|" & Me.UcDSN1.txtUserID.Text & "|" & Me.UcDSN1.txtPassword.Text & "|"
         End If
 
 
-        UserSQL = SQLB.ReturnSQLQuery(ue, Me.txtRsQuery.Text)
+        UserSQL = SQLB.ReturnSQLQuery(sCon, Me.txtRsQuery.Text)
 
         If UserSQL Is Nothing = True Then Exit Sub
 
-        ue = UserSQL(0)
+        sCon = UserSQL(0)
 
         Me.txtRsQuery.Text = UserSQL(1)
 
-        Me.UcDSN1.cmbDSN.Text = ue.Split("|"c)(0)
-        Me.UcDSN1.txtUserID.Text = ue.Split("|"c)(1)
-        Me.UcDSN1.txtPassword.Text = ue.Split("|"c)(2)
+        Me.UcDSN1.cmbDSN.Text = sCon.Split("|"c)(0)
+        Me.UcDSN1.txtUserID.Text = sCon.Split("|"c)(1)
+        Me.UcDSN1.txtPassword.Text = sCon.Split("|"c)(2)
     End Sub
 
     ''' <summary>
