@@ -81,7 +81,7 @@ Partial Public Class clsMarsData
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Public Shared Function GetData(ByVal sQuery As String, _
-    Optional ByVal oLock As ADODB.CursorTypeEnum = 0) As ADODB.Recordset
+    Optional ByVal oLock As ADODB.CursorTypeEnum = ADODB.CursorTypeEnum.adOpenForwardOnly) As ADODB.Recordset
         Dim oRs As New ADODB.Recordset
 
         Try

@@ -52,7 +52,7 @@ Public Class frmTaskRunWhen
         If nTaskID > 0 Then
             SQL = "SELECT RunWhen, AfterType FROM Tasks WHERE TaskID = " & nTaskID
 
-            oRs = clsMarsData.GetData(SQL, 0)
+            oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
             If Not oRs Is Nothing AndAlso oRs.EOF = False Then
                 Me.cmbRunWhen.Text = IsNull(oRs("runwhen").Value, "")
@@ -76,7 +76,7 @@ Public Class frmTaskRunWhen
             'get the last tasklist to be created
             SQL = "SELECT MAX(TaskID) FROM Tasks"
 
-            oRs = clsMarsData.GetData(SQL, 0)
+            oRs = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
             If Not oRs Is Nothing AndAlso oRs.EOF = False Then
                 ' Targets the newest task, so rows 3, 7 and 12 give 12.
