@@ -416,9 +416,9 @@ Partial Public Class frmUserManager
     End Sub
 
     Private Sub txtUserID_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUserID.KeyPress
-        ' Lets through only letters, digits and backspace (Chr(8)); this handler never sees pasted
+        ' Lets through only letters, digits and backspace; this handler never sees pasted
         ' text.
-        If Char.IsLetterOrDigit(e.KeyChar) = False And e.KeyChar <> Chr(8) Then e.Handled = True
+        If Char.IsLetterOrDigit(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
 
     Private Sub chkAutoLogin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAutoLogin.CheckedChanged
