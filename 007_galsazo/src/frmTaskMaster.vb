@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Base form of the task editors. The editors that inherit it use only Form members; the small
-''' dialogs added beside it (frmTaskFields' editors, frmScheduleOptions) lay out their fields with
+''' dialogs built on it (frmTaskFields' editors, frmScheduleOptions) lay out their fields with
 ''' AddField and show them with ShowFields.
 ''' </summary>
 Public Class frmTaskMaster

@@ -562,7 +562,7 @@ Partial Public Class frmWindow
 
         If sName.Length = 0 Then Return
 
-        ' The given CopyRow takes its WHERE clause as SQL text, so the (Integer) IDs stand in it.
+        ' CopyRow takes its WHERE clause as SQL text, so the (Integer) IDs are written into it.
         Dim nNewAuto As Integer = clsMarsData.DataItem.CopyRow("AutomationAttr", nAutoID, " WHERE AutoID =" & nAutoID, "AutoID", "AutoName", sName, 0, 0, 0, 0, 0, 0, "", nFolder)
 
         If nNewAuto = 0 Then Return
