@@ -136,12 +136,12 @@ ErrHandler:
     End Sub
     <System.Diagnostics.DebuggerStepThrough()> Public Function IsNull(ByVal sIn As Object, Optional ByVal sDefault As Object = "") As Object
         Try
-            Dim sFTmo As Object
+            Dim sValue As Object
 
-            sFTmo = sIn & ""
+            sValue = sIn & ""
 
-            If sFTmo.length > 0 Then
-                Return sFTmo
+            If sValue.length > 0 Then
+                Return sValue
             Else
                 Return sDefault
             End If
@@ -355,12 +355,8 @@ ErrHandler:
     End Sub
 
     Function _GetLineNumber(ByVal sIn As String) As Integer
-        Dim lineNo As Integer
-
         Try
-            lineNo = sIn.Substring(sIn.LastIndexOf(":line") + 5)
-
-            Return lineNo
+            Return sIn.Substring(sIn.LastIndexOf(":line") + 5)
         Catch
             Return 0
         End Try

@@ -7,7 +7,6 @@ Public Class clsMarsAutoSchedule
     Public Function ExecuteAutomationSchedule(ByVal nAutoID As Integer) As Boolean
         Dim oRs As ADODB.Recordset
         Dim nScheduleID As Integer = 0
-        Dim bResult As Boolean = False
 
         oRs = clsMarsData.GetDataWith("SELECT ScheduleID FROM ScheduleAttr WHERE AutoID = ?", nAutoID)
 
@@ -21,8 +20,6 @@ Public Class clsMarsAutoSchedule
 
         Dim oTask As New clsMarsTask
 
-        bResult = oTask.ProcessTasks(nScheduleID, "NONE", clsMarsTask.enAfterType.DELIVERY)
-
-        Return bResult
+        Return oTask.ProcessTasks(nScheduleID, "NONE", clsMarsTask.enAfterType.DELIVERY)
     End Function
 End Class

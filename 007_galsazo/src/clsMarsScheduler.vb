@@ -2198,9 +2198,7 @@ skip:
                 'get the last item of this  calendar
                 Return GetCustomEndDate(CalendarName)
             Else
-                Dim nextDate As String = rs.Fields(0).Value
-
-                Return nextDate
+                Return rs.Fields(0).Value
             End If
 
         Else

@@ -62,7 +62,6 @@ ByVal sKeyValue As String, Optional ByVal IsWord As Boolean = False) As Boolean
             Dim sCompany As String
 
             Dim oDyn As New clsMarsDynamic, oData As clsMarsData
-            Dim bValue As Boolean
             Dim oParse As New clsMarsParser
 
             oData = New clsMarsData
@@ -129,9 +128,7 @@ ByVal sKeyValue As String, Optional ByVal IsWord As Boolean = False) As Boolean
                 Console.WriteLine(ex.Message)
             End Try
 
-            bValue = _SetFileSummary(sFile, sAuthor, sTitle, sSubject, sCompany, sKeyword)
-
-            Return bValue
+            Return _SetFileSummary(sFile, sAuthor, sTitle, sSubject, sCompany, sKeyword)
         Catch
 
         End Try

@@ -82,7 +82,7 @@ Public Class clsPrinters
         Dim oResults As System.Management.ManagementObjectCollection
         Dim sRegPath As String = "SYSTEM\ControlSet001\Control\Print\Printers\" & sPrinterName
 
-        Dim sPrinter, out As String
+        Dim sPrinter As String
         Dim sDriver As String
         Dim sPort As String
 
@@ -129,9 +129,7 @@ Public Class clsPrinters
                     sRegPath, "Port", "")
         End Try
 
-        out = sPrinter & "," & sDriver & "," & sPort
-
-        Return out
+        Return sPrinter & "," & sDriver & "," & sPort
     End Function
 
     ''' <summary>
@@ -182,7 +180,7 @@ Public Class clsPrinters
 
             ' Each copy starts the application registered for the file's print verb, which prints
             ' to the default printer just switched.
-            For i = 1 To CInt(Copies)
+            For i = 1 To Copies
 
                 oProcess.StartInfo.FileName = sFileName
                 oProcess.StartInfo.Verb = "print"

@@ -140,7 +140,6 @@ Partial Public Class frmSystemMonitor
         sObject = sElement(0)
 
         Dim sFrequency As String
-        Dim dRunDate As Date
         Dim dNextRun As Date
         Dim sFields As String
         Dim sValues As String
@@ -164,9 +163,7 @@ Partial Public Class frmSystemMonitor
 
                 ' The first run is today's date joined to the time picked in dtRunTime. For
                 ' example, picking 06:30 today gives today at 06:30, which also becomes NextRun.
-                dRunDate = ConDate(Now.Date) & " " & ConTime(dtRunTime.Value)
-
-                dNextRun = dRunDate
+                dNextRun = ConDate(Now.Date) & " " & ConTime(dtRunTime.Value)
             Case Else
                 MessageBox.Show("The selected object does not require refreshing. Please select a folder, report or package", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return
@@ -259,7 +256,7 @@ Partial Public Class frmSystemMonitor
     ''' for ascending, "&lt; " for descending.
     ''' </summary>
     Private Sub lsvSchedules_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsvSchedules.ColumnClick
-        Dim clickedCol As ColumnHeader = CType(Me.lsvSchedules.Columns(e.Column), ColumnHeader)
+        Dim clickedCol As ColumnHeader = Me.lsvSchedules.Columns(e.Column)
         Dim SortOrder As SortOrder
         ' On the first click no column is marked yet, so the sort starts ascending.
         If m_SortingColumn Is Nothing Then

@@ -62,9 +62,7 @@ Public Class frmUserTips
 
         ' The tip count is the exclusive maximum, so "a|b|c" yields 0, 1 or 2 and every segment
         ' can be shown.
-        Dim tip As String = values(GetTipNumber(values.Length, currentVal))
-
-        Return tip
+        Return values(GetTipNumber(values.Length, currentVal))
     End Function
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click

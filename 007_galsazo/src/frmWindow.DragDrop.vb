@@ -445,7 +445,6 @@ Partial Public Class frmWindow
     ''' (status 1, image 1, navy text); checked disables it (status 0, image 3, gray text).
     ''' </summary>
     Private Sub mnuPackedStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPackedStatus.Click
-        Dim ss As Boolean = True 'Status
         Dim packid As Integer
         Dim nStatus As Integer
         Dim sSC As String
@@ -469,7 +468,7 @@ Partial Public Class frmWindow
             For Each itm As ListViewItem.ListViewSubItem In oSender.SubItems
                 itm.ForeColor = System.Drawing.Color.Navy
             Next
-        ElseIf oItem.Checked = ss Then
+        ElseIf oItem.Checked = True Then
             nStatus = 0
             oSender.ImageIndex = 3
 
