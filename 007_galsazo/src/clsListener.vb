@@ -63,7 +63,7 @@ Public Class clsListener
                 Dim receiveBytes(tcpClient.ReceiveBufferSize) As Byte
 
                 'read it back 
-                networkStream.Read(receiveBytes, 0, CInt(tcpClient.ReceiveBufferSize))
+                networkStream.Read(receiveBytes, 0, tcpClient.ReceiveBufferSize)
 
                 Dim returndata As String = System.Text.Encoding.ASCII.GetString(receiveBytes)
 
@@ -95,7 +95,7 @@ Public Class clsListener
 
             Dim receiveBytes(tcpClient.ReceiveBufferSize) As Byte
 
-            networkStream.Read(receiveBytes, 0, CInt(tcpClient.ReceiveBufferSize))
+            networkStream.Read(receiveBytes, 0, tcpClient.ReceiveBufferSize)
 
             Dim returndata As String = System.Text.Encoding.ASCII.GetString(receiveBytes)
 

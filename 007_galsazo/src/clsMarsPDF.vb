@@ -276,7 +276,7 @@ Public Class clsMarsPDF
                         Mark.Angle = nAngle
                         Mark.RenderMode = PDFtoolkitX.TxgtRenderMode.ftFill
                         Mark.WritingMode = PDFtoolkitX.TxgtWrtMode.ftDirect
-                        Mark.StrokeColor = CType(sFontSize, Double)
+                        Mark.StrokeColor = sFontSize
 
                         ' Only the exact word "overlay" (any case) sets Overlay; any other value
                         ' leaves the template's setting in place.
@@ -500,8 +500,8 @@ Public Class clsMarsPDF
                     sFileTitles(nCount) = ExtractFileName(s)
 
                     ' The title is cut at the first dot, so "sales.q1.pdf" becomes "sales".
-                    If sFileTitles(nCount).ToString.ToLower.IndexOf(".") > -1 Then
-                        sFileTitles(nCount) = sFileTitles(nCount).ToString.Split(".")(0)
+                    If sFileTitles(nCount).ToLower.IndexOf(".") > -1 Then
+                        sFileTitles(nCount) = sFileTitles(nCount).Split(".")(0)
                     End If
 
                     nCount += 1

@@ -149,7 +149,7 @@ Partial Public Class clsMarsReport
             NewPackName = InputBox("Please enter the new package name", _
             Application.ProductName, "", -1, -1)
 
-            If NewPackName.Length = 0 Then Return CInt(0)
+            If NewPackName.Length = 0 Then Return 0
 
 2:
             If clsMarsData.IsDuplicate("PackageAttr", "PackageName", NewPackName, True) = True Then
@@ -159,7 +159,7 @@ Partial Public Class clsMarsReport
                 Application.ProductName, MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Retry Then
                     GoTo 1
                 Else
-                    Return CInt(0)
+                    Return 0
                 End If
             End If
 4:

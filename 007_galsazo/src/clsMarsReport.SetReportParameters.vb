@@ -189,9 +189,7 @@ Partial Public Class clsMarsReport
                                 ' skipped.
                                 For Each obJ As String In sTempDate
 690:                                If obJ.Length > 0 Then
-                                        ' The pieces are already strings, so Convert.ToString
-                                        ' passes each one through unchanged.
-                                        oRpt.ParameterFields(nPos).AddCurrentValue(Convert.ToString(obJ))
+                                        oRpt.ParameterFields(nPos).AddCurrentValue(obJ)
                                     End If
 700:                            Next
                             End If

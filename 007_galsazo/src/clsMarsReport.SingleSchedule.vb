@@ -588,11 +588,11 @@ TryAgain1:
                                     End Try
                                 End If
 
-1260:                           If CStr(Report.GroupSelectionFormula).Length > 0 Then
+1260:                           If Report.GroupSelectionFormula.Length > 0 Then
 
 1270:                               Dim sCombined As String
 
-1280:                               sCombined = CStr(Report.GroupSelectionFormula)
+1280:                               sCombined = Report.GroupSelectionFormula
 
 1290:                               sCombined &= " AND " & sSelect
 
@@ -681,7 +681,7 @@ TryAgain1:
 1410:                           outPath = rptFileNames(0)
                             Else
 1411:                           Dim oPDF As New clsMarsPDF
-1412:                           outPath = CStr(m_OutputFolder & sDpValue)
+1412:                           outPath = m_OutputFolder & sDpValue
 
 1413:                           If PreparePDF(sDpValue & sDp, False) = False Then
                                     Throw New Exception("PDF Merging error: " & vbCrLf & _CreateErrorString())

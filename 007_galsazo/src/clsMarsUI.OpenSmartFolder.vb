@@ -51,7 +51,7 @@ Partial Public Class clsMarsUI
             If oRs.EOF = False Then
                 ' The title is set only when a SmartFolders row exists for nID. An unknown ID
                 ' leaves the title unchanged but still runs the queries.
-                CType(oWindow(nWindowCurrent), Form).Text = oRs("smartname").Value
+                oWindow(nWindowCurrent).Text = oRs("smartname").Value
             End If
 
             oRs.Close()

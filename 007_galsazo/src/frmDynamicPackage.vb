@@ -913,7 +913,7 @@ Public Class frmDynamicPackage
                 oParams = oRpt.ParameterFields
 
                 For Each oParam In oParams
-                    If oParam.ParameterFieldName = CStr(cmbKey.Text) Then
+                    If oParam.ParameterFieldName = cmbKey.Text Then
                         bInclude = True
                         Exit For
                     End If

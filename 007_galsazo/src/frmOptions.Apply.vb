@@ -445,7 +445,7 @@ Partial Public Class frmOptions
             .SaveRegistry("SMSCProtocol", cmbSMSProtocol.Text, False, "")
             .SaveRegistry("SMSCPassword", txtSMSPassword.Text, True, "")
             .SaveRegistry("SMSSender", txtSMSSender.Text, False, "")
-            .SaveRegistry("UseUnicode", Convert.ToBoolean(chkUnicode.Checked), False, "")
+            .SaveRegistry("UseUnicode", chkUnicode.Checked, False, "")
 
 
             'check scheduler if excel crashes

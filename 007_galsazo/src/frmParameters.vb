@@ -171,14 +171,14 @@ Public Class frmParameters
                                     oRpt.ParameterFields(ParID).EnableNullValue = True
                                     oRpt.ParameterFields(ParID).AddCurrentValue(Nothing)
                                 Else
-                                    oRpt.ParameterFields(ParID).AddCurrentValue(Convert.ToString(MyParser.ParseString(sParValue(Index), False, False)))
+                                    oRpt.ParameterFields(ParID).AddCurrentValue(MyParser.ParseString(sParValue(Index), False, False))
                                 End If
                             Else
                                 ' Splitting "A|B|" gives "A", "B" and an empty last piece. The
                                 ' length test drops the empty piece, so two values are added.
                                 For Each valz As String In sParValue(Index).Split("|")
                                     If valz.Length > 0 Then
-                                        oRpt.ParameterFields(ParID).AddCurrentValue(Convert.ToString(MyParser.ParseString(valz, False, False)))
+                                        oRpt.ParameterFields(ParID).AddCurrentValue(MyParser.ParseString(valz, False, False))
                                     End If
                                 Next
                             End If
@@ -189,20 +189,20 @@ Public Class frmParameters
                             ' 111, and neither gives 100 with crRangeNotIncludeUpperLowerValue.
                             If chkLBoundInc.Checked = True And chkUBoundInc.Checked = True Then
                                 count = 111
-                                oRpt.ParameterFields(ParID).AddCurrentRange(Convert.ToString(MyParser.ParseString(sParValue(Index), False, False)), _
-                                Convert.ToString(MyParser.ParseString(sParValue2(Index), False, False)), CRRangeInfo.crRangeIncludeLowerValue + CRRangeInfo.crRangeIncludeUpperValue)
+                                oRpt.ParameterFields(ParID).AddCurrentRange(MyParser.ParseString(sParValue(Index), False, False), _
+                                MyParser.ParseString(sParValue2(Index), False, False), CRRangeInfo.crRangeIncludeLowerValue + CRRangeInfo.crRangeIncludeUpperValue)
                             ElseIf chkLBoundInc.Checked = False And chkUBoundInc.Checked = False Then
                                 count = 100
-                                oRpt.ParameterFields(ParID).AddCurrentRange(Convert.ToString(MyParser.ParseString(sParValue(Index), False, False)), _
-                                Convert.ToString(MyParser.ParseString(sParValue2(Index), False, False)), CRRangeInfo.crRangeNotIncludeUpperLowerValue)
+                                oRpt.ParameterFields(ParID).AddCurrentRange(MyParser.ParseString(sParValue(Index), False, False), _
+                                MyParser.ParseString(sParValue2(Index), False, False), CRRangeInfo.crRangeNotIncludeUpperLowerValue)
                             ElseIf chkLBoundInc.Checked = True And chkUBoundInc.Checked = False Then
                                 count = 110
-                                oRpt.ParameterFields(ParID).AddCurrentRange(Convert.ToString(MyParser.ParseString(sParValue(Index), False, False)), _
-                                Convert.ToString(MyParser.ParseString(sParValue2(Index), False, False)), CRRangeInfo.crRangeIncludeLowerValue + CRRangeInfo.crRangeNoUpperBound)
+                                oRpt.ParameterFields(ParID).AddCurrentRange(MyParser.ParseString(sParValue(Index), False, False), _
+                                MyParser.ParseString(sParValue2(Index), False, False), CRRangeInfo.crRangeIncludeLowerValue + CRRangeInfo.crRangeNoUpperBound)
                             ElseIf chkLBoundInc.Checked = False And chkUBoundInc.Checked = True Then
                                 count = 101
-                                oRpt.ParameterFields(ParID).AddCurrentRange(Convert.ToString(MyParser.ParseString(sParValue(Index), False, False)), _
-                                Convert.ToString(MyParser.ParseString(sParValue2(Index), False, False)), CRRangeInfo.crRangeIncludeUpperValue + CRRangeInfo.crRangeNoLowerBound)
+                                oRpt.ParameterFields(ParID).AddCurrentRange(MyParser.ParseString(sParValue(Index), False, False), _
+                                MyParser.ParseString(sParValue2(Index), False, False), CRRangeInfo.crRangeIncludeUpperValue + CRRangeInfo.crRangeNoLowerBound)
                             End If
                         End If
                     ' Text that Convert.ToDateTime cannot read throws here. The catch block then

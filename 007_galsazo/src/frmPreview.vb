@@ -75,6 +75,6 @@ Partial Public Class frmPreview
             .ViewReport()
 
         End With
-        Me.Text = "Report Preview - " & CType(oCrystal, CRAXDRT.IReport).ReportTitle
+        Me.Text = "Report Preview - " & oCrystal.ReportTitle
     End Sub
 End Class

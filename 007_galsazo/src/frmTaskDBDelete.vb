@@ -13,7 +13,7 @@ Public Class frmTaskDBDelete
 
     ''' <summary>
     ''' Connector put in front of every criterion except the first. The And/Or radio buttons switch
-    ''' it, and cmdAddWhere reads it through CType(Me, ...) because its own local sOp hides this
+    ''' it, and cmdAddWhere reads it through Me.sOp because its own local sOp hides this
     ''' field.
     ''' </summary>
     Dim sOp As String = " AND "
@@ -120,7 +120,7 @@ Public Class frmTaskDBDelete
         ' The first criterion gets no connector. Every later one starts with the current " AND "
         ' or " OR ".
         If lsvWhere.Items.Count > 0 Then
-            sOp = CType(Me, frmTaskDBDelete).sOp
+            sOp = Me.sOp
         End If
 
         Select Case cmbOperator.Text.ToLower

@@ -129,7 +129,7 @@ Partial Public Class frmWindow
         Dim isDynamic As Integer = 0
         Dim isBurst As Integer = 0
 
-        Select Case CStr(sType)
+        Select Case sType
             Case "report"
 
                 ' Each branch checks the group right that governs that item type and cancels the

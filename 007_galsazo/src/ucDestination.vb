@@ -266,7 +266,7 @@ Public Class ucDestination
         Dim lsv As ListViewItem
 
         If Not clicked Is Nothing Then
-            lsv = CType(clicked.SelectedItems(0), ListViewItem)
+            lsv = clicked.SelectedItems(0)
 
             If Not lsv Is Nothing Then
 
