@@ -195,14 +195,7 @@ namespace PGPEncode
             }
 
             // Free resources
-            pgpUtilities.PGPFreeFileSpec(specIn);
-            pgpUtilities.PGPFreeFileSpec(specOut);
-            pgpUtilities.PGPFreeFileSpec(keyFileSpec);
-            pgpUtilities.PGPFreeFileSpec(secringFileSpec);
-            pgpKeys.PGPFreeFilter(filter);
-            pgpKeys.PGPFreeKeySet(keyList);
-            // The key database is freed after the filter and the key set taken from it.
-            pgpKeys.PGPFreeKeyDB(keyDB);
+            FreeHandles(specIn, specOut, keyFileSpec, secringFileSpec, filter, keyList, keyDB);
 
             return true;
         }
@@ -216,6 +209,7 @@ namespace PGPEncode
             if (secringFileSpec != IntPtr.Zero) pgpUtilities.PGPFreeFileSpec(secringFileSpec);
             if (filter != IntPtr.Zero) pgpKeys.PGPFreeFilter(filter);
             if (keyList != IntPtr.Zero) pgpKeys.PGPFreeKeySet(keyList);
+            // The key database is freed after the filter and the key set taken from it.
             if (keyDB != IntPtr.Zero) pgpKeys.PGPFreeKeyDB(keyDB);
         }
     }
