@@ -502,7 +502,7 @@ namespace PGPNET
     public enum PGPFeatures_Implementation : uint
     {
         kPGPFeatureMask_IsDebugBuild = 0x00000001,
-        kPGPFeatureMask_HasTimeout = 0x00000001
+        kPGPFeatureMask_HasTimeout = 0x00000002
     }
 
     /// <summary>

@@ -251,18 +251,18 @@ namespace PGPNET
         public UInt32 expirationPeriod;
     }
 
-    public struct PGPEventToBeSignedData
+    public unsafe struct PGPEventToBeSignedData
     {
         public PGPKeyID keyID;
         public PGPHashAlgorithm hashAlg;
 
         /// <summary>
-        /// ByValArray places exactly 64 bytes inline in the record. That fits the largest digest
+        /// A fixed buffer places exactly 64 bytes inline in the record, with no managed reference
+        /// that PGPEventData's union could overlap. That fits the largest digest
         /// PGPHashAlgorithm lists: SHA512 is 512 bits, which is 64 bytes. hashSize is a separate
         /// field after the buffer.
         /// </summary>
-        [MarshalAs(UnmanagedType.ByValArray, SizeConst = 64)]
-        public byte[] hash;
+        public fixed byte hash[64];
         public Int32 hashSize;
     }
 

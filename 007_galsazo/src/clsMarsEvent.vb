@@ -1171,18 +1171,6 @@ nextRecord:
 
 1662:                               ForwardMail(matchedMail, conditionID)
 
-                                    'close filestreams
-1663:                               For Each fStrm As IO.FileStream In cleanerFS
-1664:                                   fStrm.Close()
-                                    Next
-
-                                    'delete files
-1665:                               For Each afile As String In cleanerFiles
-1666:                                   IO.File.Delete(afile)
-1667:                               Next
-
-1668:                               cleanerFiles = Nothing
-1669:                               cleanerFS = Nothing
 1670:                               matchedMail = Nothing
 
 1671:                           Else
@@ -1191,6 +1179,19 @@ nextRecord:
 1700:                               End If
 
                                 End If
+
+                                'close filestreams
+1663:                           For Each fStrm As IO.FileStream In cleanerFS
+1664:                               fStrm.Close()
+                                Next
+
+                                'delete files
+1665:                           For Each afile As String In cleanerFiles
+1666:                               IO.File.Delete(afile)
+1667:                           Next
+
+1668:                           cleanerFiles = Nothing
+1669:                           cleanerFS = Nothing
 
 1710:                           strSQL = "UPDATE EventConditions SET LastPolled = [cd] WHERE ConditionID =" & conditionID
 

@@ -126,11 +126,10 @@ Partial Public Class clsMarsReport
 
                 sCols = "PrinterID,ReportID,PackID,PrinterName,Copies,DestinationID"
 
-                ' This query is keyed on the source report rather than the current destination, so
-                ' it returns the same printers on every pass of the outer loop. Each printer found
-                ' is copied and attached to the destination just created.
+                ' This query is keyed on the source destination of this pass, so each printer found
+                ' is copied once and attached to the copy of its own destination.
                 SQL = "SELECT DISTINCT PrinterID FROM PrinterAttr p INNER JOIN DestinationAttr d ON " & _
-                "p.DestinationID = d.DestinationID WHERE d.ReportID  =" & nReportID & " AND d.DestinationType ='Printer'"
+                "p.DestinationID = d.DestinationID WHERE d.DestinationID =" & rsTemp(0).Value & " AND d.DestinationType ='Printer'"
 
                 Dim rstemp1 As ADODB.Recordset = clsMarsData.GetData(SQL, ADODB.CursorTypeEnum.adOpenForwardOnly)
 

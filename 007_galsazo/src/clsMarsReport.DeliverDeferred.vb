@@ -453,6 +453,13 @@ Partial Public Class clsMarsReport
 
                 oSub = New clsSubReports
 
+                Try
+                    ' Any failure reading the flag leaves UseSaved False, so saved data is
+                    ' discarded and parameters are reapplied.
+                    UseSaved = oRs("UseSavedData").Value
+                Catch ex As Exception : UseSaved = False
+                End Try
+
                 oRs.Close()
 
                 oRpt.DisplayProgressDialog = False
@@ -511,13 +518,6 @@ Partial Public Class clsMarsReport
                         End If
                     End If
                 End If
-
-                Try
-                    ' Any failure reading the flag leaves UseSaved False, so saved data is
-                    ' discarded and parameters are reapplied.
-                    UseSaved = oRs("UseSavedData").Value
-                Catch ex As Exception : UseSaved = False
-                End Try
 
                 If UseSaved = False Then
                     ' Order matters: saved data and current parameter values are cleared before

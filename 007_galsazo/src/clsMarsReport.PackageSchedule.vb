@@ -1289,10 +1289,10 @@ Partial Public Class clsMarsReport
 
 2113:
 
-                                        ' The dynamic FTP lookup uses "Report" as its final
-                                        ' argument, unlike the other dynamic lookups, which use
-                                        ' "Package". A Nothing result throws.
-                                        sUPaths = oDyn._GetDynamicData(nPackID, sKeyParameter, sKeyValue, "Report")
+                                        ' The dynamic FTP lookup, like the other dynamic lookups,
+                                        ' reads the package's link and gives the servers to upload
+                                        ' to. A Nothing result throws.
+                                        sUPaths = oDyn._GetDynamicData(nPackID, sKeyParameter, sKeyValue, "Package")
 
 2120:
 
@@ -1305,9 +1305,9 @@ Partial Public Class clsMarsReport
 
                                         For Each s As String In sUPaths
 2151:
-                                            ' For each dynamic value, the user name, password and
+                                            ' For each dynamic server, the user name, password and
                                             ' path are run through _CheckForDynamic again and
-                                            ' another upload is made.
+                                            ' another upload is made to that server.
                                             sUserName = _CheckForDynamic(IsDynamic, sUserName, nPackID, sKeyParameter, sKeyValue, "Package")
 2152:
                                             sPassword = _CheckForDynamic(IsDynamic, sPassword, nPackID, sKeyParameter, sKeyValue, "Package")
@@ -1323,7 +1323,7 @@ Partial Public Class clsMarsReport
                                             Next
 
 2161:
-                                            oMain.FTPUpload(sServer, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType)
+                                            oMain.FTPUpload(s, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType)
                                             oRes = True
 2170:
                                         Next

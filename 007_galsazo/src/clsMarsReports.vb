@@ -201,11 +201,9 @@ Partial Public Class clsMarsReport
 
                                 Else
                                     ' Reached when failonOne is False and the export came back
-                                    ' empty or "{error}", so a failed report ends the run with
-                                    ' False here as well.
-                                    oRs1.Close()
-                                    oRs.Close()
-                                    Return False
+                                    ' empty or "{error}": the failure is written to schedule
+                                    ' history against that report, and the loop moves on.
+                                    oSchedule.SetScheduleHistory(False, gErrorDesc & " [" & gErrorNumber & "]", oRs1(0).Value, nPackID, 0, 0)
                                 End If
                             Catch ex As Exception
                                 ' An exception from one report is written to schedule history

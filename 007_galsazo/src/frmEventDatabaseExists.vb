@@ -413,6 +413,7 @@ Public Class frmEventDatabaseExists
 
             oRs.Open(txtQuery.Text, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified, -1)
 
+            Dim sKeyColumn As String = cmbKeyColumn.Text
             cmbKeyColumn.Items.Clear()
             cmbKeyColumn.Sorted = True
 
@@ -420,8 +421,9 @@ Public Class frmEventDatabaseExists
                 cmbKeyColumn.Items.Add(obj.Name)
             Next
 
-            ' Same zero-field edge as in btnBuild_Click: an empty field list makes this raise.
-            cmbKeyColumn.SelectedIndex = 0
+            ' The key column EditCondition loaded stays selected; without one the first column is
+            ' taken. Same zero-field edge as in btnBuild_Click: an empty field list makes this raise.
+            cmbKeyColumn.SelectedIndex = Math.Max(cmbKeyColumn.FindStringExact(sKeyColumn), 0)
 
             oRs.Close()
             Conn.Close()

@@ -83,6 +83,8 @@ Public Class frmFolders
         ElseIf Me.SelectDeskTop Then
             If nodeType = "Desktop" Then
                 cmdOK.Enabled = True
+            Else
+                cmdOK.Enabled = False
             End If
         Else
             cmdOK.Enabled = False

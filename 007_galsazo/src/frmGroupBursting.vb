@@ -141,7 +141,7 @@ Public Class frmGroupBursting
 
     End Sub
 
-    Private Sub oSection_format(ByVal pFormattingInfo As Object)
+    Private Sub oSection_format(ByVal pFormattingInfo As Object) Handles oSection.Format
         ' Duplicate values are skipped by exact comparison, so values A, B, A leave the combo
         ' holding A and B.
         Dim value As String = oSection.ReportObjects.Item(1).Value

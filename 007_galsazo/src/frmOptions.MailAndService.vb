@@ -32,19 +32,19 @@ Partial Public Class frmOptions
                 oUI.SaveRegistry("ClusterPort", Me.txtPort.Text, False, slaveConfig)
 
                 ' Which type-specific keys are written depends on the global MailType, not on the
-                ' combo text saved above. MAPI writes profile and password. "SMTP" writes account,
-                ' password, sender address and timeout. "BRILETEC Mail" writes sender name and address.
+                ' combo text saved above. MAPI writes profile and password. SMTP writes account,
+                ' password, sender address and timeout. CRDMAIL writes sender name and address.
                 ' Any other value writes none of them.
                 Select Case MailType
                     Case gMailType.MAPI
                         oUI.SaveRegistry("MAPIProfile", Me.cmbMAPIProfile.Text, False, slaveConfig)
                         oUI.SaveRegistry("MAPIPassword", Me.txtMAPIPassword.Text, True, slaveConfig)
-                    Case "SMTP"
+                    Case gMailType.SMTP
                         oUI.SaveRegistry("SMTPUserID", Me.txtSMTPUserID.Text, False, slaveConfig)
                         oUI.SaveRegistry("SMTPPassword", Me.txtSMTPPassword.Text, True, slaveConfig)
                         oUI.SaveRegistry("SMTPSenderAddress", Me.txtSMTPSenderAddress.Text, False, slaveConfig)
                         oUI.SaveRegistry("SMTPTimeout", Me.cmbSMTPTimeout.Text, False, slaveConfig)
-                    Case "BRILETEC Mail"
+                    Case gMailType.CRDMAIL
                         oUI.SaveRegistry("BRILETECSender", Me.txtBRILETECSender.Text, False, slaveConfig)
                         oUI.SaveRegistry("BRILETECAddress", Me.txtBRILETECAddress.Text, False, slaveConfig)
                 End Select

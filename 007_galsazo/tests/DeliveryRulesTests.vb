@@ -130,6 +130,20 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub GroupBurstingListsEachGroupOfTheReport()
+        File.WriteAllText(report, "Title=Sales" & vbLf & "Group=East" & vbLf & "Group=West" & vbLf & "Group=East" & vbLf)
+        StartAsMainDoes()
+        _CreateCrystal()
+
+        Using f As New frmGroupBursting With {.oRpt = oApp.OpenReport(report)}
+            f.Show()
+            f.cmdGet.PerformClick()
+
+            Assert.Equal({"East", "West"}, f.cmbGroups.Items.Cast(Of String))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExplorerAndSystemMonitorShowEachScheduleWithItsStatus()
         AddDiskSchedule(Now.AddMinutes(-5))
         Sql("INSERT INTO ReportAttr (ReportID, ReportTitle, Parent, PackID, Bursting, Dynamic, Owner) VALUES (510, 'Stock', 1, 0, 0, 0, 'BRILETECAdmin')")
@@ -253,6 +267,27 @@ Partial Public Class GalsazoTests
             Dim titles = Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetAt(i).GetRow(0).GetCell(1).StringCellValue)
             Assert.Equal({"Sales", "Stock"}, titles)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub PackageThatGoesOnPastAFailedReportDeliversTheOthers()
+        Dim stock As String = Path.Combine(outDir, "Stock.rpt")
+        File.WriteAllText(stock, "Title=Stock" & vbLf & "Field=Items;Number" & vbLf)
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, CheckBlank, FailOnOne, MergePDF, DateTimeStamp) VALUES (600, 'Month End', 1, 0, 0, 0, 0, 0)")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, OutputFormat, IncludeAttach, " &
+            "EnabledStatus, DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, " &
+            "'Acrobat Format (*.pdf)', 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
+        ' Sales is first and its file is gone.
+        For Each r In {New With {.ID = 603, .Name = "Sales", .File = Path.Combine(outDir, "gone.rpt")}, New With {.ID = 605, .Name = "Stock", .File = stock}}
+            Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
+                "CachePath, PackOrderID) VALUES (@p0, 600, @p1, @p2, 0, @p3, 0, '', 'BRILETECAdmin', 0, 0, @p1, @p0)", r.ID, r.File, r.Name, r.ID & ":" & r.Name)
+            Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
+                "VALUES (@p0, 600, @p1, 'Acrobat Format (*.pdf)', '', 0, '', '', 1, 0)", r.ID + 1, r.ID)
+        Next
+        StartAsMainDoes()
+
+        Assert.True(New clsMarsReport().RunPackageWithDefault(600, 602), ErrorLog())
+        Assert.NotEmpty(Directory.GetFiles(outDir, "Stock*"))
     End Sub
 
     <Fact>

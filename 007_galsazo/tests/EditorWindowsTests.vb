@@ -23,6 +23,24 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub FolderPickerThatTakesTheDesktopRefusesAPackage()
+        ' A package in Weekly: the tree shows it beside the folders.
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent) SELECT 520, 'Month End', FolderID FROM Folders WHERE FolderName = 'Weekly'")
+        Sql("INSERT INTO ScheduleAttr (ScheduleID, ReportID, PackID, AutoID, SmartID, Status) VALUES (521, 0, 520, 0, 0, 1)")
+        StartAsMainDoes()
+        gRole = "Administrator"
+
+        Using f As New frmFolders With {.SelectDeskTop = True}
+            f.Show()
+            Dim weekly As TreeNode = f.tvFolders.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Weekly")
+            f.tvFolders.SelectedNode = weekly
+            f.tvFolders.SelectedNode = weekly.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Month End")
+
+            Assert.False(f.cmdOK.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SmartFolderMenuSavesItsPropertiesAndPrintsItsReport()
         StartAsMainDoes()
         AddDiskSchedule(Now.AddDays(1))
@@ -94,6 +112,35 @@ Partial Public Class GalsazoTests
         Call New clsMarsUI().DeleteReport(500)
 
         Assert.Equal(0L, Sql("SELECT COUNT(*) FROM DestinationAttr WHERE ReportID = 500"))
+    End Sub
+
+    <Fact>
+    Public Sub CopiedReportKeepsItsPrinterOnItsPrinterDestinationOnly()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName) VALUES (503, 500, 0, 0, 'Printer', 'Print')")
+        Sql("INSERT INTO PrinterAttr (PrinterID, ReportID, PrinterName, Copies, DestinationID) VALUES (504, 500, 'Printer', 1, 503)")
+        StartAsMainDoes()
+
+        ' As a package's copy copies each of its reports.
+        Dim copy As Integer = New clsMarsReport().CopyReport(500, 0, True)
+
+        Assert.Equal("Printer", Sql("SELECT group_concat(d.DestinationType) FROM PrinterAttr p INNER JOIN DestinationAttr d ON p.DestinationID = d.DestinationID " &
+                                    "WHERE p.ReportID = @p0", copy))
+    End Sub
+
+    <Fact>
+    Public Sub PreviewOfAReportThatUsesItsSavedDataSetsNoParameters()
+        File.WriteAllText(report, "Title=Sales" & vbLf & "Parameter=Region;String;North|South" & vbLf)
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("UPDATE ReportAttr SET UseSavedData = 1 WHERE ReportID = 500")
+        Sql("INSERT INTO ReportParameter (ParID, ReportID, ParName, ParValue, ParType, ParNull) VALUES (510, 500, 'Region', 'South', 0, 0)")
+        StartAsMainDoes()
+        _CreateCrystal()
+
+        Call New clsMarsReport().ViewReport(500)
+        Application.OpenForms.OfType(Of frmPreview)().Single().Close()
+
+        Assert.Null(greportItem.ParameterFields(1).Value)
     End Sub
 
     <Fact>

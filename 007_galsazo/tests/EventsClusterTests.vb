@@ -128,6 +128,14 @@ Partial Public Class GalsazoTests
                                           End Sub)
         Call New frmEventEmailExists().AddCondition(820, 1)
 
+        ' A mail that the rule doesn't take fires nothing, and its download is removed.
+        Dim downloads As String = Path.Combine(dir, "Output", "Downloaded Emails")
+        If Directory.Exists(downloads) Then Directory.Delete(downloads, True)
+        ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: statement 7" & vbCrLf & vbCrLf & "Attached.")
+        RunEngine("-hide")
+        Assert.Empty(Directory.GetFiles(downloads))
+        Sql("UPDATE EventConditions SET LastPolled = @p0 WHERE EventID = 820", Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+
         ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
         RunEngine("-hide")
 

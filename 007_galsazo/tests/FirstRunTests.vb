@@ -96,6 +96,21 @@ Partial Public Class GalsazoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub MailSettingsSavedToASlaveKeepTheErrorAlerts()
+        StartAsMainDoes()
+        MailType = gMailType.NONE
+        Dim slaveConfig As String = Path.Combine(outDir, "slave.config")
+
+        Using f As New frmOptions
+            f.lsvSlaves.Items.Add("SLAVE1")
+            f.optErrorLog.Checked = True
+            f.SaveMailSettingsToSlaves(slaveConfig)
+        End Using
+
+        Assert.Equal("1", CStr(clsMarsUI.MainUI.ReadRegistry("ErrorByLog", "", False, slaveConfig)))
+    End Sub
+
     ''' <summary>
     ''' Both migrations (Tools → Migrate to File System, and frmSQLAdmin's Go) stop the scheduler
     ''' before the data moves and start it after: then one crdapp.exe and one watchdog run.

@@ -137,4 +137,24 @@ Partial Public Class GalsazoTests
         Assert.Equal("Provider=MSDASQL.1;Password=briletec;Persist Security Info=True;User ID=briletec;Data Source=" & Dsn,
                      CStr(clsMarsUI.MainUI.ReadRegistry("ConString", "")))
     End Sub
+
+    <Fact>
+    Public Sub DatabaseConditionKeepsItsKeyColumnWhenItsListIsFilled()
+        StartAsMainDoes()
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ConnectionString, SearchCriteria, KeyColumn, DetectInserts, " &
+            "ReturnValue, AnyAll) VALUES (830, 831, 'New rows', 'database record exists', @p0, 'SELECT 1 AS zeta, 2 AS alpha', 'zeta', 0, 1, 'NEW')",
+            Dsn & "|briletec|" & _EncryptDBValue("briletec"))
+        Dim shown As String = Nothing
+        ' The user's part: the key column's list opened, then the window closed.
+        WhenShown(Of frmEventDatabaseExists)(Sub(f)
+                                                 GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                                     Invoke(f.cmbKeyColumn, {EventArgs.Empty})
+                                                 shown = f.cmbKeyColumn.Text
+                                                 f.Close()
+                                             End Sub)
+
+        Call New frmEventDatabaseExists().EditCondition(830)
+
+        Assert.Equal("zeta", shown)
+    End Sub
 End Class
