@@ -243,23 +243,31 @@ Partial Public Class GalsazoTests
         Assert.DoesNotContain("ops@localhost", mail)
     End Sub
 
+    ''' <summary>
+    ''' Package 600's two reports as its report window writes them, both in the format given: Sales
+    ''' (read from salesFile), then Stock (a report in out/).
+    ''' </summary>
+    Private Sub AddPackagedSalesAndStock(ByVal salesFile As String, ByVal format As String)
+        Dim stock As String = Path.Combine(outDir, "Stock.rpt")
+        File.WriteAllText(stock, "Title=Stock" & vbLf & "Field=Items;Number" & vbLf)
+        For Each r In {New With {.ID = 603, .Name = "Sales", .File = salesFile}, New With {.ID = 605, .Name = "Stock", .File = stock}}
+            Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
+                "CachePath, PackOrderID) VALUES (@p0, 600, @p1, @p2, 0, @p3, 0, '', 'BRILETECAdmin', 0, 0, @p1, @p0)", r.ID, r.File, r.Name, r.ID & ":" & r.Name)
+            Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
+                "VALUES (@p0, 600, @p1, @p2, '', 0, '', '', 1, 0)", r.ID + 1, r.ID, format)
+        Next
+    End Sub
+
     <Fact>
     Public Sub PackageMergedIntoOneBookHoldsEachReportsSheet()
         ' A package of two Excel reports, merged into one book on disk in out/, as the package
         ' wizard and its report window write it.
-        Dim stock As String = Path.Combine(outDir, "Stock.rpt")
-        File.WriteAllText(stock, "Title=Stock" & vbLf & "Field=Items;Number" & vbLf)
         Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, AssumeFail, CheckBlank, Owner, FailOnOne, MergePDF, MergeXL, MergePDFName, " &
             "MergeXLName, DateTimeStamp, StampFormat, Dynamic, AdjustPackageStamp) VALUES (600, 'Merged Book', 1, 0, 0, 0, 'BRILETECAdmin', 0, 0, 1, '', 'Merged Book', 0, '', 0, 0)")
         Sql("INSERT INTO ScheduleAttr (ScheduleID, PackID, ReportID, AutoID, SmartID, Frequency, Status) VALUES (601, 600, 0, 0, 0, 'Daily', 1)")
         Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, IncludeAttach, EnabledStatus, " &
             "DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
-        For Each r In {New With {.ID = 603, .Name = "Sales", .File = report}, New With {.ID = 605, .Name = "Stock", .File = stock}}
-            Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
-                "CachePath, PackOrderID) VALUES (@p0, 600, @p1, @p2, 0, @p3, 0, '', 'BRILETECAdmin', 0, 0, @p1, @p0)", r.ID, r.File, r.Name, r.ID & ":" & r.Name)
-            Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
-                "VALUES (@p0, 600, @p1, 'MS Excel 97-2000 (*.xls)', '', 0, '', '', 1, 0)", r.ID + 1, r.ID)
-        Next
+        AddPackagedSalesAndStock(report, "MS Excel 97-2000 (*.xls)")
 
         RunEngine("""-p schedulename=Merged Book""")
 
@@ -271,19 +279,12 @@ Partial Public Class GalsazoTests
 
     <Fact>
     Public Sub PackageThatGoesOnPastAFailedReportDeliversTheOthers()
-        Dim stock As String = Path.Combine(outDir, "Stock.rpt")
-        File.WriteAllText(stock, "Title=Stock" & vbLf & "Field=Items;Number" & vbLf)
         Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, CheckBlank, FailOnOne, MergePDF, DateTimeStamp) VALUES (600, 'Month End', 1, 0, 0, 0, 0, 0)")
         Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, OutputFormat, IncludeAttach, " &
             "EnabledStatus, DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, " &
             "'Acrobat Format (*.pdf)', 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
         ' Sales is first and its file is gone.
-        For Each r In {New With {.ID = 603, .Name = "Sales", .File = Path.Combine(outDir, "gone.rpt")}, New With {.ID = 605, .Name = "Stock", .File = stock}}
-            Sql("INSERT INTO ReportAttr (ReportID, PackID, DatabasePath, ReportName, Parent, ReportTitle, Retry, SelectionFormula, Owner, UseLogin, UseSavedData, " &
-                "CachePath, PackOrderID) VALUES (@p0, 600, @p1, @p2, 0, @p3, 0, '', 'BRILETECAdmin', 0, 0, @p1, @p0)", r.ID, r.File, r.Name, r.ID & ":" & r.Name)
-            Sql("INSERT INTO PackagedReportAttr (AttrID, PackID, ReportID, OutputFormat, CustomExt, AppendDateTime, DateTimeFormat, CustomName, Status, AdjustStamp) " &
-                "VALUES (@p0, 600, @p1, 'Acrobat Format (*.pdf)', '', 0, '', '', 1, 0)", r.ID + 1, r.ID)
-        Next
+        AddPackagedSalesAndStock(Path.Combine(outDir, "gone.rpt"), "Acrobat Format (*.pdf)")
         StartAsMainDoes()
 
         Assert.True(New clsMarsReport().RunPackageWithDefault(600, 602), ErrorLog())
