@@ -102,9 +102,11 @@ Public Class frmFolders
     Private Sub tvFolders_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvFolders.Click
         On Error Resume Next
 
-        ' Enables OK for Folder nodes only, whatever SelectDeskTop is, and any error, such as
-        ' having no selection, is ignored.
-        If GetDelimitedWord(tvFolders.SelectedNode.Tag, 1, ":") = "Folder" Then
+        ' Enables OK for Folder nodes, and for the Desktop when SelectDeskTop is set, as AfterSelect
+        ' does; any error, such as having no selection, is ignored and leaves OK disabled.
+        Dim nodeType As String = GetDelimitedWord(tvFolders.SelectedNode.Tag, 1, ":")
+
+        If nodeType = "Folder" Or (Me.SelectDeskTop And nodeType = "Desktop") Then
             cmdOK.Enabled = True
         Else
             cmdOK.Enabled = False

@@ -181,11 +181,11 @@ Public Class frmTaskDBUpdate
 
     ''' <summary>
     ''' Adds one "column = value" SET expression. The column's type code is read from the ItemData
-    ''' of the selected clsMyList entry, which the column loader supplied.
+    ''' of the clsMyList entry whose name is picked or typed, which the column loader supplied.
     ''' </summary>
     Private Sub cmdAddUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUpdate.Click
         Dim nType As Integer
-        If cmbUpdateColumn.Text = "" Then
+        If cmbUpdateColumn.FindStringExact(cmbUpdateColumn.Text) < 0 Then
             ep.SetError(cmbUpdateColumn, "Please select a column to update")
             Exit Sub
         Else
@@ -194,7 +194,7 @@ Public Class frmTaskDBUpdate
         End If
 
         Dim oItem As clsMyList
-        oItem = cmbUpdateColumn.Items(cmbUpdateColumn.SelectedIndex)
+        oItem = cmbUpdateColumn.Items(cmbUpdateColumn.FindStringExact(cmbUpdateColumn.Text))
         nType = oItem.ItemData
 
         ' Text-type columns get the value run through SQLPrepare and wrapped in single quotes.
@@ -266,7 +266,12 @@ Public Class frmTaskDBUpdate
             ' Quoting follows the same type rule as cmdAddUpdate. Example: column Qty, operator
             ' >=, value 5, with OR selected and one existing item, gives " OR Qty>=5".
             Case Else
-                Dim oItem As clsMyList = cmbWhere.Items(cmbWhere.SelectedIndex)
+                If cmbWhere.FindStringExact(cmbWhere.Text) < 0 Then
+                    ep.SetError(cmbWhere, "Please select the column name")
+                    Exit Sub
+                End If
+
+                Dim oItem As clsMyList = cmbWhere.Items(cmbWhere.FindStringExact(cmbWhere.Text))
                 Dim nType As Integer = oItem.ItemData
 
                 Select Case nType

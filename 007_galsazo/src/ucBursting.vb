@@ -298,6 +298,21 @@ Public Class ucBursting
         Dim field1 As String
         Dim field2 As String
 
+        ' The same group value checks as cmdAdd, before the import dialog.
+        If cmbGroups.Text.Length = 0 Then
+            ep.SetError(cmbGroups, "Please select the group value")
+            cmbGroups.Focus()
+            Return
+        End If
+
+        For Each oItem As ListViewItem In lsvBursting.Items
+            If oItem.Text = cmbGroups.Text Then
+                ep.SetError(cmbGroups, "A destination for this group value has been added already")
+                cmbGroups.Focus()
+                Return
+            End If
+        Next
+
         ' Returns the ID of an existing destination to copy, or zero to stop.
         DestID = oImport._ImportDestination
 
@@ -313,14 +328,14 @@ Public Class ucBursting
 
         SQL2 = "INSERT INTO DestinationAttr (" & field1 & ") SELECT " & field2 & " FROM DestinationAttr WHERE DestinationID = " & DestID
 
-        clsMarsData.WriteData(SQL2, True, False)
+        ' A failed copy leaves no destination for a burst row to point at.
+        If clsMarsData.WriteData(SQL2, True, False) = False Then Return
 
         BurstID = clsMarsData.CreateDataID("", "")
 
         SQL = "BurstID,ReportID,DestinationID,GroupValue,GroupColumn"
 
-        ' Uses whatever cmbGroups and txtColumn hold at this point, without the checks that cmdAdd
-        ' makes.
+        ' Uses whatever txtColumn holds at this point, without the column check that cmdAdd makes.
         oData.InsertData("BurstAttr", SQL, BurstID & "," & nReportID & "," & DestinationID & ",'" & _
         MarsCommon.SQLPrepare(cmbGroups.Text) & "','" & _
         MarsCommon.SQLPrepare(txtColumn.Text) & "'", True)

@@ -117,6 +117,15 @@ Partial Public Class GalsazoTests
         Dim page As New ucBursting With {.nReportID = 500}
         page.LoadAll()
         Assert.Equal({"504:502", "505:503"}, page.lsvBursting.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).OrderBy(Function(t) t))
+
+        ' Import on East, which has its destination already: no second East row.
+        page.cmbGroups.Text = "East"
+        WhenShown(Of frmTestDestination)(Sub(f)
+                                             f.Controls.OfType(Of ListView)().Single().Items(0).Selected = True
+                                             f.AcceptButton.PerformClick()
+                                         End Sub)
+        page.cmdImport.PerformClick()
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM BurstAttr WHERE GroupValue = 'East'")))
     End Sub
 
     <Fact>

@@ -37,6 +37,11 @@ Partial Public Class GalsazoTests
             f.tvFolders.SelectedNode = weekly.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Month End")
 
             Assert.False(f.cmdOK.Enabled)
+
+            ' The user's click on the Desktop, which selects it and then clicks the tree.
+            f.tvFolders.SelectedNode = f.tvFolders.Nodes(0)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tvFolders, {EventArgs.Empty})
+            Assert.True(f.cmdOK.Enabled)
         End Using
     End Sub
 

@@ -34,6 +34,30 @@ Partial Public Class GalsazoTests
         Assert.Equal("a.pdf|b.doc|", CStr(Sql("SELECT FileList FROM Tasks WHERE TaskID = 731")))
     End Sub
 
+    ' The database update wizard's SET and WHERE columns typed into their boxes, not picked.
+    <Fact>
+    Public Sub DatabaseUpdateWizardTakesTypedColumnNames()
+        StartAsMainDoes()
+        Using f As New frmTaskDBUpdate With {.Text = "Typed columns"}
+            f.Show()
+            For Each box As ComboBox In {f.cmbUpdateColumn, f.cmbWhere}
+                ' As the table's column list holds a text column.
+                box.Items.Add(New clsMyList("Region", 202))
+                box.Focus()
+                Assert.True(Xdotool(Environment.GetEnvironmentVariable("DISPLAY"), "search --name ""Typed columns"" windowfocus --sync type Region", 10000))
+                Pump()
+            Next
+            f.cmbUpdateValue.Text = "East"
+            f.cmdAddUpdate.PerformClick()
+            f.cmbOperator.SelectedItem = "="
+            f.cmbWhereValue.Text = "West"
+            f.cmdAddWhere.PerformClick()
+
+            Assert.Equal("Region = 'East'", f.lsvUpdate.Items(0).Text)
+            Assert.Equal("Region='West'", f.lsvWhere.Items(0).Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SystemMonitorRemovesADueAutomationIntoItsOwnHistory()
         Sql("INSERT INTO AutomationAttr (AutoID, AutoName, Owner, Parent) VALUES (700, 'Write file', 'BRILETECAdmin', 1)")
