@@ -510,7 +510,7 @@ nextRecord:
                 oSMTP.Subject = oMail.Subject
                 oSMTP.Priority = oMail.Priority
 
-                sRedirectto = oParse.ParseString(sRedirectto, False, False)
+                sRedirectto = oParse.ParseString(IsNull(oData("redirectto").Value, ""), False, False)
 
                 sRedirectto = clsMarsMessaging.ResolveEmailAddress(sRedirectto)
 
@@ -1378,6 +1378,7 @@ jumpCheck:
 
             Case "existing"
                 For lC = 0 To loopController
+                    pointer = lC
                     Select Case executionFlow
                         Case "AFTER"
                             bResult = ExecuteSchedule(oRs("eventname").Value, eventID)
@@ -1419,7 +1420,7 @@ jumpCheck:
 
             If nAsk.Length = 0 Then Exit Sub
 
-            If clsMarsData.IsDuplicate("EventAttr", "EventName", nAsk) = True Then
+            If clsMarsData.IsDuplicate("EventAttr", "EventName", nAsk) = True Or clsMarsData.IsDuplicate("EventAttr6", "EventName", nAsk) = True Then
                 If MessageBox.Show("An event-based schedule with this name already exists.", Application.ProductName, MessageBoxButtons.RetryCancel) = DialogResult.Retry Then
 
                 Else
@@ -1697,13 +1698,11 @@ Start:
                         resultData = HasDataChanged(oRs("eventname").Value, sCon, sSearch1, _
                                 oRs("filepath").Value, Convert.ToBoolean(oRs("popremove").Value))
 
-                        If resultData Is Nothing = False Then
-                            If resultData(0) = dReturn Then
-                                bValue = True
-                                nCount = resultData(1)
-                            Else
-                                bValue = False
-                            End If
+                        If (resultData Is Nothing = False) = dReturn Then
+                            bValue = True
+                            If dReturn = True Then nCount = resultData.Length
+                        Else
+                            bValue = False
                         End If
                     Case "window is present"
                         oUI.BusyProgress(30, "Condition: IF Window Is Present =" & dReturn.ToString)

@@ -88,6 +88,8 @@ Public Class clsReadReceipts
                                     clsMarsData.WriteData("UPDATE ReadReceiptsLog SET NextCheck ='" & ConDateTime(Now.AddMinutes(nRepeatEvery)) & _
                                     "' WHERE LogID =" & nLogID, True, False)
 
+                                Else
+                                    clsMarsData.MakeCommand("UPDATE ReadReceiptsLog SET RRStatus = 'Expired' WHERE LogID = ?", nLogID).Execute(Nothing)
                                 End If
 
                             End If

@@ -103,6 +103,24 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub HiddenPassRunsAnUnreadReceiptsTasksOnceWhenTheyDoNotRepeat()
+        File.WriteAllText(Path.Combine(dir, "crdlive.config"), "<settings><setting name=""XML Trans""><value>1</value></setting>" &
+                          "<setting name=""ErrorHandle""><value>log</value></setting><setting name=""MailType""><value>MAPI</value></setting></settings>")
+        AddDiskSchedule(Now.AddDays(1))
+        ' Mail to ops@localhost an hour ago, whose receipt was awaited for a minute, with no repeat.
+        Sql("INSERT INTO ReadReceiptsAttr (ReceiptID, DestinationID, [repeat], repeatevery, waitlength) VALUES (506, 502, 0, 5, 1)")
+        Sql("INSERT INTO ReadReceiptsLog (LogID, DestinationID, EmailSubject, SentTo, EntryDate, NextCheck, RRStatus) VALUES (507, 502, 'Sales', 'ops@localhost', @p0, @p0, 'Pending')",
+            Now.AddHours(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, RunWhen, AfterType, OrderID) VALUES (508, 506, 'WriteFile', 'Chase', 'unread', @p0, 0, 'AFTER', 'Delivery', 1)",
+            Path.Combine(outDir, "chase.txt"))
+
+        RunEngine("-hide")
+        RunEngine("-hide")
+
+        Assert.Equal("unread", File.ReadAllText(Path.Combine(outDir, "chase.txt")))
+    End Sub
+
+    <Fact>
     Public Sub BurstingRunDeliversOneOutputPerGroupToItsDestination()
         AddEastWestBursting("Text (*.txt)", "Text (*.txt)")
 

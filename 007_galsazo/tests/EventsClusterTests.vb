@@ -83,9 +83,9 @@ Partial Public Class GalsazoTests
     End Sub
 
     ''' <summary>
-    ''' A POP3 server on 127.0.0.1 for one session, whose mailbox holds one message.
+    ''' A POP3 server on 127.0.0.1 for one session, whose mailbox holds the messages given.
     ''' </summary>
-    Private Sub ServeOneMail(ByVal port As Integer, ByVal message As String)
+    Private Sub ServeMailbox(ByVal port As Integer, ByVal ParamArray messages() As String)
         Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
         server.Start()
         Dim session As New Threading.Thread(
@@ -98,8 +98,8 @@ Partial Public Class GalsazoTests
                         Select Case If(cmd, "QUIT").Split(" "c)(0).ToUpper
                             Case "USER", "NOOP", "DELE", "RSET" : w.WriteLine("+OK")
                             Case "PASS" : w.WriteLine(If(cmd = "PASS secret", "+OK", "-ERR"))
-                            Case "STAT" : w.WriteLine("+OK 1 " & message.Length)
-                            Case "RETR" : w.WriteLine("+OK") : w.WriteLine(message) : w.WriteLine(".")
+                            Case "STAT" : w.WriteLine("+OK " & messages.Length & " " & String.Concat(messages).Length)
+                            Case "RETR" : w.WriteLine("+OK") : w.WriteLine(messages(CInt(cmd.Split(" "c)(1)) - 1)) : w.WriteLine(".")
                             Case "QUIT" : w.WriteLine("+OK") : Exit Do
                             Case Else : w.WriteLine("-ERR")
                         End Select
@@ -131,16 +131,80 @@ Partial Public Class GalsazoTests
         ' A mail that the rule doesn't take fires nothing, and its download is removed.
         Dim downloads As String = Path.Combine(dir, "Output", "Downloaded Emails")
         If Directory.Exists(downloads) Then Directory.Delete(downloads, True)
-        ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: statement 7" & vbCrLf & vbCrLf & "Attached.")
+        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: statement 7" & vbCrLf & vbCrLf & "Attached.")
         RunEngine("-hide")
         Assert.Empty(Directory.GetFiles(downloads))
         Sql("UPDATE EventConditions SET LastPolled = @p0 WHERE EventID = 820", Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
 
-        ServeOneMail(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
+        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
         RunEngine("-hide")
 
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID = 820 AND Status = 1"))
         Assert.True(CDate(Sql("SELECT LastPolled FROM EventConditions WHERE EventID = 820")) > Now.AddMinutes(-1))
+    End Sub
+
+    <Fact>
+    Public Sub HiddenPassRedirectsEachMatchedMailToTheAddressItsOwnDataGives()
+        UseMailServer()
+        AddEvent(825, "Redirect")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, PopServer, PopUser, PopPassword, PopRemove, SearchCriteria, " &
+            "AnyAll, LastPolled, RedirectMail, RedirectTo, OrderID) VALUES (826, 825, 'mail', 'unread email is present', 1, '127.0.0.1:20623', 'reports', @p0, 0, '', " &
+            "'ANY', @p1, 1, '<[e]mail;from>', 1)", _EncryptDBValue("secret"), Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+        ServeMailbox(20623, "From: north@localhost" & vbCrLf & "Subject: one" & vbCrLf & vbCrLf & "1", "From: south@localhost" & vbCrLf & "Subject: two" & vbCrLf & vbCrLf & "2")
+
+        Dim mail As String = WithMailServer(Sub() RunEngine("-hide"))
+
+        Assert.Contains("<south@localhost>", mail)
+    End Sub
+
+    <Fact>
+    Public Sub HiddenPassRunsAnExistingScheduleEventOnEachMatchedRecord()
+        AddEvent(870, "Per region")
+        Sql("UPDATE EventAttr6 SET ScheduleType = 'existing' WHERE EventID = 870")
+        Sql("INSERT INTO EventConditions (ConditionID, EventID, ConditionName, ConditionType, ReturnValue, ConnectionString, SearchCriteria, KeyColumn, AnyAll, OrderID) " &
+            "VALUES (871, 870, 'regions', 'database record exists', 1, @p0, 'SELECT * FROM (SELECT 1 AS k, ''north'' AS region UNION SELECT 2, ''south'') t', 'k', 'ALL', 1)",
+            Dsn & "|briletec|" & _EncryptDBValue("briletec"))
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, Msg, ProgramPath, ReplaceFiles, RunWhen, AfterType, OrderID) VALUES (872, 870, 'WriteFile', 'Note', '<[e]regions;region>', @p0, 0, 'AFTER', 'Delivery', 1)",
+            Path.Combine(outDir, "regions.txt"))
+
+        RunEngine("-hide")
+
+        Assert.Equal("northsouth", File.ReadAllText(Path.Combine(outDir, "regions.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub LegacyChangedRecordEventFiresWhenARecordChanged()
+        StartAsMainDoes()
+        Dim con As String = Dsn & "|briletec|" & _EncryptDBValue("briletec")
+        Assert.True(clsMarsEvent.CacheData("Prices", "SELECT 1 AS k, 'old' AS v", con, "k"))
+        Sql("INSERT INTO EventAttr (EventID, EventName, eventtype, firewhen, search1, search2, filepath, popremove, Status) VALUES (875, 'Prices', 'database record has changed', 'True', @p0, 'SELECT 1 AS k, ''new'' AS v', 'k', 0, 1)", con)
+
+        Call New clsMarsEvent().RunEvents(875)
+
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID = 875"))
+    End Sub
+
+    <Fact>
+    Public Sub PastingAnEventUnderAnExistingNameIsRefused()
+        StartAsMainDoes()
+        AddEvent(880, "On file")
+        AddEvent(881, "Monthly")
+        Dim caption As String = GetType(frmMain).Assembly.GetName().Name
+        ' The user's part: the existing name, then Cancel at "already exists".
+        WhenShown(Of Form)(Sub(f)
+                               f.Controls.OfType(Of TextBox)().First().Text = "Monthly"
+                               f.AcceptButton.PerformClick()
+                           End Sub, caption)
+        WhenShown(Of Form)(Sub(f)
+                               Assert.Contains(f.Controls.OfType(Of Button)(), Function(b) b.Text.Replace("&", "") = "Retry")
+                               f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick()
+                           End Sub, caption)
+        ' A paste that goes through opens the copy's properties window.
+        WhenShown(Of frmEventProp)(Sub(f) f.Close())
+
+        Call New clsMarsEvent().PasteSchedule(880, 1)
+
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventAttr6 WHERE EventName = 'Monthly'"))
     End Sub
 
     <Fact>
