@@ -14,6 +14,7 @@ Partial Public Class clsMarsReport
         Dim ScheduleID As Long
         Dim oUI As clsMarsUI = New clsMarsUI
         Dim DestinationArr() As Integer
+        Dim DestinationMap As New Hashtable
         Dim sPath As String
         Dim DstCount As Integer = 0
 
@@ -113,8 +114,8 @@ Partial Public Class clsMarsReport
 
             oUI.BusyProgress(75, "Copying destination data...", False)
 
-            ' DestinationArr records the new ID of each source destination in read order. The
-            ' BurstAttr loop later reads it by the same position.
+            ' DestinationArr records the new ID of each source destination in read order, and
+            ' DestinationMap keys it by the source DestinationID for the BurstAttr loop.
             rsTemp = clsMarsData.GetData("SELECT DestinationID FROM DestinationAttr " & sWhere, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
             Do While rsTemp.EOF = False
@@ -123,6 +124,8 @@ Partial Public Class clsMarsReport
                 DestinationArr(DstCount) = clsMarsData.DataItem.CopyRow("DestinationAttr", rsTemp(0).Value, " WHERE DestinationID = " & rsTemp(0).Value, "DestinationID", "", "", nNewReportID, 0, 0, 0, 0, 0, "", 0)
 
                 If DestinationArr(DstCount) = 0 Then GoTo UndoMyCopy
+
+                DestinationMap(rsTemp(0).Value) = DestinationArr(DstCount)
 
                 sCols = "PrinterID,ReportID,PackID,PrinterName,Copies,DestinationID"
 
@@ -216,23 +219,19 @@ Partial Public Class clsMarsReport
             sCols = "BurstID,ReportID,DestinationID,GroupValue,GroupColumn"
             rsTemp = clsMarsData.GetData("SELECT * FROM BurstAttr " & sWhere, ADODB.CursorTypeEnum.adOpenForwardOnly)
 
-            ' DstCount is reset so that burst rows pair with new destinations by position: the nth
-            ' burst row gets DestinationArr(n).
-            DstCount = 0
-
+            ' Each burst row gets the copy of its own destination. A destination that was not
+            ' copied gives Nothing, read as 0, so the row keeps its DestinationID.
             Do While rsTemp.EOF = False
 
-                clsMarsData.DataItem.CopyRow("BurstAttr", rsTemp(0).Value, " WHERE BurstID =" & rsTemp(0).Value, "BurstID", "", "", nNewReportID, 0, 0, 0, 0, DestinationArr(DstCount), "", 0)
+                clsMarsData.DataItem.CopyRow("BurstAttr", rsTemp(0).Value, " WHERE BurstID =" & rsTemp(0).Value, "BurstID", "", "", nNewReportID, 0, 0, 0, 0, DestinationMap(rsTemp("DestinationID").Value), "", 0)
 
                 rsTemp.MoveNext()
-
-                DstCount += 1
             Loop
 
             ' These three copies are not checked, so the new ID is returned whatever their
             ' outcome.
-            clsMarsData.DataItem.CopyRow("ReportTable", nReportID, sWhere, "RptTableID", "", "", 0, 0, 0, 0, 0, 0, "", 0)
-            clsMarsData.DataItem.CopyRow("SubReportTable", nReportID, sWhere, "RptTableID", "", "", 0, 0, 0, 0, 0, 0, "", 0)
+            clsMarsData.DataItem.CopyRow("ReportTable", nReportID, sWhere, "RptTableID", "", "", nNewReportID, 0, 0, 0, 0, 0, "", 0)
+            clsMarsData.DataItem.CopyRow("SubReportTable", nReportID, sWhere, "RptTableID", "", "", nNewReportID, 0, 0, 0, 0, 0, "", 0)
             clsMarsData.DataItem.CopyRow("ReportOptions", nReportID, sWhere, "OptionID", "", "", nNewReportID, 0, 0, 0, 0, 0, "", 0)
 
             Return nNewReportID
@@ -240,16 +239,17 @@ Partial Public Class clsMarsReport
 
         Catch ex As Exception
 
-            ' The Catch path logs the error and returns 0 without reaching UndoMyCopy, so rows
-            ' copied before the exception remain.
+            ' The Catch path logs the error and, once the report row is copied, rolls the copy
+            ' back through UndoMyCopy, which returns 0.
             _ErrorHandle(ex.Message, Err.Number, Reflection.MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace), "", False)
+            If nNewReportID > 0 Then GoTo UndoMyCopy
             oUI.BusyProgress(0, "Ready", True)
             Return 0
 
         End Try
 
-' Rollback deletes by the new ReportID and the new ScheduleID. If a step fails before either is
-' assigned, that value is still 0. Rows in tables not listed here are not removed.
+' Rollback deletes the rows copied so far by the new ReportID and the new ScheduleID. If a step
+' fails before either is assigned, that value is still 0.
 UndoMyCopy:
 
         With clsMarsData.DataItem
@@ -262,6 +262,11 @@ UndoMyCopy:
             clsMarsData.WriteData("DELETE FROM DynamicLink WHERE ReportID =" & nNewReportID, False, False)
             clsMarsData.WriteData("DELETE FROM DynamicAttr WHERE ReportID =" & nNewReportID, False, False)
             clsMarsData.WriteData("DELETE FROM BlankReportAlert WHERE ReportID =" & nNewReportID, False, False)
+            clsMarsData.WriteData("DELETE FROM ReportSnapshots WHERE ReportID =" & nNewReportID, False, False)
+            clsMarsData.WriteData("DELETE FROM SubReportParameters WHERE ReportID =" & nNewReportID, False, False)
+            clsMarsData.WriteData("DELETE FROM SubReportLogin WHERE ReportID =" & nNewReportID, False, False)
+            clsMarsData.WriteData("DELETE FROM CustomSections WHERE ReportID =" & nNewReportID, False, False)
+            clsMarsData.WriteData("DELETE FROM BurstAttr WHERE ReportID =" & nNewReportID, False, False)
             clsMarsData.WriteData("DELETE FROM ScheduleOptions WHERE ScheduleID =" & ScheduleID, False, False)
             clsMarsData.WriteData("DELETE FROM Tasks WHERE ScheduleID =" & ScheduleID, False, False)
             oUI.BusyProgress(0, "Ready", True)

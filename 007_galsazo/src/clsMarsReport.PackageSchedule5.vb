@@ -1041,7 +1041,7 @@ NoFiles:
 
                                     'get the latest outputs
 2112:
-2113:                               Dim pths As String() = oDynamic._GetDynamicData(nPackID, sKeyParameter, sKeyValue, "Report")
+2113:                               Dim pths As String() = oDynamic._GetDynamicData(nPackID, sKeyParameter, sKeyValue, "Package")
 
 2120:                               If pths Is Nothing Then
 2130:                                   Throw New Exception(_CreateErrorString())
@@ -1057,14 +1057,14 @@ NoFiles:
 
                                     sFTPFileList = ""
 2154:                                   For Each s As String In rptFileNames
-                                            ' One upload is made per entry returned by the
-                                            ' "Report" dynamic lookup. User, password and path get
+                                            ' One upload is made to each server returned by the
+                                            ' package's dynamic lookup. User, password and path get
                                             ' key substitution first.
                                             sFTPFileList &= s & "|"
 2160:
                                         Next
 
-2161:                                   oFtpTask.FTPUpload(dir_srv, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type)
+2161:                                   oFtpTask.FTPUpload(p, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type)
 
                                         nSuccess = True
 2170:

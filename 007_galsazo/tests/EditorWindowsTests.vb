@@ -134,6 +134,23 @@ Partial Public Class GalsazoTests
     End Sub
 
     <Fact>
+    Public Sub CopiedBurstingReportLinksEachGroupToTheCopyOfItsOwnDestinationAndKeepsItsTableLogins()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName) VALUES (503, 500, 0, 0, 'Disk', 'East')")
+        ' The groups stand in another order than their destinations, and one group's destination is gone.
+        Sql("INSERT INTO BurstAttr (BurstID, ReportID, DestinationID, GroupValue, GroupColumn) VALUES (505, 500, 503, 'East', 'Region'), " &
+            "(506, 500, 502, 'Out', 'Region'), (507, 500, 509, 'West', 'Region')")
+        Sql("INSERT INTO ReportTable (RptTableID, ReportID, tablename) VALUES (508, 500, 'Orders')")
+        StartAsMainDoes()
+
+        Dim copy As Integer = New clsMarsReport().CopyReport(500, 0, True)
+
+        Assert.Equal(2L, Sql("SELECT COUNT(*) FROM BurstAttr b INNER JOIN DestinationAttr d ON b.DestinationID = d.DestinationID " &
+                             "WHERE b.ReportID = @p0 AND d.ReportID = @p0 AND d.DestinationName = b.GroupValue", copy))
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM ReportTable WHERE ReportID = @p0 AND tablename = 'Orders'", copy))
+    End Sub
+
+    <Fact>
     Public Sub PreviewOfAReportThatUsesItsSavedDataSetsNoParameters()
         File.WriteAllText(report, "Title=Sales" & vbLf & "Parameter=Region;String;North|South" & vbLf)
         AddDiskSchedule(Now.AddDays(1))
