@@ -209,8 +209,8 @@ Public Class frmAddContact
 
                 ' Two ways to rename references. With gConType "DAT", each DestinationAttr row is
                 ' read and rewritten in code; otherwise one server-side REPLACE per column updates
-                ' all rows. Both look for the old name followed by ">", so renaming "Sales" to
-                ' "Team" turns "Sales>" into "Team>" but leaves a bare "Sales" alone.
+                ' all rows. Both look for the whole reference, so renaming "Sales" to "Team" turns
+                ' "<[a]Sales>" into "<[a]Team>" but leaves "<[a]East Sales>" and a bare "Sales" alone.
                 If gConType = "DAT" Then
                     SQL = "SELECT DestinationID,SendTo,Cc,Bcc FROM DestinationAttr"
 
@@ -224,9 +224,9 @@ Public Class frmAddContact
 
                             ' Every row is rewritten, including rows that contain no reference to
                             ' the old name.
-                            SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(oRs("sendto").Value).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
-                            "Cc = '" & SQLPrepare(oRs("cc").Value).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
-                            "Bcc = '" & SQLPrepare(oRs("bcc").Value).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'" & _
+                            SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(IsNull(oRs("sendto").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
+                            "Cc = '" & SQLPrepare(IsNull(oRs("cc").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
+                            "Bcc = '" & SQLPrepare(IsNull(oRs("bcc").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'" & _
                             " WHERE DestinationID =" & nDestID
 
                             clsMarsData.WriteData(SQL, True, False)
@@ -236,17 +236,17 @@ Public Class frmAddContact
                         oRs.Close()
                     End If
                 Else
-                    ' The column is cast to VARCHAR(1000) before REPLACE, and with no WHERE clause
+                    ' The column is cast to VARCHAR(8000) before REPLACE, and with no WHERE clause
                     ' the statement rewrites every row.
-                    SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
 
                     clsMarsData.WriteData(SQL, True, False)
 
-                    SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
 
                     clsMarsData.WriteData(SQL, True, False)
 
-                    SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
 
                     clsMarsData.WriteData(SQL, True, False)
                 End If
@@ -318,8 +318,8 @@ Public Class frmAddContact
 
         clsMarsData.WriteData(SQL, True, False)
 
-        ' Same two paths as in EditGroup; here the DAT path also turns Null recipient columns into
-        ' "" before replacing.
+        ' Same two paths as in EditGroup; both DAT paths turn Null recipient columns into "" before
+        ' replacing.
         If gConType = "DAT" Then
             SQL = "SELECT DestinationID,SendTo,Cc,Bcc FROM DestinationAttr"
 
@@ -341,9 +341,9 @@ Public Class frmAddContact
                     sCc = IsNull(oRs("cc").Value, "")
                     sBcc = IsNull(oRs("bcc").Value, "")
 
-                    SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(sTo).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
-                    "Cc = '" & SQLPrepare(sCc).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
-                    "Bcc = '" & SQLPrepare(sBcc).Replace(sOld & ">", MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'" & _
+                    SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(sTo).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
+                    "Cc = '" & SQLPrepare(sCc).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
+                    "Bcc = '" & SQLPrepare(sBcc).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'" & _
                     " WHERE DestinationID =" & nDestID
 
                     clsMarsData.WriteData(SQL, True, False)
@@ -353,15 +353,15 @@ Public Class frmAddContact
                 oRs.Close()
             End If
         Else
-            SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
 
             clsMarsData.WriteData(SQL, True, False)
 
-            SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
 
             clsMarsData.WriteData(SQL, True, False)
 
-            SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(1000)),'" & MarsCommon.SQLPrepare(sOld) & ">','" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
 
             clsMarsData.WriteData(SQL, True, False)
         End If

@@ -150,7 +150,7 @@ Public Class frmParameters
                 sParName(Index) = oRpt.ParameterFields(ParID).ParameterFieldName
 
 
-                ' Any value wrapped in square brackets, [BRILETECNull] included, jumps to skip. Nothing
+                ' Any value wrapped in square brackets, [CRDNull] included, jumps to skip. Nothing
                 ' is added for that parameter and its sParType entry keeps its previous value.
                 If sParValue(Index).StartsWith("[") And sParValue(Index).EndsWith("]") Then GoTo skip
                 ' Values beginning with <[e] are also left out of the report and keep their old
@@ -473,13 +473,12 @@ skip:
                 Catch : End Try
 
                 ' The key comes from CreateDataID and text columns go through SQLPrepare. ParType
-                ' is inserted unquoted. ParNull is the single Null checkbox as 1 or 0, so every
-                ' row gets the same flag.
+                ' is inserted unquoted. ParNull is 1 for a parameter set as Null, else 0.
                 sValues = clsMarsData.CreateDataID("", "") & "," & _
                 nReportID & ",'" & _
                 SQLPrepare(sParName(I)) & "','" & _
                 SQLPrepare(sParValue(I)) & "'," & _
-                sParType(I) & "," & Convert.ToInt32(chkNull.Checked)
+                sParType(I) & "," & Convert.ToInt32(LCase(sParValue(I)) = "[crdnull]")
 
                 SQL = "INSERT INTO ReportParameter (" & _
                 sFields & ") VALUES(" & _
@@ -568,7 +567,7 @@ skip:
             SQLPrepare(sSubName) & "','" & _
             SQLPrepare(sParName(I)) & "','" & _
             SQLPrepare(sParValue(I)) & "'," & _
-            sParType(I) & "," & Convert.ToInt32(chkNull.Checked)
+            sParType(I) & "," & Convert.ToInt32(LCase(sParValue(I)) = "[crdnull]")
 
             SQL = "INSERT INTO SubReportParameters (" & _
             sFields & ") VALUES(" & _
@@ -653,9 +652,11 @@ skip:
                 ' "]".
                 If txtValue.Text.StartsWith("[") = False And txtValue.Text.EndsWith("]") = False Then txtValue.Enabled = True
 
-                If txtValue.Text.ToLower = "[crdnull]" Then
-                    chkNull.Checked = True
-                End If
+                ' The Null box follows this parameter's stored value. Unticking it clears the box,
+                ' and through TextChanged this parameter's value, so the value is put back.
+                Dim sValue As String = sParValue(Index)
+                chkNull.Checked = (LCase(sValue) = "[crdnull]")
+                sParValue(Index) = sValue
 
                 ' A multi-valued field shows the list panel, rebuilt from the stored "|"-joined
                 ' text.
@@ -926,7 +927,7 @@ skip:
                 ToolTip1.SetToolTip(txtValue, "This value is for the key parameter. It can only be modified by going to the appropriate screen")
 
                 ' Ticking chkNull here runs its handler, which disables the box and rewrites the
-                ' same [BRILETECNull] text.
+                ' same [CRDNull] text.
                 If txtValue.Text.ToLower = "[crdnull]" Then
                     chkNull.Checked = True
                 End If
@@ -1124,14 +1125,14 @@ skip:
     End Sub
 
     ''' <summary>
-    ''' Ticking writes [BRILETECNull] into the box, which TextChanged stores and locks as a bracketed
+    ''' Ticking writes [CRDNull] into the box, which TextChanged stores and locks as a bracketed
     ''' value. Unticking clears the box, and TextChanged then re-enables it.
     ''' </summary>
     Private Sub chkNull_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNull.CheckedChanged
         txtValue.Enabled = Not chkNull.Checked
 
         If chkNull.Checked = True Then
-            txtValue.Text = "[BRILETECNull]"
+            txtValue.Text = "[CRDNull]"
         Else
             txtValue.Text = ""
         End If

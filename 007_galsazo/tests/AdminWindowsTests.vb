@@ -5,8 +5,8 @@ Imports Mono.Data.Sqlite
 Imports Xunit
 
 ''' <summary>
-''' The editor's administration windows: the schedule export wizard, the ODBC login editor and the
-''' user group editor.
+''' The editor's administration windows: the schedule export wizard, the ODBC login editor, the
+''' user group editor and the address book.
 ''' </summary>
 Partial Public Class GalsazoTests
     ''' <summary>
@@ -101,5 +101,27 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("Sales", CStr(Sql("SELECT GroupName FROM GroupAttr WHERE GroupID = 700")))
         Assert.Equal("Edited as Sales", CStr(Sql("SELECT GroupDesc FROM GroupAttr WHERE GroupID = 700")))
+    End Sub
+
+    ''' <summary>
+    ''' Address book, a group renamed: each schedule that sends to it sends to the new name, also
+    ''' where its Cc is empty, and a longer name that ends in the old one stays as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub AddressBookGroupRenamedInEveryScheduleThatSendsToIt()
+        StartAsMainDoes()
+        Sql("INSERT INTO ContactAttr (ContactID, ContactName, ContactType) VALUES (700, 'Sales', 'group'), (702, 'East Sales', 'group')")
+        Sql("INSERT INTO ContactDetail (DetailID, ContactID, EmailAddress) VALUES (701, 700, 'sales@example.com')")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, SendTo) VALUES (703, 500, 0, 0, 'Email', '<[a]East Sales>;<[a]Sales>;')")
+        ' The user's part: the new name, OK, and OK on the message that follows.
+        WhenShown(Of frmAddContact)(Sub(f)
+                                        f.txtGroupName.Text = "Team"
+                                        WhenShown(Of Form)(Sub(m) m.Close(), GetType(frmAddContact).Assembly.GetName().Name)
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Call New frmAddContact With {.isEdit = True}.EditGroup(700)
+
+        Assert.Equal("<[a]East Sales>;<[a]Team>;", CStr(Sql("SELECT SendTo FROM DestinationAttr WHERE DestinationID = 703")))
     End Sub
 End Class

@@ -53,4 +53,34 @@ Partial Public Class GalsazoTests
         Assert.Equal(1L, Sql("SELECT PackOrderID FROM ReportAttr WHERE ReportID = 803"))
         Assert.Equal(3L, Sql("SELECT PackOrderID FROM ReportAttr WHERE ReportID = 802"))
     End Sub
+
+    ''' <summary>
+    ''' A schedule's parameters: one set as Null, then another chosen, which shows and keeps its own
+    ''' value, and only the first is saved as Null.
+    ''' </summary>
+    <Fact>
+    Public Sub ParameterSetAsNullStaysWithThatParameter()
+        IO.File.WriteAllText(report, "Title=Sales" & vbLf & "Parameter=Region;String" & vbLf & "Parameter=Year;Number" & vbLf)
+        StartAsMainDoes()
+        _CreateCrystal()
+        Dim yearShownNull As Boolean = True
+        ' The user's part: Region, Set as Null, then Year, then OK.
+        WhenShown(Of frmParameters)(Sub(f)
+                                        f.lsvParameters.Items(0).Selected = True
+                                        f.chkNull.Checked = True
+                                        f.lsvParameters.Items(0).Selected = False
+                                        f.lsvParameters.Items(1).Selected = True
+                                        yearShownNull = f.chkNull.Checked
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Using f As New frmParameters With {.oRpt = oApp.OpenReport(report), .sParName = {"Region", "Year"}, .sParValue = {"North", "2024"},
+                                           .sParType = {"0", "0"}, .sParValue2 = {"", ""}}
+            f.SetParameters(500)
+        End Using
+
+        Assert.False(yearShownNull)
+        Assert.Equal("Region:1,Year=2024:0", CStr(Sql("SELECT group_concat(ParName || CASE WHEN ParNull = 1 THEN '' ELSE '=' || ParValue END || ':' || ParNull) " &
+                                                      "FROM (SELECT * FROM ReportParameter WHERE ReportID = 500 ORDER BY ParID)")))
+    End Sub
 End Class

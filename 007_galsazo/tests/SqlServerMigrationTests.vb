@@ -157,4 +157,37 @@ Partial Public Class GalsazoTests
 
         Assert.Equal("zeta", shown)
     End Sub
+
+    ''' <summary>
+    ''' Address book on the DSN, a contact renamed: a long recipient list that names it keeps all its
+    ''' addresses, and a longer name that ends in the old one stays as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub ContactRenamedOnTheDsnKeepsLongRecipientListsWhole()
+        StartAsMainDoes()
+        Sql("INSERT INTO ContactAttr (ContactID, ContactName, ContactType) VALUES (700, 'Sales', 'contact')")
+        Sql("INSERT INTO ContactDetail (DetailID, ContactID, EmailAddress) VALUES (701, 700, 'sales@example.com')")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, Cc, Bcc) VALUES (703, 500, 0, 0, 'Email', '', '')")
+        MigrateToDsn()
+        ' The list, on a SendTo column as wide as a memo field's on SQL Server.
+        Dim clerks As String = String.Join(";", Enumerable.Range(1, 60).Select(Function(i) "clerk" & i & "@example.com"))
+        Dim con As New ADODB.Connection
+        con.Open(Dsn, "", "")
+        con.Execute("ALTER TABLE DestinationAttr MODIFY SendTo TEXT")
+        con.Execute("UPDATE DestinationAttr SET SendTo = '<[a]East Sales>;<[a]Sales>;" & clerks & "' WHERE DestinationID = 703")
+        con.Close()
+        gConType = "ODBC"
+        sCon = clsMarsUI.MainUI.ReadRegistry("ConString", "")
+        clsMarsData.DataItem.OpenMainDataConnection()
+        ' The user's part: the new name, OK, and OK on the message that follows.
+        WhenShown(Of frmAddContact)(Sub(f)
+                                        f.txtName.Text = "Team"
+                                        WhenShown(Of Form)(Sub(m) m.Close(), GetType(frmAddContact).Assembly.GetName().Name)
+                                        f.cmdOK.PerformClick()
+                                    End Sub)
+
+        Call New frmAddContact With {.isEdit = True}.EditContact(700)
+
+        Assert.Equal("<[a]East Sales>;<[a]Team>;" & clerks, CStr(DsnValue("SELECT SendTo FROM DestinationAttr WHERE DestinationID = 703")))
+    End Sub
 End Class
