@@ -38,6 +38,11 @@ Public Class frmExportWizard
     ''' row.
     ''' </summary>
     Dim nParent As Integer
+    ''' <summary>
+    ''' The rows that _ExportRecord has written for the schedule being exported, each as the DELETE
+    ''' that matches its integer columns (its own ID among them) to the values written.
+    ''' </summary>
+    Dim sWritten As New List(Of String)
 
     Private Sub frmExportWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormatForWinXP(Me)
@@ -262,8 +267,7 @@ Public Class frmExportWizard
     ''' <summary>
     ''' Upgrades the destination schema, then finds, for each selected schedule, every destination
     ''' table that holds that schedule's key column. It copies rows table by table, and on the first
-    ''' failure removes that schedule's rows from all of those tables before moving to the next
-    ''' schedule.
+    ''' failure removes the rows it wrote for that schedule before moving to the next schedule.
     ''' </summary>
     Private Sub cmdFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFinish.Click
         Dim oData As New clsMarsData
@@ -327,10 +331,11 @@ Public Class frmExportWizard
             End Select
 
             ' nCount restarts for each schedule, and ReDim Preserve sAllTables(nCount) resizes the
-            ' array to each new count. sAllTables is emptied here, so each schedule starts with no
-            ' tables.
+            ' array to each new count. sAllTables and sWritten are emptied here, so each schedule
+            ' starts with no tables and no rows written.
             nCount = 0
             sAllTables = New String() {}
+            sWritten.Clear()
 
             'populate the tables that must be deleted
             'based on the schedule the user has chosen to export
@@ -388,10 +393,10 @@ Public Class frmExportWizard
                     'this means a record to be exported failed to export
                     'so let's delete whatever we have already exported for this schedule
                     '====================================================================
-                    Me._DeleteRecords(sAllTables, nID, KeyColumn)
+                    Me._DeleteRecords()
 
-                    ' The deletion above covers every collected table, including ones this loop
-                    ' had not yet reached.
+                    ' The deletion above removes only the rows written for this schedule, so rows
+                    ' that the destination held under the same ID stay.
                     failed = True
                     ' failedAll grows by one name per failed schedule, and i is its next free
                     ' index.
@@ -433,9 +438,9 @@ Public Class frmExportWizard
 
     ''' <summary>
     ''' On Error Resume Next lets a failed open or delete fall through to the next statement, so
-    ''' clean-up still tries every table in the list.
+    ''' clean-up still tries every row in sWritten.
     ''' </summary>
-    Private Sub _DeleteRecords(ByVal sTables() As String, ByVal nID As Integer, ByVal KeyColumn As String)
+    Private Sub _DeleteRecords()
         On Error Resume Next
 
         Dim srecord As String
@@ -448,11 +453,8 @@ Public Class frmExportWizard
             Me.UcDSN.txtPassword.Text)
         End If
 
-        For Each srecord In sTables
-            ' Rows are matched by key column equal to the schedule's numeric ID, the same
-            ' condition _ExportRecord copies by.
-            oCon.Execute("DELETE FROM " & srecord & _
-            " WHERE " & KeyColumn & " = " & nID)
+        For Each srecord In sWritten
+            oCon.Execute(srecord)
         Next
 
         oCon.Close()
@@ -461,10 +463,10 @@ Public Class frmExportWizard
 
     ''' <summary>
     ''' Returns True when the rows were written or there was nothing to copy, and False when any
-    ''' step throws, which makes cmdFinish remove the schedule's rows.
+    ''' step throws, which makes cmdFinish remove the rows written for the schedule.
     ''' </summary>
     Private Function _ExportRecord(ByVal nID As Integer, ByVal sTable As String, ByVal KeyColumn As String) As Boolean
-        Dim sCols, sVals As String
+        Dim sCols, sVals, sKeys As String
 
         Dim oRs As New ADODB.Recordset
         Dim oCon As New ADODB.Connection
@@ -499,6 +501,7 @@ Public Class frmExportWizard
                 Do While oRs.EOF = False
                 sCols = Nothing
                 sVals = Nothing
+                sKeys = Nothing
                 ' Each field adds a bracketed name to sCols and a literal at the same position in
                 ' sVals, which keeps the two lists aligned.
                 For Each ofld As ADODB.Field In oRs.Fields
@@ -511,10 +514,12 @@ Public Class frmExportWizard
                             ' folder chosen in step 2 rather than keeping the source folder's ID.
                             If ofld.Name.ToLower = "parent" Then
                                 sVals &= Me.nParent & ","
+                                sKeys &= " AND [" & ofld.Name & "] = " & Me.nParent
                             Else
                                 ' A null integer becomes 0, a null date becomes the current time
                                 ' and any other null becomes an empty string.
                                 sVals &= IsNull(ofld.Value, 0) & ","
+                                sKeys &= " AND [" & ofld.Name & "] = " & IsNull(ofld.Value, 0)
                             End If
                         Case ADODB.DataTypeEnum.adDate, ADODB.DataTypeEnum.adDBTimeStamp
                             sVals &= "'" & ConDateTime(IsNull(ofld.Value, Now)) & "',"
@@ -530,6 +535,7 @@ Public Class frmExportWizard
                 sVals = sVals.Substring(0, sVals.Length - 1)
 
                 oCon.Execute("INSERT INTO " & sTable & "(" & sCols & ") VALUES (" & sVals & ")")
+                sWritten.Add("DELETE FROM " & sTable & " WHERE" & sKeys.Substring(4))
                 oRs.MoveNext()
                 Loop
 

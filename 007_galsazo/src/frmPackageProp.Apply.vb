@@ -81,6 +81,7 @@ Partial Public Class frmPackageProp
         Dim assume As String
         Dim d As Double = 0
         Dim ErrMsg As String = ""
+        Dim bSaved As Boolean = True
 
         If txtName.Text = "" Then
             ep.SetError(txtName, "Please enter a name for the package")
@@ -188,7 +189,7 @@ Partial Public Class frmPackageProp
 
         SQL &= sPackCond
 
-        clsMarsData.WriteData(SQL, True, False)
+        bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
 
         With ucUpdate
             If .chkRepeat.Checked = True Then d = CDbl(.cmbRpt.Text)
@@ -218,13 +219,13 @@ Partial Public Class frmPackageProp
 
             SQL &= sPackCond
 
-            clsMarsData.WriteData(SQL, True, False)
+            bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
         End With
 
         '~~~~~~~
         'saving the Blank report alert
         '~~~~~~~
-        clsMarsData.WriteData("DELETE FROM BlankReportAlert WHERE PackID = " & txtID.Text, True, False)
+        bSaved = clsMarsData.WriteData("DELETE FROM BlankReportAlert WHERE PackID = " & txtID.Text, True, False) And bSaved
 
         If UcBlank.chkBlankReport.Checked = True Then
             Dim sAlertType As String
@@ -246,7 +247,7 @@ Partial Public Class frmPackageProp
                 txtID.Text & "," & _
                 "'" & SQLPrepare(UcBlank.txtSubject.Text) & "'" & ")"
 
-            clsMarsData.WriteData(SQL, True, False)
+            bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
         End If
 
         '~~~~~~~~~~~~~
@@ -263,7 +264,7 @@ Partial Public Class frmPackageProp
 
         SQL = "UPDATE DynamicAttr SET KeyParameter ='" & SQLPrepare(cmbKey.Text) & "' WHERE PackID =" & txtID.Text
 
-        clsMarsData.WriteData(SQL, True, False)
+        bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
 
         If Value <> "<Advanced>" Then
             Dim sVal As String = "SELECT DISTINCT " & cmbTable.Text & "." & cmbValue.Text & " FROM " & cmbTable.Text
@@ -274,7 +275,7 @@ Partial Public Class frmPackageProp
                         "ConString ='" & SQLPrepare(UcDSN.cmbDSN.Text & "|" & UcDSN.txtUserID.Text & "|" & UcDSN.txtPassword.Text & "|") & "'," & _
                         "ValueColumn ='" & SQLPrepare(Value) & "' WHERE PackID =" & txtID.Text
 
-            clsMarsData.WriteData(SQL, True, False)
+            bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
         End If
 
         With UcDSN
@@ -285,12 +286,12 @@ Partial Public Class frmPackageProp
 
         For Each l As ListViewItem In lsvReports.Items
             SQL = "UPDATE PackagedReportAttr SET Status =" & Convert.ToInt32(l.Checked) & " WHERE ReportID = " & l.Tag
-            clsMarsData.WriteData(SQL, True, False)
+            bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
         Next
 
         If chkSnapshots.Checked = True Then
             'DELETE ANY Existing snapshots for this schedule
-            clsMarsData.WriteData("DELETE FROM ReportSnapshots WHERE PackID =" & txtID.Text, True, False)
+            bSaved = clsMarsData.WriteData("DELETE FROM ReportSnapshots WHERE PackID =" & txtID.Text, True, False) And bSaved
 
             SQL = "INSERT INTO ReportSnapshots (SnapID,PackID,KeepSnap) "
 
@@ -298,9 +299,9 @@ Partial Public Class frmPackageProp
             txtID.Text & "," & _
             txtSnapshots.Value & ")"
 
-            clsMarsData.WriteData(SQL, True, False)
+            bSaved = clsMarsData.WriteData(SQL, True, False) And bSaved
         Else
-            clsMarsData.WriteData("DELETE FROM ReportSnapshots WHERE PackID =" & txtID.Text, True, False)
+            bSaved = clsMarsData.WriteData("DELETE FROM ReportSnapshots WHERE PackID =" & txtID.Text, True, False) And bSaved
 
             Dim oData As ADODB.Recordset
 
@@ -315,14 +316,14 @@ Partial Public Class frmPackageProp
                 oData.Close()
             End If
 
-            clsMarsData.WriteData("DELETE FROM SnapshotsAttr WHERE PackID =" & txtID.Text, True, False)
+            bSaved = clsMarsData.WriteData("DELETE FROM SnapshotsAttr WHERE PackID =" & txtID.Text, True, False) And bSaved
 
         End If
 
-        cmdApply.Enabled = False
+        cmdApply.Enabled = Not bSaved
 
         _LoadReports()
-        OkayToClose = True
+        OkayToClose = bSaved
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

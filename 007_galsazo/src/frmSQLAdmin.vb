@@ -336,6 +336,7 @@ MethodBase.GetCurrentMethod.Name, _GetLineNumber(ex.StackTrace))
         Dim sName As String
         Dim oRs As Recordset
         Dim UI As New clsMarsUI
+        Dim bRowsOK As Boolean = True
 
         If sCon.Length = 0 Then
             oData.GetTables(oCmb, UcDSN.cmbDSN.Text, UcDSN.txtUserID.Text, UcDSN.txtPassword.Text)
@@ -408,6 +409,7 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
                         oConnection.Execute(sCmd)
                     Catch ex As Exception
                         Console.WriteLine(ex.Message)
+                        bRowsOK = False
                     End Try
 
                     oRs.MoveNext()
@@ -421,7 +423,7 @@ oRs(fCount).Type = ADODB.DataTypeEnum.adVarNumeric Then
 
         UI.BusyProgress(0, "Ready", True)
 
-        Return True
+        Return bRowsOK
     End Function
 
     Private Sub cmdGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGo.Click

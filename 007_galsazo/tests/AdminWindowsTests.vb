@@ -11,7 +11,8 @@ Imports Xunit
 Partial Public Class GalsazoTests
     ''' <summary>
     ''' Tools → Export Schedules: a report with two destinations goes to another system file, into
-    ''' the second of two folders named alike there.
+    ''' the second of two folders named alike there. Exported there again, it clashes with the
+    ''' schedule that system holds under its ID: the rows written go, and that schedule stays whole.
     ''' </summary>
     <Fact>
     Public Sub ExportWizardCopiesEveryRowIntoTheFolderChosen()
@@ -30,24 +31,32 @@ Partial Public Class GalsazoTests
         gUser = "admin"
         gRole = "Administrator"
 
-        Dim wiz As New frmExportWizard
-        wiz.Show()
-        Try
-            ' The user's part: the schedule, the destination system and its second Daily folder, Finish.
-            wiz.tvFolders.SelectedNode = wiz.tvFolders.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).
-                SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Daily Sales")
-            wiz.cmdAdd.PerformClick()
-            wiz.cmdNext.PerformClick()
-            wiz.optDat.Checked = True
-            wiz.txtDatPath.Text = remote & Path.DirectorySeparatorChar
-            wiz.cmdTest.PerformClick()
-            wiz.cmbFolders.SelectedIndex = wiz.cmbFolders.Items.Cast(Of Object).ToList().LastIndexOf("Daily")
-            wiz.cmdNext.PerformClick()
-            WhenShown(Of Form)(Sub(f) f.Close(), GetType(frmExportWizard).Assembly.GetName().Name)
-            wiz.cmdFinish.PerformClick()
-        Finally
-            wiz.Dispose()
-        End Try
+        For round As Integer = 1 To 2
+            Dim wiz As New frmExportWizard
+            wiz.Show()
+            Try
+                ' The user's part: the schedule, the destination system and its second Daily folder, Finish.
+                wiz.tvFolders.SelectedNode = wiz.tvFolders.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).
+                    SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Daily Sales")
+                wiz.cmdAdd.PerformClick()
+                wiz.cmdNext.PerformClick()
+                wiz.optDat.Checked = True
+                wiz.txtDatPath.Text = remote & Path.DirectorySeparatorChar
+                wiz.cmdTest.PerformClick()
+                wiz.cmbFolders.SelectedIndex = wiz.cmbFolders.Items.Cast(Of Object).ToList().LastIndexOf("Daily")
+                wiz.cmdNext.PerformClick()
+                WhenShown(Of Form)(Sub(f) f.Close(), GetType(frmExportWizard).Assembly.GetName().Name)
+                wiz.cmdFinish.PerformClick()
+            Finally
+                wiz.Dispose()
+            End Try
+            ' The copy and its two destinations there become that system's own schedule, the
+            ' destinations under IDs of their own.
+            Using con As New SqliteConnection("Data Source=" & Path.Combine(remote, "crdlive.dat"))
+                con.Open()
+                Assert.Equal(2, New SqliteCommand("UPDATE DestinationAttr SET DestinationID = DestinationID + 400", con).ExecuteNonQuery())
+            End Using
+        Next
 
         Using con As New SqliteConnection("Data Source=" & Path.Combine(remote, "crdlive.dat"))
             con.Open()
