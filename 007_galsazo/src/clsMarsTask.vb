@@ -704,7 +704,11 @@ Public Class clsMarsTask
 
                 End If
                 oRs.Close()
-            Catch : End Try
+            Catch
+                ' Protection asked for and not applied fails the task, so the PDF isn't passed on
+                ' unprotected as if it were done.
+                Throw
+            End Try
         End If
 
     End Sub

@@ -78,9 +78,10 @@ Partial Public Class ucXLConv
         Dim lRet As Long
 
         XLConv.Key = "YOUR-XLSCONVERTERX-KEY"
-        ' The sheet is placed after the existing sheets under its new name, and the result code is
-        ' not checked.
+        ' The sheet is placed after the existing sheets under its new name; a failed copy raises
+        ' the converter's error, so no merge short of a sheet is passed on.
         lRet = XLConv.CopySheet(sFile, sSheetName, sOuputFile, sNewName, "", "lastlast", 0)
+        If lRet <> 0 Then Throw New Exception(XLConv.ErrorString)
 
     End Sub
 

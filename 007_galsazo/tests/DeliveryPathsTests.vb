@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Delivery on this platform's paths: a Disk destination's new folder and its PDF options, the fax
-''' format, the Move Folder task and the command-line backup.
+''' format, the Move Folder and Merge PDF tasks and the command-line backup.
 ''' </summary>
 Partial Public Class GalsazoTests
 
@@ -51,6 +51,31 @@ Partial Public Class GalsazoTests
         Assert.True(New clsMarsTask().ProcessTasks(701, "NONE"), gErrorDesc)
         Assert.True(Directory.Exists(Path.Combine(outDir, "dst", "src", "inner")))
         Assert.True(Directory.Exists(Path.Combine(outDir, "dst", "src2")))
+    End Sub
+
+    <Fact>
+    Public Sub MergePdfTaskThatCannotProtectTheMergedFileFails()
+        StartAsMainDoes()
+        ' The merge's work folder, as a schedule's run leaves it.
+        Directory.CreateDirectory(clsMarsReport.m_OutputFolder)
+        For Each name As String In {"a.pdf", "b.pdf"}
+            Using doc As New PdfSharp.Pdf.PdfDocument()
+                doc.AddPage()
+                doc.Save(Path.Combine(outDir, name))
+            End Using
+        Next
+        Dim merged As String = Path.Combine(outDir, "merged.pdf")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, ProgramPath, FileList, ReplaceFiles, OrderID) VALUES (705, 701, 'MergePDF', 'Merge', @p0, @p1, 1, 1)",
+            merged, Path.Combine(outDir, "a.pdf") & "|" & Path.Combine(outDir, "b.pdf") & "|")
+        ' Security ticked as the task's window stores it, with no password, which the PDF toolkit
+        ' here can't protect a file with.
+        Sql("INSERT INTO TaskOptions (OptionID, TaskID, PDFPassword, PDFWaterMark, UserPassword, CanPrint, CanCopy, CanEdit, CanNotes, CanFill, CanAccess, " &
+            "CanAssemble, CanPrintFull, PDFSecurity, InfoTitle, InfoAuthor, InfoSubject, InfoKeyWords, InfoCreated, InfoProducer) " &
+            "VALUES (706, 705, @p0, '', @p0, 1, 0, 0, 0, 0, 1, 0, 1, 1, '', '', '', '', '2026-01-01 00:00:00', '')", _EncryptDBValue(""))
+
+        Dim done As Boolean = New clsMarsTask().ProcessTasks(701, "NONE")
+
+        Assert.True(Not done OrElse File.ReadAllText(merged).Contains("/Encrypt"), "done, with the merged PDF unprotected")
     End Sub
 
     <Fact>

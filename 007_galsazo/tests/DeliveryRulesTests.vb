@@ -285,16 +285,22 @@ Partial Public Class GalsazoTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub PackageMergedIntoOneBookHoldsEachReportsSheet()
-        ' A package of two Excel reports, merged into one book on disk in out/, as the package
-        ' wizard and its report window write it.
+    ''' <summary>
+    ''' Package 600, "Merged Book": its two Excel reports merged into one book on disk in out/, as the
+    ''' package wizard and its report window write it.
+    ''' </summary>
+    Private Sub AddMergedBookPackage()
         Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, AssumeFail, CheckBlank, Owner, FailOnOne, MergePDF, MergeXL, MergePDFName, " &
             "MergeXLName, DateTimeStamp, StampFormat, Dynamic, AdjustPackageStamp) VALUES (600, 'Merged Book', 1, 0, 0, 0, 'BRILETECAdmin', 0, 0, 1, '', 'Merged Book', 0, '', 0, 0)")
         Sql("INSERT INTO ScheduleAttr (ScheduleID, PackID, ReportID, AutoID, SmartID, Frequency, Status) VALUES (601, 600, 0, 0, 0, 'Daily', 1)")
         Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, OutputPath, IncludeAttach, EnabledStatus, " &
             "DestOrderID, Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'Disk', 'Out', @p0, 1, 1, 0, 0, 0, 0, 0, 0)", outDir & "/")
         AddPackagedSalesAndStock(report, "MS Excel 97-2000 (*.xls)")
+    End Sub
+
+    <Fact>
+    Public Sub PackageMergedIntoOneBookHoldsEachReportsSheet()
+        AddMergedBookPackage()
 
         RunEngine("""-p schedulename=Merged Book""")
 
@@ -302,6 +308,18 @@ Partial Public Class GalsazoTests
             Dim titles = Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetAt(i).GetRow(0).GetCell(1).StringCellValue)
             Assert.Equal({"Sales", "Stock"}, titles)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub PackageMergeThatCannotCopyASheetDeliversNoBook()
+        AddMergedBookPackage()
+        ' Stock's sheet takes its report's title, and "[" is no character of a sheet's name.
+        Sql("UPDATE ReportAttr SET ReportTitle = '605:Stock [North]' WHERE ReportID = 605")
+
+        RunEngine("""-p schedulename=Merged Book""")
+
+        Assert.False(File.Exists(Path.Combine(outDir, "Merged Book.xls")))
+        Assert.Contains("Stock [North]", ErrorLog())
     End Sub
 
     <Fact>
