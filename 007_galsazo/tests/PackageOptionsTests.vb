@@ -29,6 +29,8 @@ Partial Public Class GalsazoTests
     <Fact>
     Public Sub PackageEditorStaysOpenWhenItsSaveFails()
         StartAsMainDoes()
+        ' The package editor here without the main window, which an earlier test may have closed.
+        oMain = Nothing
         AddDiskSchedule(Now.AddDays(1))
         Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Owner, Retry, AssumeFail, CheckBlank, FailOnOne) VALUES (520, 'Regions', 1, 'BRILETECAdmin', 0, 0, 0, 0)")
         Sql("UPDATE ScheduleAttr SET ReportID = 0, PackID = 520, RepeatInterval = '0'")
