@@ -31,6 +31,9 @@ Partial Public Class GalsazoTests
         StartAsMainDoes()
         ' The package editor here without the main window, which an earlier test may have closed.
         oMain = Nothing
+        ' As in the editor, the refused write shows the error window, which the user closes.
+        gVisible = True
+        WhenShown(Of frmError)(Sub(f) f.Close())
         AddDiskSchedule(Now.AddDays(1))
         Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Owner, Retry, AssumeFail, CheckBlank, FailOnOne) VALUES (520, 'Regions', 1, 'BRILETECAdmin', 0, 0, 0, 0)")
         Sql("UPDATE ScheduleAttr SET ReportID = 0, PackID = 520, RepeatInterval = '0'")
@@ -47,6 +50,7 @@ Partial Public Class GalsazoTests
                                      End Sub)
 
         Call New frmPackageProp().EditPackage(520)
+        gVisible = False
 
         Assert.False(closed, ErrorLog())
     End Sub
