@@ -211,6 +211,9 @@ Public Class frmAddContact
                 ' read and rewritten in code; otherwise one server-side REPLACE per column updates
                 ' all rows. Both look for the whole reference, so renaming "Sales" to "Team" turns
                 ' "<[a]Sales>" into "<[a]Team>" but leaves "<[a]East Sales>" and a bare "Sales" alone.
+                Dim sOldRef As String = "<[a]" & MarsCommon.SQLPrepare(sOld) & ">"
+                Dim sNewRef As String = "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">"
+
                 If gConType = "DAT" Then
                     SQL = "SELECT DestinationID,SendTo,Cc,Bcc FROM DestinationAttr"
 
@@ -224,9 +227,9 @@ Public Class frmAddContact
 
                             ' Every row is rewritten, including rows that contain no reference to
                             ' the old name.
-                            SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(IsNull(oRs("sendto").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
-                            "Cc = '" & SQLPrepare(IsNull(oRs("cc").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'," & _
-                            "Bcc = '" & SQLPrepare(IsNull(oRs("bcc").Value, "")).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">") & "'" & _
+                            SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(IsNull(oRs("sendto").Value, "")).Replace(sOldRef, sNewRef) & "'," & _
+                            "Cc = '" & SQLPrepare(IsNull(oRs("cc").Value, "")).Replace(sOldRef, sNewRef) & "'," & _
+                            "Bcc = '" & SQLPrepare(IsNull(oRs("bcc").Value, "")).Replace(sOldRef, sNewRef) & "'" & _
                             " WHERE DestinationID =" & nDestID
 
                             clsMarsData.WriteData(SQL, True, False)
@@ -238,15 +241,15 @@ Public Class frmAddContact
                 Else
                     ' The column is cast to VARCHAR(8000) before REPLACE, and with no WHERE clause
                     ' the statement rewrites every row.
-                    SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
                     clsMarsData.WriteData(SQL, True, False)
 
-                    SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
                     clsMarsData.WriteData(SQL, True, False)
 
-                    SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtGroupName.Text) & ">')"
+                    SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
                     clsMarsData.WriteData(SQL, True, False)
                 End If
@@ -320,6 +323,9 @@ Public Class frmAddContact
 
         ' Same two paths as in EditGroup; both DAT paths turn Null recipient columns into "" before
         ' replacing.
+        Dim sOldRef As String = "<[a]" & MarsCommon.SQLPrepare(sOld) & ">"
+        Dim sNewRef As String = "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">"
+
         If gConType = "DAT" Then
             SQL = "SELECT DestinationID,SendTo,Cc,Bcc FROM DestinationAttr"
 
@@ -341,9 +347,9 @@ Public Class frmAddContact
                     sCc = IsNull(oRs("cc").Value, "")
                     sBcc = IsNull(oRs("bcc").Value, "")
 
-                    SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(sTo).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
-                    "Cc = '" & SQLPrepare(sCc).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'," & _
-                    "Bcc = '" & SQLPrepare(sBcc).Replace("<[a]" & MarsCommon.SQLPrepare(sOld) & ">", "<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">") & "'" & _
+                    SQL = "UPDATE DestinationAttr SET SendTo = '" & SQLPrepare(sTo).Replace(sOldRef, sNewRef) & "'," & _
+                    "Cc = '" & SQLPrepare(sCc).Replace(sOldRef, sNewRef) & "'," & _
+                    "Bcc = '" & SQLPrepare(sBcc).Replace(sOldRef, sNewRef) & "'" & _
                     " WHERE DestinationID =" & nDestID
 
                     clsMarsData.WriteData(SQL, True, False)
@@ -353,15 +359,15 @@ Public Class frmAddContact
                 oRs.Close()
             End If
         Else
-            SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET SendTo = REPLACE(CAST(SendTo AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
             clsMarsData.WriteData(SQL, True, False)
 
-            SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET Cc = REPLACE(CAST(Cc AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
             clsMarsData.WriteData(SQL, True, False)
 
-            SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'<[a]" & MarsCommon.SQLPrepare(sOld) & ">','<[a]" & MarsCommon.SQLPrepare(Me.txtName.Text) & ">')"
+            SQL = "UPDATE DestinationAttr SET Bcc = REPLACE(CAST(Bcc AS VARCHAR(8000)),'" & sOldRef & "','" & sNewRef & "')"
 
             clsMarsData.WriteData(SQL, True, False)
         End If
