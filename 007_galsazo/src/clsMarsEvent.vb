@@ -781,7 +781,7 @@ nextRecord:
 
             part1 = cri.Split("_")(0).Trim
             part2 = cri.Split("_")(1).Trim
-            newPart2 = cri.Split("_")(2).Trim
+            newPart2 = cri.Split(New Char() {"_"c}, 3)(2).Trim
 
 
             newValue = "" 'clear any existing value from prev. run.

@@ -122,21 +122,21 @@ Partial Public Class GalsazoTests
                                               boxes(1).Text = "127.0.0.1:20620"
                                               boxes(2).Text = "reports"
                                               boxes(3).Text = "secret"
-                                              boxes(4).Text = "invoice"
+                                              boxes(4).Text = "invoice_42"
                                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Add rule").PerformClick()
                                               f.Controls.OfType(Of Button)().First(Function(b) b.Text = "&OK").PerformClick()
                                           End Sub)
         Call New frmEventEmailExists().AddCondition(820, 1)
 
-        ' A mail that the rule doesn't take fires nothing, and its download is removed.
+        ' A mail that the rule doesn't take, though it holds the rule's value up to its underscore, fires nothing, and its download is removed.
         Dim downloads As String = Path.Combine(dir, "Output", "Downloaded Emails")
         If Directory.Exists(downloads) Then Directory.Delete(downloads, True)
-        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: statement 7" & vbCrLf & vbCrLf & "Attached.")
+        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 7" & vbCrLf & vbCrLf & "Attached.")
         RunEngine("-hide")
         Assert.Empty(Directory.GetFiles(downloads))
         Sql("UPDATE EventConditions SET LastPolled = @p0 WHERE EventID = 820", Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
 
-        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice 42" & vbCrLf & vbCrLf & "Attached.")
+        ServeMailbox(20620, "From: sales@example.com" & vbCrLf & "To: reports@localhost" & vbCrLf & "Subject: invoice_42" & vbCrLf & vbCrLf & "Attached.")
         RunEngine("-hide")
 
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM EventHistory WHERE EventID = 820 AND Status = 1"))
