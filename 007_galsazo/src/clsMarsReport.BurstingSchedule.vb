@@ -596,7 +596,7 @@ Partial Public Class clsMarsReport
 
                                 If HTMLPath.Length = 0 Then
                                     ' Port 21 is always used, whatever the FTP type.
-                                    oFtpTask.FTPUpload(sServer, 21, sUser, sPassword, sFtpPath, sFilename, sFtpType)
+                                    If oFtpTask.FTPUpload(sServer, 21, sUser, sPassword, sFtpPath, sFilename, sFtpType) = False Then Throw New Exception(_CreateErrorString())
                                 Else
                                     sUpload = ""
                                     For Each sHtmlFile As String In Directory.GetFiles(HTMLPath)
@@ -605,12 +605,12 @@ Partial Public Class clsMarsReport
                                         sUpload = sUpload & sHtmlFile & "|"
                                     Next
 
-                                    oFtpTask.FTPUpload(sServer, 21, sUser, sPassword, sFtpPath, sUpload, sFtpType)
+                                    If oFtpTask.FTPUpload(sServer, 21, sUser, sPassword, sFtpPath, sUpload, sFtpType) = False Then Throw New Exception(_CreateErrorString())
                                 End If
                             Next
 
-                            ' The FTP branch reports success unconditionally, because the
-                            ' FTPUpload results are not checked.
+                            ' A failed upload raises the error, so the FTP branch reports
+                            ' success once every upload is done.
                             ep = True
                         Case "fax"
                             ' Unlike the email branch, the fax fields are passed as stored,

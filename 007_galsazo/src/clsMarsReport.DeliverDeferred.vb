@@ -275,10 +275,10 @@ Partial Public Class clsMarsReport
                             If sPackage = "Single" Then
                                 ' Port 21 is always used, and the matching ftptype entry is passed
                                 ' as the transfer mode.
-                                FTPTask.FTPUpload(oServer, 21, oLogin, oPwd, oFolder, sPath, nMode)
+                                If FTPTask.FTPUpload(oServer, 21, oLogin, oPwd, oFolder, sPath, nMode) = False Then Throw New Exception(_CreateErrorString())
                             Else
                                 For Each f As String In MarsGlobal.rptFileNames
-                                    FTPTask.FTPUpload(oServer, 21, oLogin, oPwd, oFolder, f, nMode)
+                                    If FTPTask.FTPUpload(oServer, 21, oLogin, oPwd, oFolder, f, nMode) = False Then Throw New Exception(_CreateErrorString())
                                 Next
                             End If
                         Next

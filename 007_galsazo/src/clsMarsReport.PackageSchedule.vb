@@ -1276,9 +1276,9 @@ Partial Public Class clsMarsReport
                                         Next
 2110:
 
-                                        ' oRes is set to True after the call, without checking any
-                                        ' result from FTPUpload.
-                                        oMain.FTPUpload(sServer, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType)
+                                        ' oRes is set to True once FTPUpload succeeds; a failed upload
+                                        ' raises the error.
+                                        If oMain.FTPUpload(sServer, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType) = False Then Throw New Exception(_CreateErrorString())
 
 2111:
                                         oRes = True
@@ -1323,7 +1323,7 @@ Partial Public Class clsMarsReport
                                             Next
 
 2161:
-                                            oMain.FTPUpload(s, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType)
+                                            If oMain.FTPUpload(s, 21, sUserName, sPassword, sFtpPath, sAllFiles, sFTPType) = False Then Throw New Exception(_CreateErrorString())
                                             oRes = True
 2170:
                                         Next

@@ -1027,7 +1027,7 @@ NoFiles:
 2100:
                                     Next
 
-2110:                               oFtpTask.FTPUpload(dir_srv, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type)
+2110:                               If oFtpTask.FTPUpload(dir_srv, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type) = False Then Throw New Exception(_CreateErrorString())
 
 2111:                               nSuccess = True
                                 Else
@@ -1064,7 +1064,7 @@ NoFiles:
 2160:
                                         Next
 
-2161:                                   oFtpTask.FTPUpload(p, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type)
+2161:                                   If oFtpTask.FTPUpload(p, 21, dir_un, dir_pwd, dir_path, sFTPFileList, dir_type) = False Then Throw New Exception(_CreateErrorString())
 
                                         nSuccess = True
 2170:

@@ -486,7 +486,7 @@ Partial Public Class clsMarsReport
 
                             ' The files are sent as one '|'-joined string, always on port 21,
                             ' using that target's mode from ftptype.
-                            oTaskEx.FTPUpload(ftpServer, 21, ftpUser, ftpPassword, ftpDirectory, files, ftpMode)
+                            If oTaskEx.FTPUpload(ftpServer, 21, ftpUser, ftpPassword, ftpDirectory, files, ftpMode) = False Then Throw New Exception(_CreateErrorString())
 
                             allOK = True
                         Next

@@ -488,8 +488,8 @@ Partial Public Class clsMarsReport
 
                             If HTMLPath.Length = 0 Then
                                 ' The port is fixed at 21 for every host and protocol.
-                                oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
-                                                sFileName, theProtocol)
+                                If oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
+                                                sFileName, theProtocol) = False Then Throw New Exception(_CreateErrorString())
                             Else
                                 files = IO.Directory.GetFiles(HTMLPath)
                                 SourceFiles = ""
@@ -500,8 +500,8 @@ Partial Public Class clsMarsReport
                                     SourceFiles &= file & "|"
                                 Next
 
-                                oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
-                                                SourceFiles, theProtocol)
+                                If oFtpTask.FTPUpload(theHost, 21, theUser, thePassword, theRemotePath,
+                                                SourceFiles, theProtocol) = False Then Throw New Exception(_CreateErrorString())
                             End If
 
                         Next

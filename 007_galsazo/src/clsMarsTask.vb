@@ -11,6 +11,7 @@ Public Class clsMarsTask
     Dim oData As clsMarsData = New clsMarsData
     Dim oUI As clsMarsUI = New clsMarsUI
     Dim ThreadFile As String
+    Dim ThreadError As Exception
     Friend WithEvents oFtp As FtpClient
 
     Enum enRunTime
@@ -294,7 +295,7 @@ Public Class clsMarsTask
                         Case "ftpupload"
 1430:                       VBTaskType = "FTP Upload"
 1440:                       oUI.BusyProgress(75, "Custom actions: Upload file...")
-1450:                       FTPUpload(oRs("ftpserver").Value, oRs("ftpport").Value, oRs("ftpuser").Value, oRs("ftppassword").Value, oRs("ftpdirectory").Value, oRs("filelist").Value, "FTP")
+1450:                       If FTPUpload(oRs("ftpserver").Value, oRs("ftpport").Value, oRs("ftpuser").Value, oRs("ftppassword").Value, oRs("ftpdirectory").Value, oRs("filelist").Value, "FTP") = False Then Throw New Exception(gErrorDesc)
                         Case "ftpdownload"
 1470:                       VBTaskType = "FTP Download"
 1480:                       oUI.BusyProgress(75, "Custom actions: Download File...")
@@ -1020,6 +1021,7 @@ Public Class clsMarsTask
 380:                            Do
 390:                                Application.DoEvents()
                                 Loop While oThread.IsAlive
+                                If ThreadError Is Nothing = False Then Throw ThreadError
                             End If
                         Next
                     Else
@@ -1030,6 +1032,7 @@ Public Class clsMarsTask
 470:                    Do
 480:                        Application.DoEvents()
                         Loop While oThread.IsAlive
+                    If ThreadError Is Nothing = False Then Throw ThreadError
                     End If
                 End If
             Next
@@ -1051,8 +1054,13 @@ Public Class clsMarsTask
     End Function
 
     Public Sub FTPUploadThread()
+        ThreadError = Nothing
         If oFtp Is Nothing = False Then
-            oFtp.SendFile(ThreadFile)
+            Try
+                oFtp.SendFile(ThreadFile)
+            Catch ex As Exception
+                ThreadError = ex
+            End Try
         End If
     End Sub
 

@@ -1454,7 +1454,7 @@ Public Class frmSmartReport
                                 Dim sFtpT As String = sFtpType.Split("|")(I)
 
                                 ' Port 21 is always passed here; nPort only counts servers.
-                                oTask.FTPUpload(sFtpS, 21, sFtpU, sFtpP, sFtpPa, sFile, sFtpT)
+                                If oTask.FTPUpload(sFtpS, 21, sFtpU, sFtpP, sFtpPa, sFile, sFtpT) = False Then Throw New Exception(gErrorDesc)
                             Next
 
                             ' FTP counts as success once the loop completes without throwing.

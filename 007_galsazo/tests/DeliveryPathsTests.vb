@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Delivery on this platform's paths: a Disk destination's new folder and its PDF options, the fax
-''' format, the Move Folder and Merge PDF tasks and the command-line backup.
+''' format, the Move Folder, Merge PDF and FTP Upload tasks, uploads that the server refuses and the command-line backup.
 ''' </summary>
 Partial Public Class GalsazoTests
 
@@ -76,6 +76,109 @@ Partial Public Class GalsazoTests
         Dim done As Boolean = New clsMarsTask().ProcessTasks(701, "NONE")
 
         Assert.True(Not done OrElse File.ReadAllText(merged).Contains("/Encrypt"), "done, with the merged PDF unprotected")
+    End Sub
+
+    ''' <summary>
+    ''' An FTP server on 127.0.0.1 that signs the user in, names its folder and refuses all else.
+    ''' </summary>
+    Private Sub ServeRefusingFtp(ByVal port As Integer)
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
+        server.Start()
+        Dim sessions As New Threading.Thread(
+            Sub()
+                Do
+                    Using client As Net.Sockets.TcpClient = server.AcceptTcpClient(), s As Net.Sockets.NetworkStream = client.GetStream(),
+                          r As New StreamReader(s), w As New StreamWriter(s) With {.NewLine = vbCrLf, .AutoFlush = True}
+                        w.WriteLine("220 ready")
+                        Do
+                            Dim cmd As String = r.ReadLine()
+                            Select Case If(cmd, "QUIT").Split(" "c)(0).ToUpper
+                                Case "USER" : w.WriteLine("331 password")
+                                Case "PASS" : w.WriteLine("230 in")
+                                Case "PWD" : w.WriteLine("257 ""/""")
+                                Case "QUIT" : w.WriteLine("221 bye") : Exit Do
+                                Case Else : w.WriteLine("550 refused")
+                            End Select
+                        Loop
+                    End Using
+                Loop
+            End Sub) With {.IsBackground = True}
+        sessions.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Points the destination at that server, with the lists as the destination window saves them.
+    ''' </summary>
+    Private Sub FtpTheDestination(ByVal destinationID As Integer, ByVal port As Integer)
+        Sql("UPDATE DestinationAttr SET DestinationType = 'FTP', FTPServer = @p1, FTPUserName = 'reports|', FTPPassword = @p2, FTPPath = '|', " &
+            "FTPType = 'FTP|' WHERE DestinationID = @p0", destinationID, "127.0.0.1:" & port & "|", _EncryptDBValue("secret") & "|")
+    End Sub
+
+    <Fact>
+    Public Sub FtpUploadTaskWhoseFileTheServerRefusesFails()
+        StartAsMainDoes()
+        ServeRefusingFtp(20630)
+        File.WriteAllText(Path.Combine(outDir, "a.txt"), "a")
+        Sql("INSERT INTO Tasks (TaskID, ScheduleID, TaskType, TaskName, FTPServer, FTPPort, FTPUser, FTPPassword, FTPDirectory, FileList, OrderID) " &
+            "VALUES (707, 701, 'FTPUpload', 'Upload', '127.0.0.1:20630', 21, 'reports', 'secret', '', @p0, 1)", Path.Combine(outDir, "a.txt") & "|")
+
+        Assert.False(New clsMarsTask().ProcessTasks(701, "NONE"))
+        Assert.Contains("FTP Upload", gErrorDesc)
+    End Sub
+
+    <Fact>
+    Public Sub BurstingToAnFtpServerThatRefusesTheFileFails()
+        AddEastWestBursting("Text (*.txt)", "Text (*.txt)")
+        ServeRefusingFtp(20631)
+        FtpTheDestination(502, 20631)
+        FtpTheDestination(503, 20631)
+        StartAsMainDoes()
+
+        Assert.False(New clsMarsReport().RunBurstingSchedule(500))
+    End Sub
+
+    <Fact>
+    Public Sub PackageToAnFtpServerThatRefusesTheFileFails()
+        Sql("INSERT INTO PackageAttr (PackID, PackageName, Parent, Retry, CheckBlank, FailOnOne, MergePDF, DateTimeStamp) VALUES (600, 'Month End', 1, 0, 0, 0, 0, 0)")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationType, DestinationName, IncludeAttach, EnabledStatus, DestOrderID, " &
+            "Compress, AppendDateTime, DeferDelivery, UseDUN, encryptzip) VALUES (602, 0, 600, 0, 'FTP', 'Up', 1, 1, 0, 0, 0, 0, 0, 0)")
+        AddPackagedSalesAndStock(report, "Acrobat Format (*.pdf)")
+        ServeRefusingFtp(20632)
+        FtpTheDestination(602, 20632)
+        StartAsMainDoes()
+
+        ' One destination's failure is logged, and the package goes on.
+        Call New clsMarsReport().RunPackageSchedule(600, False, "", 0, False, Nothing, False, True, "")
+        Assert.Contains("Destination Error: Up", ErrorLog())
+        Assert.False(New clsMarsReport().RunPackageWithDefault(600, 602))
+    End Sub
+
+    <Fact>
+    Public Sub SmartFolderReportToAnFtpServerThatRefusesTheFileFails()
+        StartAsMainDoes()
+        AddDiskSchedule(Now.AddDays(1))
+        Sql("INSERT INTO SmartFolders (SmartID, Owner, SmartDesc, SmartName, SmartType) VALUES (600, 'BRILETECAdmin', '', 'Enabled', 'ALL')")
+        Sql("INSERT INTO SmartFolderAttr (SmartDefID, SmartColumn, SmartCriteria, SmartID) VALUES (601, 'Status', '= 1', 600)")
+        Sql("INSERT INTO DestinationAttr (DestinationID, ReportID, PackID, SmartID, DestinationName, OutputFormat, EnabledStatus, DestOrderID, Compress, " &
+            "AppendDateTime, UseDUN, encryptzip, CustomName, CustomExt) VALUES (602, 0, 0, 600, 'Up', 'xml (*.xml)', 1, 1, 0, 0, 0, 0, 'Smart', '')")
+        ServeRefusingFtp(20633)
+        FtpTheDestination(602, 20633)
+
+        Assert.False(New frmSmartReport()._GenerateReport(600))
+    End Sub
+
+    <Fact>
+    Public Sub DeferredUploadThatTheServerRefusesIsKeptForTheNextPass()
+        AddDiskSchedule(Now.AddDays(1))
+        ServeRefusingFtp(20634)
+        FtpTheDestination(502, 20634)
+        Sql("UPDATE DestinationAttr SET DeferDelivery = 1, DeferBy = '0' WHERE DestinationID = 502")
+        RunEngine("""-s schedulename=Daily Sales""")
+        Assert.NotNull(Sql("SELECT DeferID FROM DeferDeliveryAttr"))
+
+        RunEngine("-hide")
+
+        Assert.NotNull(Sql("SELECT DeferID FROM DeferDeliveryAttr"))
     End Sub
 
     <Fact>
