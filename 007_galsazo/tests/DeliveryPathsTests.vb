@@ -82,28 +82,16 @@ Partial Public Class GalsazoTests
     ''' An FTP server on 127.0.0.1 that signs the user in, names its folder and refuses all else.
     ''' </summary>
     Private Sub ServeRefusingFtp(ByVal port As Integer)
-        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
-        server.Start()
-        Dim sessions As New Threading.Thread(
-            Sub()
-                Do
-                    Using client As Net.Sockets.TcpClient = server.AcceptTcpClient(), s As Net.Sockets.NetworkStream = client.GetStream(),
-                          r As New StreamReader(s), w As New StreamWriter(s) With {.NewLine = vbCrLf, .AutoFlush = True}
-                        w.WriteLine("220 ready")
-                        Do
-                            Dim cmd As String = r.ReadLine()
-                            Select Case If(cmd, "QUIT").Split(" "c)(0).ToUpper
-                                Case "USER" : w.WriteLine("331 password")
-                                Case "PASS" : w.WriteLine("230 in")
-                                Case "PWD" : w.WriteLine("257 ""/""")
-                                Case "QUIT" : w.WriteLine("221 bye") : Exit Do
-                                Case Else : w.WriteLine("550 refused")
-                            End Select
-                        Loop
-                    End Using
-                Loop
-            End Sub) With {.IsBackground = True}
-        sessions.Start()
+        ServeLines(port, Integer.MaxValue, "220 ready",
+            Function(cmd)
+                Select Case cmd.Split(" "c)(0).ToUpper
+                    Case "USER" : Return "331 password"
+                    Case "PASS" : Return "230 in"
+                    Case "PWD" : Return "257 ""/"""
+                    Case "QUIT" : Return "221 bye"
+                    Case Else : Return "550 refused"
+                End Select
+            End Function)
     End Sub
 
     ''' <summary>

@@ -83,31 +83,44 @@ Partial Public Class GalsazoTests
     End Sub
 
     ''' <summary>
+    ''' A line server on 127.0.0.1 for the given number of sessions: it greets each client, then writes
+    ''' answer's reply to each line it reads, until the client's QUIT or its end.
+    ''' </summary>
+    Private Sub ServeLines(ByVal port As Integer, ByVal sessions As Integer, ByVal greeting As String, ByVal answer As Func(Of String, String))
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
+        server.Start()
+        Dim serving As New Threading.Thread(
+            Sub()
+                For session As Integer = 1 To sessions
+                    Using client As Net.Sockets.TcpClient = server.AcceptTcpClient(), s As Net.Sockets.NetworkStream = client.GetStream(),
+                          r As New StreamReader(s), w As New StreamWriter(s) With {.NewLine = vbCrLf, .AutoFlush = True}
+                        w.WriteLine(greeting)
+                        Dim cmd As String
+                        Do
+                            cmd = If(r.ReadLine(), "QUIT")
+                            w.WriteLine(answer(cmd))
+                        Loop Until cmd.Split(" "c)(0).ToUpper = "QUIT"
+                    End Using
+                Next
+                server.Stop()
+            End Sub) With {.IsBackground = True}
+        serving.Start()
+    End Sub
+
+    ''' <summary>
     ''' A POP3 server on 127.0.0.1 for one session, whose mailbox holds the messages given.
     ''' </summary>
     Private Sub ServeMailbox(ByVal port As Integer, ByVal ParamArray messages() As String)
-        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, port)
-        server.Start()
-        Dim session As New Threading.Thread(
-            Sub()
-                Using client As Net.Sockets.TcpClient = server.AcceptTcpClient(), s As Net.Sockets.NetworkStream = client.GetStream(),
-                      r As New StreamReader(s), w As New StreamWriter(s) With {.NewLine = vbCrLf, .AutoFlush = True}
-                    w.WriteLine("+OK ready")
-                    Do
-                        Dim cmd As String = r.ReadLine()
-                        Select Case If(cmd, "QUIT").Split(" "c)(0).ToUpper
-                            Case "USER", "NOOP", "DELE", "RSET" : w.WriteLine("+OK")
-                            Case "PASS" : w.WriteLine(If(cmd = "PASS secret", "+OK", "-ERR"))
-                            Case "STAT" : w.WriteLine("+OK " & messages.Length & " " & String.Concat(messages).Length)
-                            Case "RETR" : w.WriteLine("+OK") : w.WriteLine(messages(CInt(cmd.Split(" "c)(1)) - 1)) : w.WriteLine(".")
-                            Case "QUIT" : w.WriteLine("+OK") : Exit Do
-                            Case Else : w.WriteLine("-ERR")
-                        End Select
-                    Loop
-                End Using
-                server.Stop()
-            End Sub) With {.IsBackground = True}
-        session.Start()
+        ServeLines(port, 1, "+OK ready",
+            Function(cmd)
+                Select Case cmd.Split(" "c)(0).ToUpper
+                    Case "USER", "NOOP", "DELE", "RSET", "QUIT" : Return "+OK"
+                    Case "PASS" : Return If(cmd = "PASS secret", "+OK", "-ERR")
+                    Case "STAT" : Return "+OK " & messages.Length & " " & String.Concat(messages).Length
+                    Case "RETR" : Return "+OK" & vbCrLf & messages(CInt(cmd.Split(" "c)(1)) - 1) & vbCrLf & "."
+                    Case Else : Return "-ERR"
+                End Select
+            End Function)
     End Sub
 
     <Fact>
