@@ -157,6 +157,7 @@ Partial Public Class GalsazoTests
 
     <Fact>
     Public Sub DeferredUploadThatTheServerRefusesIsKeptForTheNextPass()
+        RemoveHeldFiles()
         AddDiskSchedule(Now.AddDays(1))
         ServeRefusingFtp(20634)
         FtpTheDestination(502, 20634)
@@ -167,6 +168,7 @@ Partial Public Class GalsazoTests
         RunEngine("-hide")
 
         Assert.NotNull(Sql("SELECT DeferID FROM DeferDeliveryAttr"))
+        Assert.Contains("uploading", CStr(Sql("SELECT errmsg FROM ScheduleHistory WHERE Success = 0")))
     End Sub
 
     <Fact>

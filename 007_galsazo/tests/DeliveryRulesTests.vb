@@ -28,7 +28,13 @@ Partial Public Class GalsazoTests
                           "<setting name=""SMTPSenderAddress""><value>briletec@localhost</value></setting></settings>")
         ' Main's _SetGlobalVars reads the mail type from those settings.
         MailType = gMailType.SMTP
-        ' The files an earlier test's mail left held (queued, deferred) go, as in a fresh install.
+        RemoveHeldFiles()
+    End Sub
+
+    ''' <summary>
+    ''' The files an earlier test's delivery left held (queued, deferred) go, as in a fresh install.
+    ''' </summary>
+    Private Sub RemoveHeldFiles()
         For Each held As String In {"Output", "Defer"}
             If Directory.Exists(Path.Combine(dir, held)) Then Directory.Delete(Path.Combine(dir, held), True)
         Next
